@@ -1,0 +1,221 @@
+Public Class SectionRollNoAllotmentForm
+    Private myStudents As DataTable
+    Private Sub SectionRollNoAllotmentForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Items_Add_Query("select cls from cls", ClassComboBox, 0, ControlNameAddEnum.ComboBox, 1)
+        Items_Add_Query("select SEC from SEC", SectionComboBox, 0, ControlNameAddEnum.ComboBox, 1)
+        Items_Add_Query("select ACADEMIC from ACADEMIC", AcademicYearComboBox, 0, ControlNameAddEnum.ComboBox, 1)
+        sec.DataSource = SectionClass.GetSections()
+        sec.DisplayMember = "SEC"
+        sec.ValueMember = "SEC"
+        AcademicYearComboBox.Text = acadamicyear
+        ' SelectionChangeCommitted fires only for a user choice, so this sets the default sort
+        ' without reloading.
+        SortComboBox.SelectedIndex = 1
+    End Sub
+
+    ''' <summary>
+    ''' This has no Handles clause. The other handlers call it with Nothing to reload the grid.
+    ''' </summary>
+    Private Sub ShowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If ClassComboBox.Text = String.Empty Then
+            Exit Sub
+        End If
+        ' Section mode loads the whole class with an empty section filter. Roll-number mode needs
+        ' a section, and with none it clears the grid.
+        If SectionRadioButton.Checked Then
+            myStudents = StudentAdminClass.GetStudentsByAcademicYear(AcademicYearComboBox.Text, ClassComboBox.Text, "")
+            StudentsDataGridView.Columns("rollNo").Visible = False
+        Else
+            If SectionComboBox.Text = String.Empty Then
+                StudentsDataGridView.DataSource = Nothing
+                Exit Sub
+            End If
+            myStudents = StudentAdminClass.GetStudentsByAcademicYear(AcademicYearComboBox.Text, ClassComboBox.Text, SectionComboBox.Text)
+            StudentsDataGridView.Columns("rollNo").Visible = True
+        End If
+        ' Set before binding, so only the designer columns, matched by DataPropertyName, are
+        ' shown.
+        StudentsDataGridView.AutoGenerateColumns = False
+        StudentsDataGridView.DataSource = myStudents
+        FillReadOnlyColumnColor(StudentsDataGridView)
+        If RollNoRadioButton.Checked Then
+            ' After a reload in roll-number mode, the grid is re-sorted so it matches the chosen
+            ' order.
+            SortComboBox_SelectionChangeCommitted(Nothing, Nothing)
+        End If
+    End Sub
+
+    Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        ' Saving is allowed only when P_AdmnEntry is "Yes".
+        If P_AdmnEntry <> "Yes" Then
+            MessageBox.Show("You can not save trail version.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        ' A result of zero shows no message.
+        If StudentAdminClass.SaveStudents(myStudents, AcademicYearComboBox.Text) > 0 Then
+            MessageBox.Show("Data Saved")
+        End If
+    End Sub
+
+    Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
+        If Not myStudents Is Nothing Then
+            ' These removals and the renames below change the same table the grid and Save use.
+            ' They hold only until the reload at the end of this block.
+            myStudents.Columns.Remove("grp")
+            myStudents.Columns.Remove("yea")
+            If LaserPrint = False Then
+                If RollNoRadioButton.Checked Then
+                    myStudents.Columns(0).ColumnName = "Admin No"
+                    myStudents.Columns(3).ColumnName = "Section"
+                    myStudents.Columns(4).ColumnName = "Roll No"
+                    ' This is sized after the removals, so it holds 5 widths in roll-number mode
+                    ' and 4 in section mode. The indexes set below must stay within that count.
+                    Dim colCount(myStudents.Columns.Count - 1) As Integer
+                    colCount(0) = 10
+                    colCount(1) = 30
+                    colCount(2) = 6
+                    colCount(3) = 7
+                    colCount(4) = 7
+                    Dim h() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
+                    DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, colCount, DataTablePrint.Align.Left, "Roll Number Allotment", h, 60, 2, 2, 1, 1, "-"c, False, "")
+                Else
+                    myStudents.Columns(0).ColumnName = "Admin No"
+                    myStudents.Columns(3).ColumnName = "Section"
+                    myStudents.Columns.Remove("RollNo")
+                    Dim colCount(myStudents.Columns.Count - 1) As Integer
+                    colCount(0) = 10
+                    colCount(1) = 30
+                    colCount(2) = 6
+                    colCount(3) = 7
+                    Dim h() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
+                    DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, colCount, DataTablePrint.Align.Left, "Section Allotment", h, 60, 2, 2, 1, 1, "-"c, False, "")
+                End If
+            Else
+                Dim t As DataTable = New DataTable()
+                t.Columns.Add("ColumnName", GetType(String))
+                t.Columns.Add("ColumnHead", GetType(String))
+                t.Columns.Add("ColumnNo", GetType(Integer))
+                t.Columns.Add("RowNo", GetType(Integer))
+                t.Columns.Add("ColSpan", GetType(String))
+                Dim r As DataRow
+                r = t.NewRow()
+                r("ColumnName") = "Academic Year"
+                r("ColumnHead") = AcademicYearComboBox.Text
+                r("ColumnNo") = 1
+                r("RowNo") = 1
+                r("ColSpan") = "No"
+                t.Rows.Add(r)
+                r = t.NewRow()
+                r("ColumnName") = "Class"
+                r("ColumnHead") = ClassComboBox.Text & "/" & SectionComboBox.Text
+                r("ColumnNo") = 2
+                r("RowNo") = 1
+                r("ColSpan") = "No"
+                t.Rows.Add(r)
+                Dim cols() As Single = New Single(6) {(15), (2), (27), (12), (15), (2), (27)}
+                myStudents.Columns(0).ColumnName = "Admin No"
+                myStudents.Columns(3).ColumnName = "Section"
+                If RollNoRadioButton.Checked Then
+                    myStudents.Columns(4).ColumnName = "Roll No"
+                    Dim cellsWidth(myStudents.Columns.Count - 1) As Single
+                    ' Columns share 100 equally, and the second column (student name) gets one
+                    ' extra share. For example, with 5 columns each gets 20 and the name column
+                    ' 40, for a total of 120.
+                    Dim w As Single = 100 / myStudents.Columns.Count
+                    For i As Integer = 0 To myStudents.Columns.Count - 1
+                        cellsWidth(i) = w
+                    Next
+                    cellsWidth(1) += w
+                    PDFReportClass.GenerateReport(myStudents, "Roll Number Allotment", cellsWidth, cols, t, Nothing, Nothing, "A4")
+                Else
+                    myStudents.Columns.Remove("RollNo")
+                    Dim cellsWidth(myStudents.Columns.Count - 1) As Single
+                    Dim w As Single = 100 / myStudents.Columns.Count
+                    For i As Integer = 0 To myStudents.Columns.Count - 1
+                        cellsWidth(i) = w
+                    Next
+                    cellsWidth(1) += w
+                    PDFReportClass.GenerateReport(myStudents, "Section Allotment", cellsWidth, cols, t, Nothing, Nothing, "A4")
+                End If
+            End If
+            ' Printing removed and renamed columns in myStudents, so this reload is needed.
+            ' Without it a second Print fails because "grp" is already gone, and Save would
+            ' receive the trimmed table.
+            ShowButton_Click(Nothing, Nothing)
+        End If
+    End Sub
+
+
+    Private Sub StudentsDataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellEndEdit
+        If e.ColumnIndex = 4 Then
+            If IsDBNull(StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value) Then Exit Sub
+            If Val(StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value) = 0 Then Exit Sub
+            ' The value is placed straight into the filter text. Blank, DBNull and anything Val
+            ' reads as 0 are turned away above. On a match the cell is cleared rather than
+            ' reverted.
+            Dim r() As DataRow = myStudents.Select("rollNo=" & StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value & "")
+            If r.Length > 0 Then
+                MessageBox.Show("Roll No already exists")
+                StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value = DBNull.Value
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Switching mode raises CheckedChanged on both radio buttons, so the grid reloads twice.
+    ''' </summary>
+    Private Sub SectionRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SectionRadioButton.CheckedChanged
+        RollNoPanel.Enabled = False
+        ShowButton_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub RollNoRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RollNoRadioButton.CheckedChanged
+        RollNoPanel.Enabled = True
+        ShowButton_Click(Nothing, Nothing)
+    End Sub
+
+
+    Private Sub ClassComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClassComboBox.SelectedIndexChanged
+        ShowButton_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub SectionComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles SectionComboBox.SelectionChangeCommitted
+        ShowButton_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
+        If StartingNoTextBox.Text = String.Empty Then
+            MessageBox.Show("Starting Roll No is required")
+            Exit Sub
+        End If
+        Dim r() As DataRow
+        If SortComboBox.Text = "Admin No" Then
+            ' This needs myStudents loaded by ShowButton_Click; there is no null check here.
+            r = myStudents.Select("", "admin_no1")
+        ElseIf SortComboBox.Text = "Student Name" Then
+            r = myStudents.Select("", "StudentName")
+        Else
+            r = myStudents.Select("", "gender")
+        End If
+        ' Convert.ToInt32 throws on non-numeric text. Numbers follow the Select sort order, not
+        ' the grid order. For example, start 5 with three rows gives 5, 6, 7.
+        Dim k As Integer = Convert.ToInt32(StartingNoTextBox.Text)
+        For Each row As DataRow In r
+            row("rollNo") = k
+            k += 1
+        Next
+    End Sub
+
+    Private Sub SortComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles SortComboBox.SelectionChangeCommitted
+        If SortComboBox.Text = "Admin No" Then
+            StudentsDataGridView.Sort(StudentsDataGridView.Columns("admin_no1"), System.ComponentModel.ListSortDirection.Ascending)
+        ElseIf SortComboBox.Text = "Student Name" Then
+            StudentsDataGridView.Sort(StudentsDataGridView.Columns("StudentName"), System.ComponentModel.ListSortDirection.Ascending)
+        Else
+            StudentsDataGridView.Sort(StudentsDataGridView.Columns("gender"), System.ComponentModel.ListSortDirection.Ascending)
+        End If
+        FillReadOnlyColumnColor(StudentsDataGridView)
+    End Sub
+
+
+End Class

@@ -1,0 +1,7 @@
+Imports SMS.Log 
+Imports System.Data.SqlClient
+Imports System.Security.Cryptography
+
+Partial Public Class frmClass
+
+End Class

@@ -1,0 +1,59 @@
+Imports SMS_ClassLibrary
+
+Public Class frmFeeExtraModify
+
+    ''' <summary>
+    ''' The caller must set these before showing the form, because Load copies them into the
+    ''' controls only once.
+    ''' </summary>
+    Public myTransId As Integer    ' To be set
+    Public myParticulars As String  ' To be set
+    Public myAdminNo As String      ' To be set
+    Public myStatus As String       ' To be set
+    Public myDueDate As Date        ' To be set
+    Public myAmount As Double       ' To be set
+
+
+    Private Sub frmFeeTransportModify_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        AmountTextBox.Text = CStr(Me.myAmount)
+
+        ' The value must be exactly "Running" or "Stop"; in a DropDownList any other text selects
+        ' nothing.
+        Me.StatusComboBox.Text = Me.myStatus
+        Me.DueDateTimePicker.Value = Me.myDueDate
+        Me.ParticularsTextBox.Text = Me.myParticulars
+
+        Dim aStudentName As String = ""
+        Dim aClass As String = ""
+
+        ' CInt throws unless myAdminNo holds a whole number.
+        Call StudentAdminClass.GetStudentNameByAdminNo(CInt(Me.myAdminNo), aStudentName, aClass)
+
+        Me.AdminNoTextBox.Text = Me.myAdminNo
+        Me.AdminNoTextBox.Tag = aStudentName
+        Me.StudentNameTextBox.Text = aClass
+    End Sub
+
+    Private Sub ModifyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifyButton.Click
+
+        Dim extraProperties As New Extra_FeeClass_Properties
+
+        extraProperties.ID = myTransId
+        extraProperties.status = Me.StatusComboBox.Text
+        extraProperties.particulars = Me.ParticularsTextBox.Text
+        extraProperties.amount = Convert.ToDouble(AmountTextBox.Text)
+
+        Dim result As Integer = Extra_FeeClass.Modify_SingleRecord(extraProperties)
+
+        ' If the result is zero or less, the dialog stays open and shows no message.
+        If result > 0 Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        Me.Close()
+    End Sub
+End Class

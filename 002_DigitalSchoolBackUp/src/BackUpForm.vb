@@ -1,0 +1,271 @@
+Imports Microsoft.VisualBasic
+Imports System.IO
+''' <summary>
+''' Lets the user pick a folder and writes the database archive there; after a successful backup the
+''' whole program exits.
+''' </summary>
+Public Class BackUpForm
+
+    Private Sub BackUpForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+
+    End Sub
+
+    Private Sub BackUpForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+
+    End Sub
+
+    Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
+
+        ' Cancelling leaves any path already in the box unchanged.
+        If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Exit Sub
+        End If
+
+        BackUpDirectoryTextBox.Text = FolderBrowserDialog1.SelectedPath
+
+    End Sub
+
+    Private Sub BackUpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackUpButton.Click
+        Dim FileName As String
+        ' Only an empty box is rejected; a typed path is not checked for existence here.
+        If BackUpDirectoryTextBox.Text = String.Empty Then
+            MessageBox.Show("BackUp Path should be selected", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            ' Parts are not zero-padded, so day 5, month 3 at 9:07:03 gives "_5-3-<year>-9-7-3".
+            FileName = "_" & DateTime.Now.Day & "-" & DateTime.Now.Month & "-" & DateTime.Now.Year & "-" & DateTime.Now.Hour & "-" & DateTime.Now.Minute & "-" & DateTime.Now.Second
+            ' The database is taken from the folder holding the executable, not from a
+            ' configurable location.
+            Call clsZip.ZipData(Application.StartupPath, BackUpDirectoryTextBox.Text & "\SMGS" & FileName & ".zip")
+            ' End terminates the process, so the cursor reset below runs only after a failure.
+            MessageBox.Show("BackUp Completed", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        Me.Cursor = Cursors.Default
+    End Sub
+
+End Class
+
+''' <summary>
+''' Archive helpers; each call reads whole files into memory before writing them.
+''' </summary>
+Public Class clsZip
+
+    ' BackUp Access Database File 
+    Public Shared Sub ZipData(ByVal sSourceDir As String, ByVal sFileName As String)
+        Dim sSubDir As String
+        Dim crcValue As ICSharpCode.SharpZipLib.Checksums.Crc32
+        Dim myFiles() As String
+        Dim i As String
+        Dim sCurFile As String
+        Dim sLFCurFile As String
+        Dim zipBuffer() As Byte
+        Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
+        Dim myZFRead As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
+        Dim fsReadFile As FileStream
+
+        ' sSourceDir must lack a trailing backslash so the prefix strip below matches the paths
+        ' GetFiles returns.
+        sSubDir = sSourceDir
+        crcValue = New ICSharpCode.SharpZipLib.Checksums.Crc32()
+        ' Find all the files
+        myFiles = Directory.GetFiles(sSourceDir)
+
+        '***************** ZIP *****************'
+        myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
+        ' Define the zip level
+        ' 0 - store only
+        ' 1 - fastest algorithm
+        ' 9 - maximun compression rate
+        myZFRead.SetLevel(6)
+
+        For Each i In myFiles
+
+            If i IsNot Nothing Then
+
+                sCurFile = i
+
+                ' Reduces "C:\App\SMGS.mdb" to "SMGS.mdb"; the comparison is case-sensitive, so
+                ' "smgs.mdb" is skipped.
+                sLFCurFile = sCurFile.Replace(sSourceDir & "\", "")
+                If sLFCurFile = "SMGS.mdb" Then
+                    ' open file to read
+                    fsReadFile = File.OpenRead(sCurFile)
+
+                    ' The upper bound is Length - 1, so the buffer holds exactly Length bytes.
+                    ReDim zipBuffer(fsReadFile.Length - 1)
+
+                    fsReadFile.Read(zipBuffer, 0, zipBuffer.Length)
+
+                    ' Make a new ZipEntry
+                    entryZip = New ICSharpCode.SharpZipLib.Zip.ZipEntry(sLFCurFile)
+                    entryZip.DateTime = DateTime.Now
+                    ' Specify the file size
+                    entryZip.Size = fsReadFile.Length
+                    ' Close the file
+                    fsReadFile.Close()
+
+                    ' Calculate and specify the CRC for this file
+                    crcValue.Reset()
+                    crcValue.Update(zipBuffer)
+                    entryZip.Crc = crcValue.Value()
+                    ' Add the next file to be zipped
+                    myZFRead.PutNextEntry(entryZip)
+                    ' Add the file to the zip
+                    myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
+                    ' Only the first matching file is stored; if none matches, the archive has no
+                    ' entries.
+                    Exit For
+                End If
+            End If
+        Next
+
+        ' Finish writes the archive's closing directory; Close then releases the output file.
+        myZFRead.Finish()
+        myZFRead.Close()
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Packs only the top-level files of sSourceDir, each under its bare file name, into an
+    ''' encrypted archive.
+    ''' </summary>
+    Public Shared Sub ZipIT(ByVal sSourceDir As String, ByVal sFileName As String)
+        Dim myFiles() As String
+        Dim crcValue As ICSharpCode.SharpZipLib.Checksums.Crc32
+        Dim sCurFile As String
+        Dim zipBuffer() As Byte
+        Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
+        ' zipFileStream object is where the zipped file is stored
+        Dim myZFRead As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
+        Dim fsReadFile As FileStream
+
+        myFiles = Directory.GetFiles(sSourceDir)
+        crcValue = New ICSharpCode.SharpZipLib.Checksums.Crc32()
+
+        myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
+        ' Define the zip level
+        ' 0 - store only
+        ' 1 - fastest algorithm
+        ' 9 - maximun compression rate
+        myZFRead.SetLevel(6)
+        'Password used
+        myZFRead.Password = "ZIP_PASSWORD_PLACEHOLDER" '*********Password Sets To Zip*******
+
+        For Each sCurFile In myFiles
+
+            ' open File1 to read
+            fsReadFile = File.OpenRead(sCurFile)
+
+            ReDim zipBuffer(fsReadFile.Length - 1)
+
+            fsReadFile.Read(zipBuffer, 0, zipBuffer.Length)
+
+            ' Make a new ZipEntry
+            entryZip = New ICSharpCode.SharpZipLib.Zip.ZipEntry(GetFileNameFromFullPath(sCurFile))
+            entryZip.DateTime = DateTime.Now
+            ' Specify the file size
+            entryZip.Size = fsReadFile.Length
+            ' Close the file
+            fsReadFile.Close()
+
+            ' Calculate and specify the CRC for this file
+            crcValue.Reset()
+            ' Reset before each file keeps one file's bytes out of the next file's CRC.
+            crcValue.Update(zipBuffer)
+            entryZip.Crc = crcValue.Value()
+            ' Add the next file to be zipped
+            myZFRead.PutNextEntry(entryZip)
+            ' Add the file to the zip
+            myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
+        Next
+
+        myZFRead.Finish()
+        myZFRead.Close()
+
+
+    End Sub
+
+
+    ''' <summary>
+    ''' "C:\a\b.txt" gives "b.txt" with surrounding spaces trimmed; a path without a backslash is
+    ''' returned as is.
+    ''' </summary>
+    Public Shared Function GetFileNameFromFullPath(ByVal sPath As String) As String
+        Dim lIdx As Integer
+
+        lIdx = InStrRev(sPath, "\")
+        If lIdx > 0 Then Return Trim(Mid(sPath, (lIdx + 1), Len(sPath)))
+
+        Return sPath
+    End Function
+
+
+    ''' <summary>
+    ''' Only the first entry is checked; any other name shows an error and returns False.
+    ''' </summary>
+    Public Shared Function UnzipIT(ByVal sFileName As String, ByVal sDirName As String) As Boolean
+
+        ' unzipFileStream takes the compressed file 
+        Dim myZFWrite As ICSharpCode.SharpZipLib.Zip.ZipInputStream
+        ' unzipFileStream1 is where the uncompressed file is stored
+        Dim ZFwriteFile As FileStream
+        Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
+        ' Define the actual data for data to be moved from the zip to the
+        ' unzip file. Size is defined as a bit stream in increments of 2048 bytes.
+        Dim zipBuffer() As Byte
+        Dim iZippedByte As Integer
+        Dim sPath As String
+        Dim sFName As String
+        myZFWrite = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(File.OpenRead(sFileName))
+        myZFWrite.Password = "ZIP_PASSWORD_PLACEHOLDER" 'Set Password
+        ' Position the stream at the first byte
+        entryZip = myZFWrite.GetNextEntry()
+        sPath = System.IO.Path.GetDirectoryName(entryZip.Name)
+        sFName = System.IO.Path.GetFileName(entryZip.Name)
+
+
+        ' Any folder part of the entry name is ignored; only the file name must match.
+        If sFName = "SMGS.mdb" Then
+            'Create Drectory for UnZip File
+            Directory.CreateDirectory(sDirName)
+
+            ' Open the file for writing
+            ZFwriteFile = File.Create(sDirName & "tempDb.mdb")
+
+            ' Start reading from the position where the current zip is tested
+            ' The next step is to move the actual data over to zipped Files
+            iZippedByte = 2048
+
+            ' This is where the data takes place, zipReadFile is the compressed file,
+            ' file is the uncompressed file
+            ReDim zipBuffer(iZippedByte)
+
+            While True
+                ' Read returns 0 at the end of the entry, which ends the copy.
+                iZippedByte = myZFWrite.Read(zipBuffer, 0, 2049)
+                If (iZippedByte > 0) Then
+                    ZFwriteFile.Write(zipBuffer, 0, iZippedByte)
+                Else
+                    Exit While
+                End If
+            End While
+
+            ZFwriteFile.Close()
+            myZFWrite.Close()
+
+            Return True
+        Else
+            myZFWrite.Close()
+            MessageBox.Show("Invalid BackUp File", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End If
+    End Function
+
+End Class

@@ -1,0 +1,10 @@
+Namespace My
+
+
+    Partial Friend Class MyApplication
+
+
+    End Class
+
+
+End Namespace
