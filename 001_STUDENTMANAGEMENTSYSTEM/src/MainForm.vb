@@ -631,7 +631,7 @@ Public Class MainForm
     End Sub
 
     Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 
-        BackUpForm.Show()
+        Call New BackUpForm().Show()
     End Sub
 
     Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 

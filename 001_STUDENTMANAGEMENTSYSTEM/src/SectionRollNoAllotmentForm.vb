@@ -90,6 +90,7 @@ Public Class SectionRollNoAllotmentForm
                     Dim h() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
                     DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, colCount, DataTablePrint.Align.Left, "Section Allotment", h, 60, 2, 2, 1, 1, "-"c, False, "")
                 End If
+                PrintCom("Report.txt")
             Else
                 Dim t As DataTable = New DataTable()
                 t.Columns.Add("ColumnName", GetType(String))

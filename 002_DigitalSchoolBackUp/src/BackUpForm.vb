@@ -59,7 +59,7 @@ Public Class clsZip
     ' BackUp Access Database File 
     Public Shared Sub ZipData(ByVal sSourceDir As String, ByVal sFileName As String)
         Dim sSubDir As String
-        Dim crcValue As ICSharpCode.SharpZipLib.Checksums.Crc32
+        Dim crcValue As ICSharpCode.SharpZipLib.Checksum.Crc32
         Dim myFiles() As String
         Dim i As String
         Dim sCurFile As String
@@ -69,10 +69,8 @@ Public Class clsZip
         Dim myZFRead As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
         Dim fsReadFile As FileStream
 
-        ' sSourceDir must lack a trailing backslash so the prefix strip below matches the paths
-        ' GetFiles returns.
         sSubDir = sSourceDir
-        crcValue = New ICSharpCode.SharpZipLib.Checksums.Crc32()
+        crcValue = New ICSharpCode.SharpZipLib.Checksum.Crc32()
         ' Find all the files
         myFiles = Directory.GetFiles(sSourceDir)
 
@@ -92,7 +90,7 @@ Public Class clsZip
 
                 ' Reduces "C:\App\SMGS.mdb" to "SMGS.mdb"; the comparison is case-sensitive, so
                 ' "smgs.mdb" is skipped.
-                sLFCurFile = sCurFile.Replace(sSourceDir & "\", "")
+                sLFCurFile = Path.GetFileName(sCurFile)
                 If sLFCurFile = "SMGS.mdb" Then
                     ' open file to read
                     fsReadFile = File.OpenRead(sCurFile)
@@ -138,7 +136,7 @@ Public Class clsZip
     ''' </summary>
     Public Shared Sub ZipIT(ByVal sSourceDir As String, ByVal sFileName As String)
         Dim myFiles() As String
-        Dim crcValue As ICSharpCode.SharpZipLib.Checksums.Crc32
+        Dim crcValue As ICSharpCode.SharpZipLib.Checksum.Crc32
         Dim sCurFile As String
         Dim zipBuffer() As Byte
         Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
@@ -147,7 +145,7 @@ Public Class clsZip
         Dim fsReadFile As FileStream
 
         myFiles = Directory.GetFiles(sSourceDir)
-        crcValue = New ICSharpCode.SharpZipLib.Checksums.Crc32()
+        crcValue = New ICSharpCode.SharpZipLib.Checksum.Crc32()
 
         myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
         ' Define the zip level
@@ -194,13 +192,13 @@ Public Class clsZip
 
 
     ''' <summary>
-    ''' "C:\a\b.txt" gives "b.txt" with surrounding spaces trimmed; a path without a backslash is
+    ''' "C:\a\b.txt" gives "b.txt" with surrounding spaces trimmed; a path without a separator is
     ''' returned as is.
     ''' </summary>
     Public Shared Function GetFileNameFromFullPath(ByVal sPath As String) As String
         Dim lIdx As Integer
 
-        lIdx = InStrRev(sPath, "\")
+        lIdx = Math.Max(InStrRev(sPath, "\"), InStrRev(sPath, "/"))
         If lIdx > 0 Then Return Trim(Mid(sPath, (lIdx + 1), Len(sPath)))
 
         Return sPath

@@ -1,0 +1,98 @@
+''' <summary>
+''' Extra fees (table Extra_Fee): instalments of an amount due on set dates, one row a student and
+''' due date. Status "Running" or "Stop", and "Completed" once paid.
+''' </summary>
+Public Class Extra_FeeClass
+
+    ''' <summary>The class and section's students of the year (admin_no, admin_no1, StudentName).</summary>
+    Public Shared Function GetStudents(ByVal cls As String, ByVal sec As String, ByVal academicYear As String) As DataTable
+        Dim cmd As New OleDb.OleDbCommand("select admin_no, admin_no1, STUDENTNAME as StudentName from STUDENTTABLE where yea=? and sec=? and academicyear=? order by admin_no1", myCon)
+        cmd.Parameters.AddWithValue("?", cls)
+        cmd.Parameters.AddWithValue("?", sec)
+        cmd.Parameters.AddWithValue("?", academicYear)
+        Return Fill(cmd)
+    End Function
+
+    ''' <summary>Inserts every record; returns the number inserted.</summary>
+    Public Shared Function Insert_ExtraFeeDetails(ByVal list As List(Of Extra_FeeClass_Properties)) As Integer
+        Dim n As Integer = 0
+        For Each p As Extra_FeeClass_Properties In list
+            Dim cmd As New OleDb.OleDbCommand("insert into Extra_Fee (admin_no, academicYear, particulars, status, dueDate, amount) values (?, ?, ?, ?, ?, ?)", myCon)
+            cmd.Parameters.AddWithValue("?", p.adminNo)
+            cmd.Parameters.AddWithValue("?", p.academicYear)
+            cmd.Parameters.AddWithValue("?", p.particulars)
+            cmd.Parameters.AddWithValue("?", p.status)
+            cmd.Parameters.AddWithValue("?", p.dueDate)
+            cmd.Parameters.AddWithValue("?", p.amount)
+            n += cmd.ExecuteNonQuery
+        Next
+        Return n
+    End Function
+
+    ''' <summary>
+    ''' The class and section's students with an extra fee due between the two dates
+    ''' (admin_no, admin_no1, studentname, particulars, status).
+    ''' </summary>
+    Public Shared Function GetStudentsByMonth(ByVal cls As String, ByVal sec As String, ByVal year As String, ByVal fromDate As Date, ByVal toDate As Date) As DataTable
+        Dim cmd As New OleDb.OleDbCommand("select s.admin_no, s.admin_no1, STUDENTNAME as studentname, e.particulars, e.status from Extra_Fee e inner join STUDENTTABLE s on e.admin_no=s.admin_no where s.yea=? and s.sec=? and e.academicYear=? and e.dueDate between ? and ? order by s.admin_no1, e.dueDate", myCon)
+        cmd.Parameters.AddWithValue("?", cls)
+        cmd.Parameters.AddWithValue("?", sec)
+        cmd.Parameters.AddWithValue("?", year)
+        cmd.Parameters.AddWithValue("?", fromDate)
+        cmd.Parameters.AddWithValue("?", toDate)
+        Return Fill(cmd)
+    End Function
+
+    ''' <summary>A student's extra fees of the year by due date (ID, dueDate, particulars, status, amount).</summary>
+    Public Shared Function GetExtraFeeMonths(ByVal admissionNo As String, ByVal year As String) As DataTable
+        Dim cmd As New OleDb.OleDbCommand("select e.ID, e.dueDate, e.particulars, e.status, e.amount from Extra_Fee e inner join STUDENTTABLE s on e.admin_no=s.admin_no where s.admin_no1=? and e.academicYear=? order by e.dueDate", myCon)
+        cmd.Parameters.AddWithValue("?", admissionNo)
+        cmd.Parameters.AddWithValue("?", year)
+        Return Fill(cmd)
+    End Function
+
+    ''' <summary>
+    ''' Deletes a student's extra fees of the year; returns the number deleted, or 0 (and deletes
+    ''' nothing) when one of them is "Completed".
+    ''' </summary>
+    Public Shared Function Delete_ExtraFeeByStudent(ByVal adminNo As Integer, ByVal year As String) As Integer
+        Return DeleteUnpaid("Extra_Fee", adminNo, year)
+    End Function
+
+    ''' <summary>Writes the status, particulars and amount of one record; returns the rows changed.</summary>
+    Public Shared Function Modify_SingleRecord(ByVal p As Extra_FeeClass_Properties) As Integer
+        Dim cmd As New OleDb.OleDbCommand("update Extra_Fee set status=?, particulars=?, amount=? where ID=?", myCon)
+        cmd.Parameters.AddWithValue("?", p.status)
+        cmd.Parameters.AddWithValue("?", p.particulars)
+        cmd.Parameters.AddWithValue("?", p.amount)
+        cmd.Parameters.AddWithValue("?", p.ID)
+        Return cmd.ExecuteNonQuery
+    End Function
+
+    Friend Shared Function Fill(ByVal cmd As OleDb.OleDbCommand) As DataTable
+        Dim dt As New DataTable
+        Dim da As New OleDb.OleDbDataAdapter(cmd)
+        da.Fill(dt)
+        Return dt
+    End Function
+
+    ''' <summary>Deletes a student's rows of the year from a fee table unless one is "Completed".</summary>
+    Friend Shared Function DeleteUnpaid(ByVal table As String, ByVal adminNo As Integer, ByVal year As String) As Integer
+        Dim cmd As New OleDb.OleDbCommand("select count(*) from " & table & " where admin_no=? and academicYear=? and status='Completed'", myCon)
+        cmd.Parameters.AddWithValue("?", adminNo)
+        cmd.Parameters.AddWithValue("?", year)
+        If CInt(cmd.ExecuteScalar) > 0 Then Return 0
+        cmd.CommandText = "delete from " & table & " where admin_no=? and academicYear=?"
+        Return cmd.ExecuteNonQuery
+    End Function
+End Class
+
+Public Class Extra_FeeClass_Properties
+    Public Property ID As Integer
+    Public Property adminNo As Integer
+    Public Property academicYear As String
+    Public Property particulars As String
+    Public Property status As String
+    Public Property dueDate As Date
+    Public Property amount As Double
+End Class
