@@ -1,16 +1,19 @@
 ''' <summary>
 ''' Extra fees (table Extra_Fee): instalments of an amount due on set dates, one row a student and
-''' due date. Status "Running" or "Stop", and "Completed" once paid.
+''' due date. Status "Running" or "Stop", and "Completed" once paid. Students are found through
+''' StudentAdminClass.
 ''' </summary>
 Public Class Extra_FeeClass
 
-    ''' <summary>The class and section's students of the year (admin_no, admin_no1, StudentName).</summary>
+    ''' <summary>The class and section's students of the year (admin_no1, StudentName, ..., admin_no).</summary>
     Public Shared Function GetStudents(ByVal cls As String, ByVal sec As String, ByVal academicYear As String) As DataTable
-        Dim cmd As New OleDb.OleDbCommand("select admin_no, admin_no1, STUDENTNAME as StudentName from STUDENTTABLE where yea=? and sec=? and academicyear=? order by admin_no1", myCon)
-        cmd.Parameters.AddWithValue("?", cls)
-        cmd.Parameters.AddWithValue("?", sec)
-        cmd.Parameters.AddWithValue("?", academicYear)
-        Return Fill(cmd)
+        Dim dt As DataTable = StudentAdminClass.GetStudentsByAcademicYear(academicYear, cls, sec)
+        dt.Columns.Add("admin_no", GetType(Integer))
+        For Each r As DataRow In dt.Rows
+            r("admin_no") = StudentAdminClass.GetAdminNoByAdmNo(r("admin_no1").ToString)
+        Next
+        dt.AcceptChanges()
+        Return dt
     End Function
 
     ''' <summary>Inserts every record; returns the number inserted.</summary>
@@ -30,23 +33,31 @@ Public Class Extra_FeeClass
     End Function
 
     ''' <summary>
-    ''' The class and section's students with an extra fee due between the two dates
+    ''' The class and section's students with an extra fee due between the two dates, a row a fee
     ''' (admin_no, admin_no1, studentname, particulars, status).
     ''' </summary>
     Public Shared Function GetStudentsByMonth(ByVal cls As String, ByVal sec As String, ByVal year As String, ByVal fromDate As Date, ByVal toDate As Date) As DataTable
-        Dim cmd As New OleDb.OleDbCommand("select s.admin_no, s.admin_no1, STUDENTNAME as studentname, e.particulars, e.status from Extra_Fee e inner join STUDENTTABLE s on e.admin_no=s.admin_no where s.yea=? and s.sec=? and e.academicYear=? and e.dueDate between ? and ? order by s.admin_no1, e.dueDate", myCon)
-        cmd.Parameters.AddWithValue("?", cls)
-        cmd.Parameters.AddWithValue("?", sec)
+        Dim cmd As New OleDb.OleDbCommand("select admin_no, particulars, status from Extra_Fee where academicYear=? and dueDate between ? and ? order by dueDate", myCon)
         cmd.Parameters.AddWithValue("?", year)
         cmd.Parameters.AddWithValue("?", fromDate)
         cmd.Parameters.AddWithValue("?", toDate)
-        Return Fill(cmd)
+        Dim fees As DataTable = Fill(cmd)
+        Dim dt As New DataTable
+        For Each c As String In {"admin_no", "admin_no1", "studentname", "particulars", "status"}
+            dt.Columns.Add(c)
+        Next
+        For Each s As DataRow In GetStudents(cls, sec, year).Rows
+            For Each f As DataRow In fees.Select("admin_no=" & CInt(s("admin_no")))
+                dt.Rows.Add(s("admin_no"), s("admin_no1"), s("StudentName"), f("particulars"), f("status"))
+            Next
+        Next
+        Return dt
     End Function
 
     ''' <summary>A student's extra fees of the year by due date (ID, dueDate, particulars, status, amount).</summary>
     Public Shared Function GetExtraFeeMonths(ByVal admissionNo As String, ByVal year As String) As DataTable
-        Dim cmd As New OleDb.OleDbCommand("select e.ID, e.dueDate, e.particulars, e.status, e.amount from Extra_Fee e inner join STUDENTTABLE s on e.admin_no=s.admin_no where s.admin_no1=? and e.academicYear=? order by e.dueDate", myCon)
-        cmd.Parameters.AddWithValue("?", admissionNo)
+        Dim cmd As New OleDb.OleDbCommand("select ID, dueDate, particulars, status, amount from Extra_Fee where admin_no=? and academicYear=? order by dueDate", myCon)
+        cmd.Parameters.AddWithValue("?", StudentAdminClass.GetAdminNoByAdmNo(admissionNo))
         cmd.Parameters.AddWithValue("?", year)
         Return Fill(cmd)
     End Function

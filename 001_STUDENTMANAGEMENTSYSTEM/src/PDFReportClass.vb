@@ -64,7 +64,7 @@ Partial Public Class PDFReportClass
                        End Sub
 
         newPage()
-        gfx.DrawString(SchoolInfo.SchoolName, New XFont("Arial", font.Size + 5, XFontStyle.Bold), XBrushes.Black, New XRect(0, y, pageW, lineH * 1.5), XStringFormats.Center)
+        gfx.DrawString(SchoolInfo.SchoolName & "", New XFont("Arial", font.Size + 5, XFontStyle.Bold), XBrushes.Black, New XRect(0, y, pageW, lineH * 1.5), XStringFormats.Center)
         y += lineH * 1.5
         gfx.DrawString(title, New XFont("Arial", font.Size + 2, XFontStyle.Bold), XBrushes.Black, New XRect(0, y, pageW, lineH * 1.5), XStringFormats.Center)
         y += lineH * 2
@@ -75,7 +75,7 @@ Partial Public Class PDFReportClass
             If lastRow IsNot Nothing AndAlso Not lastRow.Equals(r("RowNo")) Then y += lineH
             lastRow = r("RowNo")
             Dim k As Integer = If(CInt(r("ColumnNo")) = 2, 4, 0)
-            cell(r("ColumnName").ToString, bold, headX(k), headX(k + 1), False)
+            cell(r("ColumnName").ToString, font, headX(k), headX(k + 1), False)
             cell(":", font, headX(k + 1), headX(k + 2), False)
             cell(r("ColumnHead").ToString, font, headX(k + 2), headX(If(r("ColSpan").ToString = "Yes", 7, k + 3)), False)
         Next

@@ -34,3 +34,70 @@ CREATE TABLE parents (admin_no1 TEXT PRIMARY KEY, fat_Name TEXT, fat_Qualificati
 CREATE TABLE religion (religion TEXT PRIMARY KEY);
 CREATE TABLE caste (casteName TEXT PRIMARY KEY);
 CREATE TABLE castecategory (ID INTEGER PRIMARY KEY, CasteCategoryName TEXT, casteName TEXT);
+
+-- Employees
+-- Employees: one row an employee (EmpType holds the type's name); Employee_Salary: the salary of each employee.
+CREATE TABLE Employee_Types (Id INTEGER PRIMARY KEY, EmpType TEXT);
+CREATE TABLE Employees (EmpId INTEGER PRIMARY KEY, EmpName TEXT, EmpType TEXT, Designation TEXT, Gender TEXT, DOB DATETIME, DOJ DATETIME, Qualification TEXT, Address TEXT, City TEXT, Phone TEXT, Mobile TEXT, Email TEXT);
+CREATE TABLE Employee_Salary (EmpId INTEGER PRIMARY KEY, Basic DOUBLE, DA DOUBLE, HRA DOUBLE, TA DOUBLE, PF DOUBLE, PTax DOUBLE, AccountNo TEXT);
+-- Report_Cols: the fields a report may show (ColumnName, a field of its query), whether shown, under which heading, in which order.
+-- Seeded for the employee profile and salary reports and for the admissions profile that the web export renames by.
+CREATE TABLE Report_Cols (Id INTEGER PRIMARY KEY, ReportName TEXT, Selected BIT, ColumnName TEXT, ColumnHead TEXT, OrderNo INTEGER);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 1, 'EmpId', 'Emp Id', 1);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 1, 'EmpName', 'Employee Name', 2);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 1, 'Designation', 'Designation', 3);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'EmpType', 'Type', 4);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'Gender', 'Gender', 5);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'DOB', 'Date of Birth', 6);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'DOJ', 'Date of Joining', 7);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'Qualification', 'Qualification', 8);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'Address', 'Address', 9);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'City', 'City', 10);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'Phone', 'Phone', 11);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 1, 'Mobile', 'Mobile', 12);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfiles', 0, 'Email', 'E-mail', 13);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 1, 'EmpName', 'Employee Name', 1);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 1, 'Designation', 'Designation', 2);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 1, 'Basic', 'Basic', 3);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 1, 'DA', 'DA', 4);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 1, 'HRA', 'HRA', 5);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 0, 'TA', 'TA', 6);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 0, 'PF', 'PF', 7);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 0, 'PTax', 'Prof. Tax', 8);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('EmpProfileSal', 0, 'AccountNo', 'Account No', 9);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'AdminNo', 'Admin No', 1);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'StudentName', 'Student Name', 2);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'Cls', 'Class', 3);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'sec', 'Section', 4);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'rollNo', 'Roll No', 5);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'gender', 'Gender', 6);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'dob', 'Date of Birth', 7);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'medium', 'Medium', 8);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'religion', 'Religion', 9);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'caste', 'Caste', 10);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'address', 'Address', 11);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'city', 'City', 12);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'Phone', 'Phone', 13);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'Mobile', 'Mobile', 14);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'Email', 'E-mail', 15);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'fat_Name', 'Father Name', 16);
+INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'mot_Name', 'Mother Name', 17);
+
+-- MailSms
+-- Emails: the sending accounts (SETTINGS > EMAIL); Port 0 or blank sends plain on the client's default port, any other on 587 with SSL.
+CREATE TABLE Emails (Id INTEGER PRIMARY KEY, EmailId TEXT, Pwd TEXT, Port TEXT, Host TEXT);
+-- EmailSettings: the mail templates by report; seeded for the three the progress card and performance mails ask for.
+-- (Admin No), (Student Name), (Class), (Exam), (School Name), (Place) and InsertTable (the marks table) are filled in by the forms.
+CREATE TABLE EmailSettings (ReportName TEXT PRIMARY KEY, Message TEXT);
+INSERT INTO EmailSettings (ReportName, Message) VALUES ('Progress Card - One Exam', '<p>Dear Parent,</p><p>The marks of (Student Name), Admission No (Admin No), class (Class), in (Exam):</p>InsertTable<p>Yours faithfully,<br>(School Name), (Place)</p>');
+INSERT INTO EmailSettings (ReportName, Message) VALUES ('Progress Card - Multiple Exam', '<p>Dear Parent,</p><p>The marks of (Student Name), Admission No (Admin No), class (Class), in the exams so far:</p>InsertTable<p>Yours faithfully,<br>(School Name), (Place)</p>');
+INSERT INTO EmailSettings (ReportName, Message) VALUES ('Student Performance', '<p>Dear Parent,</p><p>The performance of (Student Name), Admission No (Admin No), class (Class):</p>InsertTable<p>Yours faithfully,<br>(School Name), (Place)</p>');
+CREATE TABLE EmailsSent (ID INTEGER PRIMARY KEY, ReportName TEXT, tDate DATETIME, Email TEXT, Message TEXT);
+-- ComPortSettings: the phones on record and their COM ports.
+CREATE TABLE ComPortSettings (MobileNo TEXT PRIMARY KEY, CommPort TEXT);
+-- MobileSMSSettings: the SMS templates by report; seeded for the progress card and dues SMS screens.
+-- <Exam Name>, <Student Name>, <Admin No>, <Subjects>, <Class> and <Fees> are filled in by the forms.
+CREATE TABLE MobileSMSSettings (ReportName TEXT PRIMARY KEY, Message TEXT);
+INSERT INTO MobileSMSSettings (ReportName, Message) VALUES ('Progress Card', 'Marks of <Student Name> (<Admin No>) in <Exam Name>: <Subjects>');
+INSERT INTO MobileSMSSettings (ReportName, Message) VALUES ('Due Reminder', 'Fees due for <Student Name> (<Admin No>), <Class>: <Fees>kindly pay within 10 days.');
+CREATE TABLE MobileSMS (ID INTEGER PRIMARY KEY, ReportName TEXT, tDate DATETIME, MobileNo TEXT, Message TEXT);

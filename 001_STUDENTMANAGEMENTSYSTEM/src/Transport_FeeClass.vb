@@ -31,8 +31,8 @@ Public Class Transport_FeeClass
     ''' pointName, status, route, point, amount).
     ''' </summary>
     Public Shared Function GetTransportMonths(ByVal admissionNo As String, ByVal year As String) As DataTable
-        Dim cmd As New OleDb.OleDbCommand("select t.ID, t.tMonth, r.routeName, p.pointName, t.status, t.route, t.point, t.amount from ((Transport_Fee t inner join STUDENTTABLE s on t.admin_no=s.admin_no) left join RouteMaster r on t.route=r.ID) left join PointMaster p on t.point=p.ID where s.admin_no1=? and t.academicYear=?", myCon)
-        cmd.Parameters.AddWithValue("?", admissionNo)
+        Dim cmd As New OleDb.OleDbCommand("select t.ID, t.tMonth, r.routeName, p.pointName, t.status, t.route, t.point, t.amount from (Transport_Fee t left join RouteMaster r on t.route=r.ID) left join PointMaster p on t.point=p.ID where t.admin_no=? and t.academicYear=?", myCon)
+        cmd.Parameters.AddWithValue("?", StudentAdminClass.GetAdminNoByAdmNo(admissionNo))
         cmd.Parameters.AddWithValue("?", year)
         Dim dt As DataTable = Extra_FeeClass.Fill(cmd)
         Dim months() As String = Transport_SettingsClass.GetMonthsByAcademicYears(year)

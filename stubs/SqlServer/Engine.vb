@@ -312,7 +312,7 @@ Public Module Engine
 
     ' ---- values ----
     Private Function RoundTo(d As DateTime, unit As Long) As DateTime
-        Return New DateTime((d.Ticks + unit \ 2) \ unit * unit)
+        Return New DateTime(((d.Ticks + unit \ 2) \ unit) * unit)
     End Function
 
     ''' <summary>A value as SQL Server holds it in a variable or parameter of the declared type.</summary>

@@ -95,7 +95,10 @@ Public Class Session
     End Sub
 
     Private Sub Handle(type As Byte, status As Byte, m As Byte())
-        If (status And &H18) <> 0 Then Out.ResetAck()
+        If (status And &H18) <> 0 Then   ' a pooled connection taken again: its session settings start afresh
+            Out.NoCount = False
+            Out.ResetAck()
+        End If
         Select Case type
             Case &H12   ' PRELOGIN: version 11.0.3128, encryption not supported, no MARS
                 Out.Raw(New Byte() {0, 0, 21, 0, 6, 1, 0, 27, 0, 1, 2, 0, 28, 0, 1, 4, 0, 29, 0, 1, &HFF, 11, 0, 12, 56, 0, 0, 2, 0, 0})

@@ -1,0 +1,231 @@
+Imports Xunit
+
+''' <summary>
+''' Admissions: the admission register (ADMISSIONS › ENTRY) with its pick list and its caste,
+''' religion and category dialogs, and the section and roll number allotment.
+''' </summary>
+Public Class AdmissionsTests
+    Implements IDisposable
+
+    Private ReadOnly w As New MessageWatcher
+
+    Public Sub New()
+        TestDb.Fresh()
+        Exec("insert into ACADEMIC (ACADEMIC) values (?)", Year)
+        For Each t In {"cls", "cls", "MEDIUM", "sec", "sec", "religion", "caste", "caste"}.Zip({"1", "2", "English", "A", "B", "Hindu", "C1", "C2"}, Function(a, b) {a, b})
+            Exec("insert into " & t(0) & " values (?)", t(1))
+        Next
+        Exec("insert into castecategory (CasteCategoryName, casteName) values ('OBC', 'C1'), ('SC', 'C2')")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        w.Dispose()
+        P_AdmnEntry = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub Entry_StoresStudentWithPhotoAndParents_BehindTheTrialGate()
+        Dim f = Open(New frmAdminRegister)
+        Assert.Contains(Year, f.AcademicYearComboBox.Items.Cast(Of String))
+        Assert.Equal(2, f.AdmissionForComboBox.Items.Count)
+        Assert.Equal(2, f.joinedclassComboBox.Items.Count)
+        Assert.Equal("English", f.MediumComboBox.Items(0))
+        Assert.Equal({"Hindu", "NA"}, Shown(f.ReligionTextBox))
+        Assert.Equal({"C1", "C2", "NA"}, Shown(f.CasteTextBox))
+        Assert.Equal({"OBC", "SC", "NA"}, Shown(f.NationalityTextBox))
+
+        ' Trial edition: both saves stop at the message, before the missing fields are named.
+        f.ButSave.PerformClick()
+        f.TabControl1.SelectedIndex = 1
+        f.SaveParentButton.PerformClick()
+        f.TabControl1.SelectedIndex = 0
+        Assert.Equal({"You can not save trail version.", "You can not save trail version."}, w.Messages)
+        Assert.Equal("", f.MessageLabel.Text)
+
+        P_AdmnEntry = "Yes"
+        f.ButSave.PerformClick()
+        Assert.Equal("Admission Should Be Filled.", f.MessageLabel.Text)
+        FillStudent(f, "A1", "Ravi")
+        f.GenderComboBox.SelectedIndex = -1
+        f.ButSave.PerformClick()
+        Assert.Equal("Gender Should Be Selected.", f.MessageLabel.Text)
+        f.GenderComboBox.Text = "Male"
+        f.picPhoto.Image = New Bitmap(8, 6)
+        f.ButSave.PerformClick()
+        Assert.Equal("Admission Data Saved", f.MessageLabel.Text)
+
+        f.TabControl1.SelectedIndex = 1
+        f.FatherNameTextBox.Text = "Mohan"
+        f.FatherAnnualIncomeTextBox.Text = "120000"
+        f.GuardianRelationshipTextBox.Text = "Uncle"
+        f.SaveParentButton.PerformClick()
+        Assert.Equal("Parent Information Saved", f.MessageLabel.Text)
+
+        Dim s = StudentAdminClass.GetStudentByAdmNo("A1")
+        Assert.Equal({"Ravi", "Male", "English", "1", "1", Year, "A", "C1", "OBC"}, {s.first_name, s.gender, s.medium, s.yea, s.joinedclass, s.academicyear, s.status, s.caste, s.nationality})
+        Assert.NotEmpty(s.Photo)
+        Dim p = ParentInfoClass.GetParentByAdmNo("A1")
+        Assert.Equal({"Mohan", "Uncle"}, {p.fat_Name, p.gua_Relationship})
+        Assert.Equal(120000.0, p.fat_AnnualIncome)
+        ' The same admission number is not taken twice.
+        f.ButSave.PerformClick()
+        Assert.Equal(1L, Scalar("select count(*) from admission"))
+    End Sub
+
+    <Fact>
+    Public Sub Pick_FillsTheForm_EditSaves_ClearKeepsTheLists()
+        StoreStudent("B7", "Asha", "2", True)
+        Dim f = Open(New frmAdminRegister)
+        PickFirst(f)
+        Assert.Equal({"B7", "Asha", "Female", "2", "C2", "SC"}, {f.IdNoTextBox.Text, f.FirstNameTextBox.Text, f.GenderComboBox.Text, f.AdmissionForComboBox.Text, f.CasteTextBox.Text, f.NationalityTextBox.Text})
+        Assert.Equal(New Size(5, 4), f.picPhoto.Image.Size)
+        Assert.True(f.NewStudentRadioButton.Checked)
+        Assert.True(f.ButEdit.Visible)
+        Assert.False(f.ButSave.Visible)
+
+        f.ButClear.PerformClick()
+        Assert.Equal({"", "", "English", "Hindu", Year, "NA", "NA"}, {f.IdNoTextBox.Text, f.FirstNameTextBox.Text, f.MediumComboBox.Text, f.ReligionTextBox.Text, f.AcademicYearComboBox.Text, f.CasteTextBox.Text, f.NationalityTextBox.Text})
+        Assert.Null(f.picPhoto.Image)
+        Assert.Equal(3, f.CasteTextBox.Items.Count)
+
+        ' EDIT is not gated; after a PICK a successful edit closes the form.
+        PickFirst(f)
+        f.LastNameTextBox.Text = "Rao"
+        f.ButEdit.PerformClick()
+        Assert.Equal("Admission Data Modified", f.MessageLabel.Text)
+        Assert.False(f.Visible)
+        Dim s = StudentAdminClass.GetStudentByAdmNo("B7")
+        Assert.Equal({"Rao", "B"}, {s.last_name, s.sec})
+        Assert.NotEmpty(s.Photo)
+    End Sub
+
+    <Fact>
+    Public Sub Dialogs_AddedEntryIsSelected_CasteNarrowsCategories()
+        Dim f = Open(New frmAdminRegister)
+        w.Dialogs("CasteForm") = Sub(d) AddAndClose(d, CType(d, CasteForm).NameTextBox, CType(d, CasteForm).AddButton, "C3")
+        w.Dialogs("ReligionForm") = Sub(d) AddAndClose(d, CType(d, ReligionForm).NameTextBox, CType(d, ReligionForm).AddButton, "Jain")
+        w.Dialogs("CasteCategoryForm") = Sub(d) AddAndClose(d, CType(d, CasteCategoryForm).NameTextBox, CType(d, CasteCategoryForm).AddButton, "GM")
+        f.CasteNewButton.PerformClick()
+        f.ReligionNewButton.PerformClick()
+        Assert.Equal("C3", f.CasteTextBox.Text)
+        Assert.Equal("Jain", f.ReligionTextBox.Text)
+        f.CasteCategoryNewButton.PerformClick()
+        Assert.Equal("GM", f.NationalityTextBox.Text)
+        Assert.Equal("C3", Scalar("select casteName from castecategory where CasteCategoryName='GM'"))
+
+        ' A user's choice of caste offers only that caste's categories.
+        f.CasteTextBox.SelectedValue = "C1"
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.CasteTextBox, {EventArgs.Empty})
+        Assert.Equal({"OBC", "NA"}, Shown(f.NationalityTextBox))
+        ' A dialog closed with nothing added answers Cancel and changes nothing.
+        w.Dialogs("CasteForm") = Sub(d) CType(d, CasteForm).CloseButton.PerformClick()
+        Assert.Equal(DialogResult.Cancel, New CasteForm().ShowDialog())
+    End Sub
+
+    <Fact>
+    Public Sub Allotment_SectionsAndRollNumbers_SavedBehindTheGate()
+        StoreStudent("S3", "Chitra", "1", False)
+        StoreStudent("S1", "Zubin", "1", False)
+        StoreStudent("S2", "Arun", "1", False)
+        StoreStudent("S9", "Other", "2", False)
+        Dim f = Open(New SectionRollNoAllotmentForm)
+        Combo(f, "ClassComboBox").Text = "1"
+        Assert.Equal({"S1", "S2", "S3"}, Column(f, "admin_no1"))
+        For Each r As DataGridViewRow In f.StudentsDataGridView.Rows
+            r.Cells("sec").Value = "A"
+        Next
+
+        f.SaveButton.PerformClick()
+        Assert.Equal({"You can not save trail version."}, w.Messages)
+        P_AdmnEntry = "Yes"
+        f.SaveButton.PerformClick()
+        Assert.Equal("Data Saved", w.Messages.Last)
+
+        Combo(f, "SectionComboBox").Text = "A"
+        f.RollNoRadioButton.Checked = True
+        Combo(f, "SortComboBox").Text = "Student Name"
+        f.StartingNoTextBox.Text = "1"
+        f.ApplyButton.PerformClick()
+        Assert.Equal({"Arun:1", "Chitra:2", "Zubin:3"}, (From r As DataGridViewRow In f.StudentsDataGridView.Rows Order By r.Cells("rollNo").Value Select c = r.Cells("StudentName").Value & ":" & r.Cells("rollNo").Value).ToArray)
+
+        ' A roll number typed twice is refused and the cell emptied.
+        Dim g = f.StudentsDataGridView
+        g.CurrentCell = g.Rows(0).Cells("rollNo")
+        g.BeginEdit(True)
+        g.EditingControl.Text = "3"
+        g.EndEdit()
+        Assert.Equal("Roll No already exists", w.Messages.Last)
+        Assert.Equal(DBNull.Value, g.Rows(0).Cells("rollNo").Value)
+        g.Rows(0).Cells("rollNo").Value = 7
+        f.SaveButton.PerformClick()
+        f.Close()
+
+        Dim again = Open(New SectionRollNoAllotmentForm)
+        Combo(again, "SectionComboBox").Text = "A"
+        again.RollNoRadioButton.Checked = True
+        Combo(again, "ClassComboBox").Text = "1"
+        Assert.Equal({"S1:A:3", "S2:A:7", "S3:A:2"}, (From r As DataGridViewRow In again.StudentsDataGridView.Rows Order By r.Cells("admin_no1").Value Select c = r.Cells("admin_no1").Value & ":" & r.Cells("sec").Value & ":" & r.Cells("rollNo").Value).ToArray)
+        Assert.Equal(DBNull.Value, Scalar("select sec from admission where admin_no1='S9'"))
+    End Sub
+
+    ' ---- helpers ----
+
+    Private Shared Function Open(Of T As Form)(ByVal f As T) As T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub FillStudent(ByVal f As frmAdminRegister, ByVal admNo As String, ByVal name As String)
+        f.IdNoTextBox.Text = admNo
+        f.FirstNameTextBox.Text = name
+        f.GenderComboBox.Text = "Male"
+        f.MediumComboBox.Text = "English"
+        f.AdmissionForComboBox.Text = "1"
+        f.NewStudentRadioButton.Checked = True
+        f.CasteTextBox.SelectedValue = "C1"
+        f.NationalityTextBox.SelectedValue = "OBC"
+    End Sub
+
+    ' A student stored beforehand as the admission form stores one (photo serialized the same way).
+    Private Shared Sub StoreStudent(ByVal admNo As String, ByVal name As String, ByVal cls As String, ByVal withPhoto As Boolean)
+        Dim ms As New IO.MemoryStream
+        If withPhoto Then
+            Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            bf.Serialize(ms, New Bitmap(5, 4))
+        End If
+        Dim p As New StudentAdminClass_Properties With {.admin_no1 = admNo, .academicyear = Year, .admindate = #6/1/2024#, .dob = #1/2/2015#,
+            .effect_date = Today, .first_name = name, .middle_name = "", .last_name = "", .gender = "Female", .Admission_For = cls, .yea = cls,
+            .joinedclass = cls, .grp = "", .sec = "B", .medium = "English", .category = "DayScholar", .caste = "C2", .religion = "Hindu",
+            .nationality = "SC", .status = "A", .Photo = ms.ToArray}
+        Assert.Equal(1, StudentAdminClass.Insert(p))
+        If Not withPhoto Then Exec("update admission set sec=null where admin_no1=?", admNo)
+    End Sub
+
+    Private Sub PickFirst(ByVal f As frmAdminRegister)
+        w.Dialogs("PickStudentsForm") = Sub(d)
+                                            CType(d, PickStudentsForm).StudentsListView.Items(0).Selected = True
+                                            CType(d, PickStudentsForm).OKButton.PerformClick()
+                                        End Sub
+        f.PickButton.PerformClick()
+    End Sub
+
+    Private Shared Sub AddAndClose(ByVal d As Form, ByVal box As TextBox, ByVal add As Button, ByVal name As String)
+        box.Text = name
+        add.PerformClick()
+        d.Close()
+    End Sub
+
+    ' The allotment form keeps its lists private: they are found by name, as the user sees them.
+    Private Shared Function Combo(ByVal f As Form, ByVal name As String) As ComboBox
+        Return CType(f.Controls.Find(name, True)(0), ComboBox)
+    End Function
+
+    Private Shared Function Shown(ByVal c As ComboBox) As String()
+        Return (From v In c.Items Select s = c.GetItemText(v)).ToArray
+    End Function
+
+    Private Shared Function Column(ByVal f As SectionRollNoAllotmentForm, ByVal name As String) As String()
+        Return (From r As DataGridViewRow In f.StudentsDataGridView.Rows Select s = r.Cells(name).Value.ToString).ToArray
+    End Function
+End Class

@@ -1,0 +1,51 @@
+''' <summary>Login, the main window and its administrator checks.</summary>
+Public Class StartTests
+    Public Sub New()
+        TestDb.Fresh()
+        Exec("insert into ACADEMIC values(?,?,?)", Year, New Date(2026, 6, 1), New Date(2027, 4, 30))
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefusedAndTheLoginStays()
+        Using w As New MessageWatcher
+            Dim login As New frmlogin
+            login.Show()
+            login.UserTextBox.Text = "Admin"
+            login.PasswordTextBox.Text = "wrong"
+            login.LoginButton.PerformClick()
+            Assert.Equal({"Invalid User or Password"}, w.Messages)
+            Assert.True(login.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AdminOpensTheMainWindowTitledWithTheSchool()
+        Exec("insert into schoolname(schname, cityortown) values(?,?)", "Green Valley School", "Pune")
+        Dim login As New frmlogin
+        login.Show()
+        Assert.Equal(Year, login.AcademicYearComboBox.Text)
+        login.UserTextBox.Text = "Admin"
+        login.PasswordTextBox.Text = "admin"
+        login.LoginButton.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Admin", P_user)
+        Assert.Equal(Year, acadamicyear)
+        Assert.Equal("Green Valley School", My.Forms.MainForm.ScreenTitle1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OtherUsersAreNotAdministrators()
+        P_user = "clerk"
+        Dim main As New MainForm
+        main.Show()
+        For Each item As ToolStripMenuItem In {main.SCHOOLINFOToolStripMenuItem, main.USERPRIVILEGESToolStripMenuItem, main.PROMOTIONToolStripMenuItem, main.WITHDRAWALToolStripMenuItem}
+            main.MessageLabel.Text = ""
+            item.PerformClick()
+            Assert.Equal("You Are Not Administrator", main.MessageLabel.Text)
+        Next
+        Using w As New MessageWatcher
+            main.ToolStripButton2.PerformClick()
+            Assert.Equal({"Help file not found"}, w.Messages)
+        End Using
+    End Sub
+End Class
