@@ -20,6 +20,16 @@ services() {
     Xvfb :99 -screen 0 1280x1024x24 >"$LOGS/xvfb.log" 2>&1 &
     export DISPLAY=:99; sleep 1
   fi
+  # printers: CUPS with cups-pdf as the default printer (PDFs land in ~/PDF)
+  pgrep -x cupsd >/dev/null || cupsd
+  for i in $(seq 20); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.5; done
+  lpstat -d 2>/dev/null | grep -q PDF || { lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null; lpadmin -d PDF; }
+  # SQL Server stand-in on 127.0.0.1:14330, a fresh web database each run
+  if ! pgrep -f "SqlServer.exe 14330" >/dev/null; then
+    rm -f "$LOGS/SMGSWeb.db"
+    mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe 14330 "$LOGS/SMGSWeb.db" 001_STUDENTMANAGEMENTSYSTEM/src/SMGSWeb.sql >"$LOGS/sqlserver.log" 2>&1 &
+    for i in $(seq 40); do grep -q listening "$LOGS/sqlserver.log" && break; sleep 0.25; done
+  fi
 }
 
 case "$1" in
@@ -42,8 +52,11 @@ case "$1" in
     ;;
   start)
     dotnet build -nologo -v q 001_STUDENTMANAGEMENTSYSTEM/src/STUDENTMANAGEMENTSYSTEM.vbproj >/dev/null
+    dotnet build -nologo -v q stubs/SqlServer/SqlServer.vbproj >/dev/null
     services
     rm -f "$APP/SMGS.mdb"; sqlite3 "$APP/SMGS.mdb" < "$APP/SMGS.sql"
+    # the text printer's port: a file on this machine
+    sed -i 's|<value>LPT1</value>|<value>'"$LOGS"'/printer.txt</value>|' "$APP/STUDENTMANAGEMENTSYSTEM.exe.config"
     cd "$APP" && exec mono STUDENTMANAGEMENTSYSTEM.exe
     ;;
   backup)

@@ -11,15 +11,18 @@ Public Class Employee_TypesClass
     End Function
 
     ''' <summary>
-    ''' Writes the added, changed and deleted types; returns the number of rows written. The table is
-    ''' read again, so added types get their Ids.
+    ''' Writes the added, changed and deleted types; returns the number of rows written. Each added
+    ''' type gets its new Id.
     ''' </summary>
     Public Shared Function SaveTypes(ByVal ds As DataSet) As Integer
         Dim da As New OleDb.OleDbDataAdapter(TypesSql, myCon)
         Dim cb As New OleDb.OleDbCommandBuilder(da)
-        Dim n As Integer = da.Update(ds.Tables(0))
-        ds.Tables(0).Clear()
-        da.Fill(ds.Tables(0))
-        Return n
+        Dim n As Integer = 0
+        For Each r As DataRow In ds.Tables(0).Select("", "", DataViewRowState.Added)
+            n += da.Update({r})
+            r("Id") = New OleDb.OleDbCommand("select max(Id) from Employee_Types", myCon).ExecuteScalar
+            r.AcceptChanges()
+        Next
+        Return n + da.Update(ds.Tables(0))
     End Function
 End Class

@@ -5,7 +5,7 @@ Public Class FeeDailyTransBetweenForm
     Dim ReportColumns As String
     Dim myItem As ListViewItem
     Dim AllColumns As String
-    Dim SelectedColumns As String
+    Dim SelectedColumns As String = ""
 
     ''' <summary>
     ''' AllColumns is every column name of the current table, each followed by a comma.
@@ -136,6 +136,8 @@ Public Class FeeDailyTransBetweenForm
                 Next
                 myDailyFees.AcceptChanges()
 
+                ' The text report adds its own totals line, so the table's totals row is left out.
+                myDailyFees.Rows(myDailyFees.Rows.Count - 1).Delete()
                 For j = 3 To myDailyFees.Columns.Count - 1
                     DataTablePrint.Col_Total(j)
                 Next

@@ -101,3 +101,24 @@ CREATE TABLE MobileSMSSettings (ReportName TEXT PRIMARY KEY, Message TEXT);
 INSERT INTO MobileSMSSettings (ReportName, Message) VALUES ('Progress Card', 'Marks of <Student Name> (<Admin No>) in <Exam Name>: <Subjects>');
 INSERT INTO MobileSMSSettings (ReportName, Message) VALUES ('Due Reminder', 'Fees due for <Student Name> (<Admin No>), <Class>: <Fees>kindly pay within 10 days.');
 CREATE TABLE MobileSMS (ID INTEGER PRIMARY KEY, ReportName TEXT, tDate DATETIME, MobileNo TEXT, Message TEXT);
+
+-- Fees
+-- FeeMaster: the fee heads (SHNo: the account sub head the fee is paid into; printName: the name on printed lists).
+CREATE TABLE FeeMaster (Id INTEGER PRIMARY KEY, feename TEXT, SHNo INTEGER, printName TEXT);
+CREATE TABLE SubHeads (SHNo INTEGER PRIMARY KEY, SHName TEXT, overhead INTEGER);
+-- The class fee structure: instalments, and each instalment's split over account sub heads.
+CREATE TABLE Adm_classfeemaster (ID INTEGER PRIMARY KEY, classfor TEXT, medium TEXT, feeId INTEGER, instno INTEGER, duedt DATETIME, amt DOUBLE, grp TEXT, academicyear TEXT);
+CREATE TABLE Adm_classfeeaccounts (ID INTEGER PRIMARY KEY, classfor TEXT, medium TEXT, feeId INTEGER, grp TEXT, academicyear TEXT, accountId INTEGER, fee DOUBLE);
+-- Fee receipts and their lines: feeType 'Fee' (refId an Adm_classfeemaster ID), 'Transport' (a Transport_Fee ID) or 'ExtraFee' (an Extra_Fee ID).
+CREATE TABLE Fee_Transaction (Id INTEGER PRIMARY KEY, admin_no INTEGER, ReceiptNo TEXT, tDate DATETIME, Amount DOUBLE, fine DOUBLE, academicyear TEXT);
+CREATE TABLE Fee_TransactionDetails (Id INTEGER PRIMARY KEY, transId INTEGER, feeType TEXT, refId INTEGER, feeId INTEGER, MonthName TEXT, Particulars TEXT, Fee DOUBLE);
+-- Dues left or paid at a receipt (its tDate): account 36 is the student's dues, credit 26 a due left.
+CREATE TABLE FeeDueVouchers (Id INTEGER PRIMARY KEY, admin_no INTEGER, academicyear TEXT, tDate DATETIME, debit INTEGER, credit INTEGER, amount DOUBLE);
+-- The receipt number setting: one row, seeded here because FeeSettingsForm shows and updates it.
+CREATE TABLE ReceiptNo (Id INTEGER PRIMARY KEY, feereceiptype INTEGER, receiptFormat TEXT);
+INSERT INTO ReceiptNo (Id, feereceiptype, receiptFormat) VALUES (1, 1, 'ReceiptNo');
+CREATE TABLE CancelledReceipts (Id INTEGER PRIMARY KEY, AdminNo INTEGER, ReceiptNo TEXT, ReceiptDate DATETIME, ReceiptAmount DOUBLE, CancelledDate DATETIME, CancelledBy TEXT);
+-- Concessions: receiptNo and recDate stay empty until a receipt uses the concession.
+CREATE TABLE Concessions (id INTEGER PRIMARY KEY, admin_No INTEGER, academicyear TEXT, concessionAmount DOUBLE, remarks TEXT, tDate DATETIME, receiptNo TEXT, recDate DATETIME);
+-- The columns a user chose for a report, as "A,B,".
+CREATE TABLE ReportColumns (ReportName TEXT PRIMARY KEY, Columns TEXT);

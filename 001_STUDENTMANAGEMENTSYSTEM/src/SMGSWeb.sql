@@ -1,7 +1,8 @@
 -- Web database of the school program (Microsoft SQL Server), to run in an empty database named
 -- SMGSWeb. Only the tables, columns and procedures that the program uses. Rows carry the school's
--- id (School_Info.id) as schoolCode. The Insert_ and Modify_/Delete_ procedures RETURN 1 when they
--- wrote a row and 0 when the row already exists (Insert_) or is not there (Modify_/Delete_).
+-- id (School_Info.id) as schoolCode. The procedures RETURN 1 when they wrote; Insert_Students,
+-- Insert_Fees and Insert_MarksCols RETURN 0 when the row is already there, Modify_ and Delete_
+-- procedures when it is not.
 
 CREATE TABLE School_Info (
     id int IDENTITY(1,1) PRIMARY KEY,

@@ -23,7 +23,7 @@ Public Class StudentAdminClass
 
     ''' <summary>
     ''' Changes the student found by p.admin_no1; returns the number of students changed. The
-    ''' section and roll number stay as the allotment left them.
+    ''' group, section and roll number stay as they are (this form sends them blank).
     ''' </summary>
     Public Shared Function Modify(ByVal p As StudentAdminClass_Properties) As Integer
         Dim values As New List(Of Object)(ValuesOf(p))

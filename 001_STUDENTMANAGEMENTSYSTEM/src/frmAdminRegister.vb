@@ -572,7 +572,9 @@ Public Class frmAdminRegister
         If religionForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If Not Me.ReligionTextBox.Items.Contains(religionForm.LastChangedReligion) Then
                 Dim religions As DataTable = religionForm.ReligionsData.Tables(0).Copy
-
+                Dim religion As DataRow = religions.NewRow()
+                religion("religion") = "NA"
+                religions.Rows.Add(religion)
                 ReligionTextBox.DataSource = religions
                 ReligionTextBox.DisplayMember = "religion"
                 ReligionTextBox.ValueMember = "religion"

@@ -189,9 +189,10 @@ Public Class frmClassFeeMaster
                 Next
                 FeeParticularsClass.Insert(l, l1)
             Next
-            MessageLabel.Text = "Fee Details Saved"
             FeeNameComboBox.Focus()
             ViewFeeTypeData()
+            ' Set after the reload, which clears the message.
+            MessageLabel.Text = "Fee Details Saved"
             ' When a caller supplied the class, a successful save closes the dialog with OK.
             If Not myClassName = "" Then
                 DialogResult = Windows.Forms.DialogResult.OK
@@ -345,9 +346,9 @@ Public Class frmClassFeeMaster
 
     Private Sub ModifyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModifyToolStripMenuItem.Click
         Dim ModuleType As New ClassFeeInstModifyForm
-        ModuleType.Id = InstsDataGridView.CurrentRow.Cells(0).Value
-        ModuleType.InstNo = InstsDataGridView.CurrentRow.Cells(1).Value
-        ModuleType.tDate = InstsDataGridView.CurrentRow.Cells(2).Value
+        ModuleType.Id = InstsDataGridView.CurrentRow.Cells("myId").Value
+        ModuleType.InstNo = InstsDataGridView.CurrentRow.Cells("InstNo").Value
+        ModuleType.tDate = InstsDataGridView.CurrentRow.Cells("DueDate").Value
         ModuleType.Concession = False
         If ModuleType.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ViewFeeTypeData()

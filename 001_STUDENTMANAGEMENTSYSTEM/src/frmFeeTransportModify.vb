@@ -20,11 +20,18 @@ Public Class frmFeeTransportModify
         RouteComboBox.DataSource = RouteMasterClass.GetRouteList
         RouteComboBox.DisplayMember = "routeName"
         RouteComboBox.ValueMember = "ID"
-        RouteComboBox.SelectedValue = myRouteId
+        SelectId(RouteComboBox, myRouteId)
         FillPoints()
-        PointComboBox.SelectedValue = myPointId
+        SelectId(PointComboBox, myPointId)
         AmountTextBox.Text = CStr(myAmount)
         StatusComboBox.Text = myStatus
+    End Sub
+
+    ' Selects the item whose ID is id (by number, whatever the key column's integer type).
+    Private Shared Sub SelectId(ByVal combo As ComboBox, ByVal id As Integer)
+        For i As Integer = 0 To combo.Items.Count - 1
+            If CInt(CType(combo.Items(i), DataRowView)("ID")) = id Then combo.SelectedIndex = i
+        Next
     End Sub
 
     Private Sub FillPoints()

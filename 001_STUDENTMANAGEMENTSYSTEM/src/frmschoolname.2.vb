@@ -66,7 +66,7 @@ Partial Public Class frmschoolname
                 Else
                     myReader.Close()
                     MessageBox.Show("Marks Grades required.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Stop)
-                    TabControl1.SelectedIndex = 4
+                    TabControl1.SelectedIndex = 5
                     e.Cancel = True
                 End If
 

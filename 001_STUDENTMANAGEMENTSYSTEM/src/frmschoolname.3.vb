@@ -25,7 +25,7 @@ Partial Public Class frmschoolname
             ModDatabase.myCmd = countCmd
             Dim s As Object
             s = ModDatabase.myCmd.ExecuteScalar
-            If s = 1 Then
+            If s > 0 Then
                 MsgBox("Subject Found In Exams", MsgBoxStyle.Critical, "Digtal School")
                 Exit Sub
             End If

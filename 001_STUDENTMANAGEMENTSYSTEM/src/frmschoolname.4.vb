@@ -163,7 +163,7 @@ Partial Public Class frmschoolname
             ' Numbering continues after the rows already listed. With 5 subjects present, the
             ' checked ones get 6, 7 and so on.
             Dim i As Integer = mySubjects.Rows.Count + 1
-            For Each li As ListViewItem In ClassSubjectsListView.CheckedItems
+            For Each li As ListViewItem In ClassSubjectsListView.CheckedItems.Cast(Of ListViewItem).ToList
                 li.Remove()
                 Dim r As DataRow = mySubjects.NewRow()
                 r.Item("YR") = cmbyear.Text
@@ -188,7 +188,7 @@ Partial Public Class frmschoolname
             ' Unlike moving checked items, numbering here restarts at 1 whatever mySubjects
             ' already holds.
             Dim i As Integer = 1
-            For Each li As ListViewItem In ClassSubjectsListView.Items
+            For Each li As ListViewItem In ClassSubjectsListView.Items.Cast(Of ListViewItem).ToList
                 li.Remove()
                 Dim r As DataRow = mySubjects.NewRow()
                 r.Item("YR") = cmbyear.Text

@@ -12,10 +12,13 @@ Public Class AdmissionsTests
     Public Sub New()
         TestDb.Fresh()
         Exec("insert into ACADEMIC (ACADEMIC) values (?)", Year)
-        For Each t In {"cls", "cls", "MEDIUM", "sec", "sec", "religion", "caste", "caste"}.Zip({"1", "2", "English", "A", "B", "Hindu", "C1", "C2"}, Function(a, b) {a, b})
-            Exec("insert into " & t(0) & " values (?)", t(1))
+        For Each text As String In {"insert into cls values ('1')", "insert into cls values ('2')", "insert into MEDIUM values ('English')",
+                         "insert into sec values ('A')", "insert into sec values ('B')", "insert into religion values ('Hindu')",
+                         "insert into caste values ('C1')", "insert into caste values ('C2')",
+                         "insert into castecategory (CasteCategoryName, casteName) values ('OBC', 'C1')",
+                         "insert into castecategory (CasteCategoryName, casteName) values ('SC', 'C2')"}
+            Exec(text)
         Next
-        Exec("insert into castecategory (CasteCategoryName, casteName) values ('OBC', 'C1'), ('SC', 'C2')")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -67,6 +70,10 @@ Public Class AdmissionsTests
         Dim p = ParentInfoClass.GetParentByAdmNo("A1")
         Assert.Equal({"Mohan", "Uncle"}, {p.fat_Name, p.gua_Relationship})
         Assert.Equal(120000.0, p.fat_AnnualIncome)
+        f.FatherNameTextBox.Text = "Mohan Lal"
+        f.SaveParentButton.PerformClick()
+        Assert.Equal({"Mohan Lal"}, {ParentInfoClass.GetParentByAdmNo("A1").fat_Name})
+        Assert.Equal(1L, Scalar("select count(*) from parents"))
         ' The same admission number is not taken twice.
         f.ButSave.PerformClick()
         Assert.Equal(1L, Scalar("select count(*) from admission"))
@@ -74,7 +81,7 @@ Public Class AdmissionsTests
 
     <Fact>
     Public Sub Pick_FillsTheForm_EditSaves_ClearKeepsTheLists()
-        StoreStudent("B7", "Asha", "2", True)
+        StoreStudent("B7", "Asha", "2", "B")
         Dim f = Open(New frmAdminRegister)
         PickFirst(f)
         Assert.Equal({"B7", "Asha", "Female", "2", "C2", "SC"}, {f.IdNoTextBox.Text, f.FirstNameTextBox.Text, f.GenderComboBox.Text, f.AdmissionForComboBox.Text, f.CasteTextBox.Text, f.NationalityTextBox.Text})
@@ -109,6 +116,7 @@ Public Class AdmissionsTests
         f.ReligionNewButton.PerformClick()
         Assert.Equal("C3", f.CasteTextBox.Text)
         Assert.Equal("Jain", f.ReligionTextBox.Text)
+        Assert.Equal({"Hindu", "Jain", "NA"}, Shown(f.ReligionTextBox))
         f.CasteCategoryNewButton.PerformClick()
         Assert.Equal("GM", f.NationalityTextBox.Text)
         Assert.Equal("C3", Scalar("select casteName from castecategory where CasteCategoryName='GM'"))
@@ -117,17 +125,17 @@ Public Class AdmissionsTests
         f.CasteTextBox.SelectedValue = "C1"
         GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.CasteTextBox, {EventArgs.Empty})
         Assert.Equal({"OBC", "NA"}, Shown(f.NationalityTextBox))
-        ' A dialog closed with nothing added answers Cancel and changes nothing.
+        ' A dialog closed with nothing added answers Cancel.
         w.Dialogs("CasteForm") = Sub(d) CType(d, CasteForm).CloseButton.PerformClick()
         Assert.Equal(DialogResult.Cancel, New CasteForm().ShowDialog())
     End Sub
 
     <Fact>
     Public Sub Allotment_SectionsAndRollNumbers_SavedBehindTheGate()
-        StoreStudent("S3", "Chitra", "1", False)
-        StoreStudent("S1", "Zubin", "1", False)
-        StoreStudent("S2", "Arun", "1", False)
-        StoreStudent("S9", "Other", "2", False)
+        StoreStudent("S3", "Chitra", "1")
+        StoreStudent("S1", "Zubin", "1")
+        StoreStudent("S2", "Arun", "1")
+        StoreStudent("S9", "Other", "2")
         Dim f = Open(New SectionRollNoAllotmentForm)
         Combo(f, "ClassComboBox").Text = "1"
         Assert.Equal({"S1", "S2", "S3"}, Column(f, "admin_no1"))
@@ -168,6 +176,39 @@ Public Class AdmissionsTests
         Assert.Equal(DBNull.Value, Scalar("select sec from admission where admin_no1='S9'"))
     End Sub
 
+    <Fact>
+    Public Sub Lookups_OtherScreensMake_AndThePickedItem()
+        StoreStudent("B7", "Asha", "2", "B")
+        Exec("update admission set Email='asha@example.org', middle_name='K', last_name='Rao' where admin_no1='B7'")
+        Exec("insert into parents (admin_no1, fat_Name) values ('B7', 'Kiran')")
+        Dim id As Integer = StudentAdminClass.GetAdminNoByAdmNo("B7")
+        Assert.True(id > 0)
+        Assert.Equal(0, StudentAdminClass.GetAdminNoByAdmNo("X"))
+        Assert.Null(StudentAdminClass.GetStudentNormalByAdmNo("X"))
+        Assert.Null(StudentAdminClass.GetStudentByAdmNo("X"))
+        Assert.Null(ParentInfoClass.GetParentByAdmNo("X"))
+        Dim n = StudentAdminClass.GetStudentNormalByAdmNo("B7")
+        Assert.Equal({id.ToString, "Asha", "2", "B", "English"}, {n.admin_no.ToString, n.first_name, n.yea, n.sec, n.medium})
+        Assert.Equal({"asha@example.org", ""}, {StudentAdminClass.GetEmailByAdmNo("B7"), StudentAdminClass.GetEmailByAdmNo("X")})
+        Dim name As String = "", cls As String = ""
+        StudentAdminClass.GetStudentNameByAdminNo(0, name, cls)
+        Assert.Equal({"", ""}, {name, cls})
+        StudentAdminClass.GetStudentNameByAdminNo(id, name, cls)
+        Assert.Equal({"Asha K Rao", "2"}, {name, cls})
+        Dim profiles = StudentAdminClass.GetProfiles(" Where a.academicyear = '" & Year & "' and a.yea='2' ")
+        Assert.Equal({"B7", "Asha K Rao", "Kiran"}, {profiles.Rows(0)("admin_no1"), profiles.Rows(0)("StudentName"), profiles.Rows(0)("fat_Name")})
+        Assert.Equal(0, StudentAdminClass.GetProfiles(" Where a.academicyear = 'none' ").Rows.Count)
+
+        ' The fee screens hand the pick list a new item and read it back after OK.
+        Dim item As New ListViewItem
+        w.Dialogs("PickStudentsForm") = Sub(d)
+                                            CType(d, PickStudentsForm).StudentsListView.Items(0).Selected = True
+                                            CType(d, PickStudentsForm).OKButton.PerformClick()
+                                        End Sub
+        Assert.Equal(DialogResult.OK, New PickStudentsForm With {.StudentsSelected = item}.ShowDialog())
+        Assert.Equal({"B7", "Asha K Rao", id.ToString, "2", "B", "English"}, {item.Text, item.SubItems(1).Text, item.SubItems(2).Text, item.SubItems(4).Text, item.SubItems(5).Text, item.SubItems(7).Text})
+    End Sub
+
     ' ---- helpers ----
 
     Private Shared Function Open(Of T As Form)(ByVal f As T) As T
@@ -188,18 +229,14 @@ Public Class AdmissionsTests
     End Sub
 
     ' A student stored beforehand as the admission form stores one (photo serialized the same way).
-    Private Shared Sub StoreStudent(ByVal admNo As String, ByVal name As String, ByVal cls As String, ByVal withPhoto As Boolean)
+    Private Shared Sub StoreStudent(ByVal admNo As String, ByVal name As String, ByVal cls As String, Optional ByVal sec As String = "")
         Dim ms As New IO.MemoryStream
-        If withPhoto Then
-            Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
-            bf.Serialize(ms, New Bitmap(5, 4))
-        End If
-        Dim p As New StudentAdminClass_Properties With {.admin_no1 = admNo, .academicyear = Year, .admindate = #6/1/2024#, .dob = #1/2/2015#,
+        Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(ms, New Bitmap(5, 4))
+        Dim p As New StudentAdminClass_Properties With {.admin_no1 = admNo, .academicyear = Year, .admindate = #6/1/2026#, .dob = #1/2/2015#,
             .effect_date = Today, .first_name = name, .middle_name = "", .last_name = "", .gender = "Female", .Admission_For = cls, .yea = cls,
-            .joinedclass = cls, .grp = "", .sec = "B", .medium = "English", .category = "DayScholar", .caste = "C2", .religion = "Hindu",
+            .joinedclass = cls, .grp = "", .sec = sec, .medium = "English", .category = "DayScholar", .caste = "C2", .religion = "Hindu",
             .nationality = "SC", .status = "A", .Photo = ms.ToArray}
         Assert.Equal(1, StudentAdminClass.Insert(p))
-        If Not withPhoto Then Exec("update admission set sec=null where admin_no1=?", admNo)
     End Sub
 
     Private Sub PickFirst(ByVal f As frmAdminRegister)

@@ -78,6 +78,53 @@ Public Module Engine
         Return s
     End Function
 
+    ''' <summary>Names of the datetime columns of all tables.</summary>
+    Private Function DateCols() As HashSet(Of String)
+        If _dateCols Is Nothing Then
+            _dateCols = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Dim tables As New List(Of String)
+            Using cmd As New SqliteCommand("SELECT name FROM sqlite_master WHERE type = 'table'", Db), r = cmd.ExecuteReader()
+                While r.Read()
+                    tables.Add(r.GetString(0))
+                End While
+            End Using
+            For Each t In tables
+                Using cmd As New SqliteCommand("PRAGMA table_info(""" & t & """)", Db), r = cmd.ExecuteReader()
+                    While r.Read()
+                        If Regex.IsMatch(Convert.ToString(r("type")), "date|time", RegexOptions.IgnoreCase) Then _dateCols.Add(Convert.ToString(r("name")))
+                    End While
+                End Using
+            Next
+        End If
+        Return _dateCols
+    End Function
+    Private _dateCols As HashSet(Of String)
+
+    Private Function IsOp(k As Tok) As Boolean
+        Return k.Kind = "p"c AndAlso "=<>!".Contains(k.Text)
+    End Function
+
+    ''' <summary>True when token i (a string or @variable) is compared with a datetime column
+    ''' (col op x, x op col, col BETWEEN x AND y): there SQL Server reads the text as a date.</summary>
+    Private Function DateContext(t As List(Of Tok), i As Integer, a As Integer, b As Integer) As Boolean
+        Dim j = i - 1
+        If j - 2 >= a AndAlso t(j).U = "AND" AndAlso t(j - 2).U = "BETWEEN" Then j -= 2
+        If j >= a AndAlso t(j).U = "BETWEEN" Then
+            j -= 1
+        Else
+            While j >= a AndAlso IsOp(t(j))
+                j -= 1
+            End While
+        End If
+        If j >= a AndAlso j < i - 1 AndAlso DateCols().Contains(t(j).Text) Then Return True
+        Dim k = i + 1
+        While k < b AndAlso IsOp(t(k))
+            k += 1
+        End While
+        If k + 2 < b AndAlso IsP(t(k + 1), ".") Then k += 2
+        Return k > i + 1 AndAlso k < b AndAlso DateCols().Contains(t(k).Text)
+    End Function
+
     ' ---- tokens ----
     Public Function Tokenize(sql As String) As List(Of Tok)
         Dim list As New List(Of Tok)
@@ -136,7 +183,7 @@ Public Module Engine
         Return k.Kind = "p"c AndAlso k.Text = s
     End Function
 
-    ''' <summary>SQLite text of tokens a to b-1: ISNULL, GETDATE(), @@IDENTITY, SCOPE_IDENTITY(), [names], N'..' and date literals.</summary>
+    ''' <summary>SQLite text of tokens a to b-1: ISNULL, GETDATE(), @@IDENTITY, SCOPE_IDENTITY(), [names], N'..' and date literals compared with datetime columns.</summary>
     Public Function Render(t As List(Of Tok), a As Integer, b As Integer) As String
         Dim sb As New StringBuilder
         Dim i = a
@@ -144,7 +191,7 @@ Public Module Engine
             Dim k = t(i)
             If k.Space AndAlso sb.Length > 0 Then sb.Append(" "c)
             Select Case k.Kind
-                Case "s"c : sb.Append("'" & Canonical(k.Text).Replace("'", "''") & "'")
+                Case "s"c : sb.Append("'" & If(DateContext(t, i, a, b), Canonical(k.Text), k.Text).Replace("'", "''") & "'")
                 Case "q"c : sb.Append("""" & k.Text & """")
                 Case "w"c
                     If (k.U = "GETDATE" OrElse k.U = "SCOPE_IDENTITY") AndAlso i + 2 < b AndAlso IsP(t(i + 1), "(") AndAlso IsP(t(i + 2), ")") Then
@@ -358,19 +405,23 @@ Public Module Engine
         If TypeOf v Is Boolean Then Return If(CBool(v), 1L, 0L)
         If TypeOf v Is Decimal OrElse TypeOf v Is Single Then Return Convert.ToDouble(v)
         If TypeOf v Is Integer OrElse TypeOf v Is Short OrElse TypeOf v Is Byte Then Return Convert.ToInt64(v)
-        If TypeOf v Is String Then Return Canonical(CStr(v))
         Return v
     End Function
 
     ' ---- running ----
     Private Function Command(sql As String, toks As List(Of Tok), c As Ctx) As SqliteCommand
         Dim cmd As New SqliteCommand(sql, Db)
-        Dim bound As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-        For Each k In toks
-            If k.Kind = "w"c AndAlso k.Text.StartsWith("@") AndAlso Not k.Text.StartsWith("@@") AndAlso bound.Add(k.Text) Then
+        Dim bound As New Dictionary(Of String, SqliteParameter)(StringComparer.OrdinalIgnoreCase)
+        For i = 0 To toks.Count - 1
+            Dim k = toks(i)
+            If k.Kind <> "w"c OrElse Not k.Text.StartsWith("@") OrElse k.Text.StartsWith("@@") Then Continue For
+            If Not bound.ContainsKey(k.Text) Then
                 If Not c.Vars.ContainsKey(k.Text) Then Throw New SqlError(137, "Must declare the scalar variable """ & k.Text & """.")
-                cmd.Parameters.Add(New SqliteParameter(k.Text, ToSqlite(c.Vars(k.Text))))
+                bound(k.Text) = New SqliteParameter(k.Text, ToSqlite(c.Vars(k.Text)))
+                cmd.Parameters.Add(bound(k.Text))
             End If
+            Dim p = bound(k.Text)
+            If TypeOf p.Value Is String AndAlso DateContext(toks, i, 0, toks.Count) Then p.Value = Canonical(CStr(p.Value))
         Next
         Return cmd
     End Function
@@ -444,7 +495,7 @@ Public Module Engine
                 c.Out.Done(c.InProc, &HC1, rows.Count)
             Else
                 Dim n = cmd.ExecuteNonQuery()
-                If s.Kind <> "CREATE" Then c.Out.Done(c.InProc, If(s.Kind = "INSERT", &HC3, If(s.Kind = "DELETE", &HC4, &HC5)), n)
+                If s.Kind = "CREATE" Then _dateCols = Nothing Else c.Out.Done(c.InProc, If(s.Kind = "INSERT", &HC3, If(s.Kind = "DELETE", &HC4, &HC5)), n)
             End If
         End Using
     End Sub

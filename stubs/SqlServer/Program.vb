@@ -312,8 +312,8 @@ Public Class Tds
                 k = "d"c
             ElseIf TypeOf v Is Byte() Then
                 k = "x"c
-            Else
-                k = "s"c
+            Else   ' text in the stored date form (GETDATE(), MAX of a datetime column) is a datetime
+                k = If(vals.All(Function(x) Regex.IsMatch(Text(x), "^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d\.\d{3}$")), "d"c, "s"c)
             End If
         End If
         If k = "s"c AndAlso vals.Any(Function(v) Text(v).Length > 4000) Then k = "S"c
