@@ -33,14 +33,14 @@ Public Class Extra_FeeClass
     End Function
 
     ''' <summary>
-    ''' The class and section's students with an extra fee due between the two dates, a row a fee
-    ''' (admin_no, admin_no1, studentname, particulars, status).
+    ''' The class and section's students with an extra fee of the year due from fromDate to toDate, a
+    ''' row a fee (admin_no, admin_no1, studentname, particulars, status). The screen dates the month
+    ''' in the current calendar year while the academic year may hold it in the next or the last, so
+    ''' the days are matched in each due date's own calendar year.
     ''' </summary>
     Public Shared Function GetStudentsByMonth(ByVal cls As String, ByVal sec As String, ByVal year As String, ByVal fromDate As Date, ByVal toDate As Date) As DataTable
-        Dim cmd As New OleDb.OleDbCommand("select admin_no, particulars, status from Extra_Fee where academicYear=? and dueDate between ? and ? order by dueDate", myCon)
+        Dim cmd As New OleDb.OleDbCommand("select admin_no, particulars, status, dueDate from Extra_Fee where academicYear=? order by dueDate", myCon)
         cmd.Parameters.AddWithValue("?", year)
-        cmd.Parameters.AddWithValue("?", fromDate)
-        cmd.Parameters.AddWithValue("?", toDate)
         Dim fees As DataTable = Fill(cmd)
         Dim dt As New DataTable
         For Each c As String In {"admin_no", "admin_no1", "studentname", "particulars", "status"}
@@ -48,7 +48,10 @@ Public Class Extra_FeeClass
         Next
         For Each s As DataRow In GetStudents(cls, sec, year).Rows
             For Each f As DataRow In fees.Select("admin_no=" & CInt(s("admin_no")))
-                dt.Rows.Add(s("admin_no"), s("admin_no1"), s("StudentName"), f("particulars"), f("status"))
+                Dim due As Date = CDate(f("dueDate")), k As Integer = due.Year - fromDate.Year
+                If due >= fromDate.AddYears(k) AndAlso due <= toDate.AddYears(k) Then
+                    dt.Rows.Add(s("admin_no"), s("admin_no1"), s("StudentName"), f("particulars"), f("status"))
+                End If
             Next
         Next
         Return dt

@@ -122,3 +122,9 @@ CREATE TABLE CancelledReceipts (Id INTEGER PRIMARY KEY, AdminNo INTEGER, Receipt
 CREATE TABLE Concessions (id INTEGER PRIMARY KEY, admin_No INTEGER, academicyear TEXT, concessionAmount DOUBLE, remarks TEXT, tDate DATETIME, receiptNo TEXT, recDate DATETIME);
 -- The columns a user chose for a report, as "A,B,".
 CREATE TABLE ReportColumns (ReportName TEXT PRIMARY KEY, Columns TEXT);
+
+-- Web exports
+-- marks: a student's (admission.admin_no) marks in one subject (SUBJECT.ID) of one exam (ExamNames.id); null when not entered.
+CREATE TABLE marks (id INTEGER PRIMARY KEY, examId INTEGER, admin_no INTEGER, subjectId INTEGER, marks DOUBLE);
+-- attendance: a student's day (aDate), each half 'P' present or 'A' absent.
+CREATE TABLE attendance (id INTEGER PRIMARY KEY, admin_no INTEGER, academicyear TEXT, aDate DATETIME, AM TEXT, PM TEXT);

@@ -377,3 +377,146 @@ BEGIN
     RETURN 1
 END
 GO
+
+-- Headings of the profile, fee receipt and fee uploads: saving sends every row again, so a
+-- column already there (by school and colName) is updated, as in Insert_MarksCols2.
+CREATE PROCEDURE Insert_StudentsCols
+    @schoolCode int,
+    @colName nvarchar(50),
+    @colHead nvarchar(50),
+    @colWidth int,
+    @colType nvarchar(20),
+    @orderNo int
+AS
+BEGIN
+    IF EXISTS (SELECT id FROM Students_Cols WHERE schoolCode = @schoolCode AND colName = @colName)
+        UPDATE Students_Cols SET colHead = @colHead, colWidth = @colWidth, colType = @colType, orderNo = @orderNo
+        WHERE schoolCode = @schoolCode AND colName = @colName
+    ELSE
+        INSERT INTO Students_Cols (schoolCode, colName, colHead, colWidth, colType, orderNo)
+        VALUES (@schoolCode, @colName, @colHead, @colWidth, @colType, @orderNo)
+    RETURN 1
+END
+GO
+
+CREATE PROCEDURE Insert_FeeReceiptsCols
+    @schoolCode int,
+    @colName nvarchar(50),
+    @colHead nvarchar(50),
+    @colWidth int,
+    @colType nvarchar(20),
+    @orderNo int,
+    @totals nchar(1)
+AS
+BEGIN
+    IF EXISTS (SELECT id FROM FeeReceipts_Cols WHERE schoolCode = @schoolCode AND colName = @colName)
+        UPDATE FeeReceipts_Cols SET colHead = @colHead, colWidth = @colWidth, colType = @colType, orderNo = @orderNo, totals = @totals
+        WHERE schoolCode = @schoolCode AND colName = @colName
+    ELSE
+        INSERT INTO FeeReceipts_Cols (schoolCode, colName, colHead, colWidth, colType, orderNo, totals)
+        VALUES (@schoolCode, @colName, @colHead, @colWidth, @colType, @orderNo, @totals)
+    RETURN 1
+END
+GO
+
+CREATE PROCEDURE Insert_FeesCols
+    @schoolCode int,
+    @colName nvarchar(50),
+    @colHead nvarchar(50),
+    @colWidth int,
+    @colType nvarchar(20),
+    @orderNo int,
+    @totals nchar(1)
+AS
+BEGIN
+    IF EXISTS (SELECT id FROM Fees_Cols WHERE schoolCode = @schoolCode AND colName = @colName)
+        UPDATE Fees_Cols SET colHead = @colHead, colWidth = @colWidth, colType = @colType, orderNo = @orderNo, totals = @totals
+        WHERE schoolCode = @schoolCode AND colName = @colName
+    ELSE
+        INSERT INTO Fees_Cols (schoolCode, colName, colHead, colWidth, colType, orderNo, totals)
+        VALUES (@schoolCode, @colName, @colHead, @colWidth, @colType, @orderNo, @totals)
+    RETURN 1
+END
+GO
+
+-- Uploads of marks, fee receipts and absents. A row already there is not added again (RETURN 0):
+-- the student's marks of that class and exam, the same receipt (the student with the same
+-- columns), the student's absents of that day. ttDate marks one upload, kept to the whole second
+-- as in Insert_Fees.
+CREATE PROCEDURE Insert_Marks
+    @schoolCode int,
+    @classId int,
+    @examId int,
+    @AdminNo nvarchar(50),
+    @col1 nvarchar(50),
+    @col2 nvarchar(50),
+    @col3 nvarchar(50),
+    @col4 nvarchar(50),
+    @col5 nvarchar(50),
+    @col6 nvarchar(50),
+    @col7 nvarchar(50),
+    @col8 nvarchar(50),
+    @col9 nvarchar(50),
+    @col10 nvarchar(50),
+    @col11 nvarchar(50),
+    @col12 nvarchar(50),
+    @col13 nvarchar(50),
+    @col14 nvarchar(50),
+    @col15 nvarchar(50),
+    @col16 nvarchar(50),
+    @col17 nvarchar(50),
+    @col18 nvarchar(50),
+    @col19 nvarchar(50),
+    @col20 nvarchar(50)
+AS
+BEGIN
+    IF EXISTS (SELECT id FROM Marks WHERE schoolCode = @schoolCode AND classId = @classId AND examId = @examId AND AdminNo = @AdminNo)
+        RETURN 0
+    INSERT INTO Marks (schoolCode, classId, examId, AdminNo, col1, col2, col3, col4, col5, col6, col7, col8, col9, col10, col11, col12, col13, col14, col15, col16, col17, col18, col19, col20)
+    VALUES (@schoolCode, @classId, @examId, @AdminNo, @col1, @col2, @col3, @col4, @col5, @col6, @col7, @col8, @col9, @col10, @col11, @col12, @col13, @col14, @col15, @col16, @col17, @col18, @col19, @col20)
+    RETURN 1
+END
+GO
+
+CREATE PROCEDURE Insert_FeeReceipts
+    @AdminNo nvarchar(50),
+    @schoolCode int,
+    @col1 nvarchar(50),
+    @col2 nvarchar(50),
+    @col3 nvarchar(50),
+    @col4 nvarchar(50),
+    @col5 nvarchar(50),
+    @col6 nvarchar(50),
+    @col7 nvarchar(50),
+    @col8 nvarchar(50),
+    @col9 nvarchar(50),
+    @col10 nvarchar(50),
+    @tDate datetime,
+    @ttDate datetime2(0)
+AS
+BEGIN
+    IF EXISTS (SELECT id FROM FeeReceipts WHERE schoolCode = @schoolCode AND AdminNo = @AdminNo AND col1 = @col1 AND col2 = @col2 AND col3 = @col3
+               AND col4 = @col4 AND col5 = @col5 AND col6 = @col6 AND col7 = @col7 AND col8 = @col8 AND col9 = @col9 AND col10 = @col10)
+        RETURN 0
+    INSERT INTO FeeReceipts (AdminNo, schoolCode, col1, col2, col3, col4, col5, col6, col7, col8, col9, col10, tDate, ttDate)
+    VALUES (@AdminNo, @schoolCode, @col1, @col2, @col3, @col4, @col5, @col6, @col7, @col8, @col9, @col10, @tDate, @ttDate)
+    RETURN 1
+END
+GO
+
+CREATE PROCEDURE Insert_Attendance
+    @AdminNo nvarchar(50),
+    @AM nvarchar(10),
+    @PM nvarchar(10),
+    @schoolCode int,
+    @tDate datetime,
+    @ttDate datetime2(0)
+AS
+BEGIN
+    IF EXISTS (SELECT id FROM Attendance WHERE schoolCode = @schoolCode AND AdminNo = @AdminNo AND tDate = @tDate)
+        RETURN 0
+    INSERT INTO Attendance (schoolCode, AdminNo, AM, PM, tDate, ttDate)
+    VALUES (@schoolCode, @AdminNo, @AM, @PM, @tDate, @ttDate)
+    RETURN 1
+END
+GO

@@ -23,7 +23,7 @@ Public Class StudentAdminClass
 
     ''' <summary>
     ''' Changes the student found by p.admin_no1; returns the number of students changed. The
-    ''' group, section and roll number stay as they are (this form sends them blank).
+    ''' group, section and roll number stay as they are (the admission register sends them blank).
     ''' </summary>
     Public Shared Function Modify(ByVal p As StudentAdminClass_Properties) As Integer
         Dim values As New List(Of Object)(ValuesOf(p))
@@ -91,7 +91,7 @@ Public Class StudentAdminClass
     ''' Mobile, Email, fat_Name, mot_Name, by admission number.
     ''' </summary>
     Public Shared Function GetProfiles(ByVal where As String) As DataTable
-        Return WithNames(Query("select a.admin_no1, a.first_name, a.middle_name, a.last_name, a.gender, a.dob, a.yea, a.sec, a.rollNo, a.medium, a.religion, a.caste, a.address, a.city, a.Phone, a.Mobile, a.Email, p.fat_Name, p.mot_Name from admission a left join parents p on a.admin_no1=p.admin_no1" & where & " order by a.admin_no1"))
+        Return WithNames(Query("select a.admin_no1 as AdminNo, a.first_name, a.middle_name, a.last_name, a.gender, a.dob, a.yea as Cls, a.sec, a.rollNo, a.medium, a.religion, a.caste, a.address, a.city, a.Phone, a.Mobile, a.Email, p.fat_Name, p.mot_Name from admission a left join parents p on a.admin_no1=p.admin_no1" & where & " order by a.admin_no1"))
     End Function
 
     ''' <summary>

@@ -32,7 +32,7 @@ Public Class frmFeeExtraModify
 
         Me.AdminNoTextBox.Text = Me.myAdminNo
         Me.AdminNoTextBox.Tag = aStudentName
-        Me.StudentNameTextBox.Text = aClass
+        Me.StudentNameTextBox.Text = aStudentName
     End Sub
 
     Private Sub ModifyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifyButton.Click

@@ -196,7 +196,7 @@ Public Class AdmissionsTests
         StudentAdminClass.GetStudentNameByAdminNo(id, name, cls)
         Assert.Equal({"Asha K Rao", "2"}, {name, cls})
         Dim profiles = StudentAdminClass.GetProfiles(" Where a.academicyear = '" & Year & "' and a.yea='2' ")
-        Assert.Equal({"B7", "Asha K Rao", "Kiran"}, {profiles.Rows(0)("admin_no1"), profiles.Rows(0)("StudentName"), profiles.Rows(0)("fat_Name")})
+        Assert.Equal({"B7", "Asha K Rao", "Kiran"}, {profiles.Rows(0)("AdminNo"), profiles.Rows(0)("StudentName"), profiles.Rows(0)("fat_Name")})
         Assert.Equal(0, StudentAdminClass.GetProfiles(" Where a.academicyear = 'none' ").Rows.Count)
 
         ' The fee screens hand the pick list a new item and read it back after OK.

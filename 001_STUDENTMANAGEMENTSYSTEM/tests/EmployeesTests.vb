@@ -33,7 +33,7 @@ Public Class EmployeesTests
         Dim g = f.EmployeeTypesDataGridView
         Assert.Equal({"Teaching", "Non Teaching"}, Cells(g, 1))
         Assert.False(g.Columns(0).Visible)
-        g.Rows(1).Cells(1).Value = "Office"
+        Edit(g, 1, 1, "Office")
         Type(g, 2, 1, "Driver")
         f.SaveButton.PerformClick()
         Assert.Equal({"Data Saved"}, w.Messages)
@@ -99,8 +99,7 @@ Public Class EmployeesTests
 
     <Fact>
     Public Sub ProfileViewPrint_WritesLandscapePdf_WithTypeAndTotal()
-        Exec("update schoolname set schname='Green School'")
-        Exec("insert into schoolname (schname) select 'Green School' where not exists (select * from schoolname)")
+        Exec("insert into schoolname (schname) values ('Green School')")
         SchoolInfoClass.GetSchool()
         Dim before = Directory.GetFiles(Application.StartupPath, "*.pdf")
         Dim f = Open(New EmpProfilesForm)

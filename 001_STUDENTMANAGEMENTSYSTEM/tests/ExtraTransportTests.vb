@@ -60,13 +60,18 @@ Public Class ExtraTransportTests
         AddExtra("A2", #8/5/2026#, "Running")
         AddExtra("B1", #7/20/2026#, "Running")
         AddExtra("A2", #7/31/2026#, "Completed")
+        AddExtra("A1", #1/15/2027#, "Stop")
         Dim f = Open(New frmFeeExtraView)
         Assert.Equal({"June", "July", "August", "September", "October", "November", "December", "January", "February", "March", "April", "May"}, Combo(f, "MonthComboBox").Items.Cast(Of String))
         Combo(f, "ClassComboBox").Text = "1"
         Combo(f, "SectionComboBox").Text = "A"
         Combo(f, "MonthComboBox").Text = "July"
         f.ShowButton.PerformClick()
-        Assert.Equal({"A1:Ravi:Extra Fees:Running", "A2:Asha:Extra Fees:Completed"}, (From r As DataGridViewRow In f.StudentsDataGridView.Rows Select s = String.Join(":", r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value, r.Cells(4).Value)).ToArray)
+        Assert.Equal({"A1:Ravi:Extra Fees:Running", "A2:Asha:Extra Fees:Completed"}, Listed(f))
+        ' A month in the year's second calendar year is found too, whatever today's year.
+        Combo(f, "MonthComboBox").Text = "January"
+        f.ShowButton.PerformClick()
+        Assert.Equal({"A1:Ravi:Extra Fees:Stop"}, Listed(f))
     End Sub
 
     <Fact>
@@ -81,7 +86,7 @@ Public Class ExtraTransportTests
 
         w.Dialogs("frmFeeExtraModify") = Sub(d)
                                              Dim m = CType(d, frmFeeExtraModify)
-                                             Assert.Equal("Ravi", m.AdminNoTextBox.Tag)
+                                             Assert.Equal("Ravi", m.StudentNameTextBox.Text)
                                              Combo(m, "StatusComboBox").Text = "Stop"
                                              m.ParticularsTextBox.Text = "Trip"
                                              m.AmountTextBox.Text = "650"
@@ -195,6 +200,10 @@ Public Class ExtraTransportTests
 
     Private Shared Function Shown(ByVal c As ComboBox) As String()
         Return (From v In c.Items Select s = c.GetItemText(v)).ToArray
+    End Function
+
+    Private Shared Function Listed(ByVal f As frmFeeExtraView) As String()
+        Return (From r As DataGridViewRow In f.StudentsDataGridView.Rows Select s = String.Join(":", r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value, r.Cells(4).Value)).ToArray
     End Function
 
     Private Shared Function Rows(ByVal dt As DataTable) As String()

@@ -408,7 +408,7 @@ Public Class FeesTests
                 If f.GetType.Name = "MessageBoxForm" AndAlso Not Handled.Contains(f) Then
                     Handled.Add(f)
                     Messages.Add(Field(f, "msgbox_text"))
-                    Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes)
+                    Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                     If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
                 ElseIf f.Visible AndAlso Dialogs.ContainsKey(f.GetType.Name) AndAlso Not Handled.Contains(f) Then
                     Handled.Add(f)

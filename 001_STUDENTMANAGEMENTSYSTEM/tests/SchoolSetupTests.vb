@@ -132,7 +132,7 @@ Public Class SchoolSetupTests
         Assert.Equal({"Maths", "Science"}, Cells(Grid(g, "SubjectsDataGridView"), 1))
         g.TabControl1.SelectedIndex = 6
         g.Button13.PerformClick()
-        Assert.Equal({"Unit Test"}, (From i As ListViewItem In g.ExamTypesListView.Items Select i.SubItems(1).Text).ToArray)
+        Assert.Equal({"Unit Test"}, Names(g.ExamTypesListView))
         g.TabControl1.SelectedIndex = 5
         g.MediumComboBox.SelectedIndex = 0
         Pick(g.ClassComboBox, "2")
@@ -179,15 +179,13 @@ Public Class SchoolSetupTests
         f.TabControl1.SelectedIndex = 3
         Pick(f.cmbyear, "1")
         f.cmbmedium.SelectedIndex = 0
-        Assert.Equal({"Maths", "Science"}, (From i As ListViewItem In f.ListView5.Items Select i.SubItems(1).Text).ToArray)
+        Assert.Equal({"Maths", "Science"}, Names(f.ListView5))
         Using w As New MessageWatcher
-            f.ListView5.Items(0).Selected = True
-            f.ToolStripMenuItem3.PerformClick()
+            Delete(f.ListView5, "Maths", f.ToolStripMenuItem3)
+            Delete(f.ListView5, "Science", f.ToolStripMenuItem3)
             Assert.Equal({"Subject Found In Exams"}, w.Messages)
         End Using
-        f.ListView5.Items(1).Selected = True
-        f.ToolStripMenuItem3.PerformClick()
-        Assert.Equal({"Maths"}, (From i As ListViewItem In f.ListView5.Items Select i.SubItems(1).Text).ToArray)
+        Assert.Equal({"Maths"}, Names(f.ListView5))
 
         ' From the class's subject grid: Remove on a saved subject asks, then refuses.
         Pick(f.cmbyear, "1")
@@ -304,6 +302,10 @@ Public Class SchoolSetupTests
         Return (From r As DataGridViewRow In g.Rows Where Not r.IsNewRow Select CStr(r.Cells(col).Value)).ToArray
     End Function
 
+    Private Shared Function Names(ByVal l As ListView) As String()
+        Return (From i As ListViewItem In l.Items Select i.SubItems(1).Text).ToArray
+    End Function
+
     Private Shared Function Texts(ByVal l As ListView) As String()
         Return (From i As ListViewItem In l.Items Select i.Text).ToArray
     End Function
@@ -311,7 +313,8 @@ Public Class SchoolSetupTests
     ''' <summary>Selects the row or item showing the text, then picks Delete from its context menu.</summary>
     Private Shared Sub Delete(ByVal c As Control, ByVal text As String, ByVal menuItem As ToolStripMenuItem)
         If TypeOf c Is ListView Then
-            CType(c, ListView).FindItemWithText(text).Selected = True
+            CType(c, ListView).SelectedItems.Clear()
+            CType(c, ListView).FindItemWithText(text, True, 0).Selected = True
         Else
             Dim g = CType(c, DataGridView)
             g.CurrentCell = (From r As DataGridViewRow In g.Rows Where CStr(r.Cells(0).Value) = text Select r.Cells(0)).First
