@@ -6,6 +6,7 @@ set -e
 cd "$(dirname "$0")"
 ROOT=$PWD
 export MONO_IOMAP=all
+export FONTCONFIG_FILE=$ROOT/stubs/Fonts/fonts.conf
 APP=$ROOT/001_STUDENTMANAGEMENTSYSTEM/src/bin/Debug/net48
 LOGS=${TMPDIR:-/tmp}/smgs-logs; mkdir -p "$LOGS"
 
@@ -41,7 +42,7 @@ case "$1" in
       out=$t/bin/Debug/net48
       cp "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
       dll=$(basename "$(ls $t/*.vbproj)" .vbproj).dll
-      (cd "$out" && mono xunit.console.exe "$dll" -parallel none -noshadow) | tee "$LOGS/test.log" | grep -v "^\s*at " || status=1
+      (cd "$out" && timeout 1800 mono xunit.console.exe "$dll" -parallel none -noshadow) | tee "$LOGS/test.log" | grep -v "^\s*at " || status=1
       total=$(grep -o "Total: [0-9]*" "$LOGS/test.log" | grep -o "[0-9]*" || echo 0)
       bad=$(grep -o "Failed: [0-9]*" "$LOGS/test.log" | grep -o "[0-9]*" || echo 0)
       errs=$(grep -o "Errors: [0-9]*" "$LOGS/test.log" | grep -o "[0-9]*" || echo 0)
