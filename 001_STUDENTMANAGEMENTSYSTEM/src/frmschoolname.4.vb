@@ -250,7 +250,7 @@ Partial Public Class frmschoolname
         ' was edited. On the first match the edit is reset to DBNull.
         For Each rwDb As DataGridViewRow In SubjectListDataGridView.Rows
             If Not IsDBNull(SubjectListDataGridView.CurrentRow.Cells(e.ColumnIndex).Value) Then
-                If rwDb.Cells(e.ColumnIndex).Value = SubjectListDataGridView.CurrentRow.Cells(e.ColumnIndex).Value And Not rwDb.Index = e.RowIndex Then
+                If Object.Equals(rwDb.Cells(e.ColumnIndex).Value, SubjectListDataGridView.CurrentRow.Cells(e.ColumnIndex).Value) And Not rwDb.Index = e.RowIndex Then
                     MessageBox.Show("Subject Short Name already exists", "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     SubjectListDataGridView.CurrentRow.Cells(e.ColumnIndex).Value = DBNull.Value
                     Exit For

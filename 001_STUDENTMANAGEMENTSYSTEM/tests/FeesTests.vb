@@ -394,7 +394,7 @@ Public Class FeesTests
 
     ''' <summary>
     ''' Answers the screens as the user would: a message box that asks gets Yes, any other is closed;
-    ''' each text is kept; a dialog named in Dialogs is handed to its action once.
+    ''' each text is kept; a dialog named in Dialogs is handed to its action once, after the tick.
     ''' </summary>
     Private Class Answerer
         Implements IDisposable
@@ -412,7 +412,9 @@ Public Class FeesTests
                     If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
                 ElseIf f.Visible AndAlso Dialogs.ContainsKey(f.GetType.Name) AndAlso Not Handled.Contains(f) Then
                     Handled.Add(f)
-                    Dialogs(f.GetType.Name)(f)
+                    ' Run once this tick is over: Mono does not tick a timer again inside its own tick,
+                    ' so a message box that the action brings up could not be answered from here.
+                    f.BeginInvoke(Dialogs(f.GetType.Name), f)
                 End If
             Next
         End Sub

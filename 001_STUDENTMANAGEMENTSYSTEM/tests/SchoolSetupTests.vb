@@ -171,6 +171,29 @@ Public Class SchoolSetupTests
     End Sub
 
     <Fact>
+    Public Sub SubjectList_ShortNamesStayUnique_EmptyCellsBlockTheSave_DeleteAsksFirst()
+        Exec("insert into SubjectList values ('Maths','Mat'), ('Drawing','Dra')")
+        Dim f = Open()
+        f.TabControl1.SelectedIndex = 1
+        Dim g = Grid(f, "SubjectListDataGridView")
+        AddRows(g, {"Science", DBNull.Value})
+        Using w As New MessageWatcher
+            ClickCell(g, 0, 1, True)
+            g.Rows(2).Cells(1).Value = "Mat"
+            ClickCell(g, 2, 1, True)
+            f.SaveSubjectButton.PerformClick()
+            Assert.Equal({"Subject Short Name already exists", "Invalid Data"}, w.Messages)
+        End Using
+        Assert.Equal(DBNull.Value, g.Rows(2).Cells(1).Value)
+        g.Rows(2).Cells(1).Value = "Sci"
+        f.SaveSubjectButton.PerformClick()
+        g.CurrentCell = g.Rows(1).Cells(0)
+        Assert.Equal({"Are you sure you want to delete"}, AnswerYes(Sub() f.DeleteToolStripMenuItem2.PerformClick()))
+        Assert.Equal({"Maths", "Science"}, Cells(g, 0))
+        Assert.Equal({"Mat", "Sci"}, (From r In Table("select ShortName from SubjectList order by SubjectName").Rows.Cast(Of DataRow) Select CStr(r(0))).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub ClassSubjects_ASubjectThatExamsUseIsNotDeleted_OthersAre()
         Exec("insert into SubjectList values ('Maths','Mat'), ('Science','Sci')")
         Exec("insert into SUBJECT (YR, SUBJECT, MEDIUM, acyear, orderNo) values ('1','Maths','English',?,1), ('1','Science','English',?,2)", Year, Year)
