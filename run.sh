@@ -2,7 +2,7 @@
 # ./run.sh test    build both parts and run every test (starts Xvfb and the stand-ins)
 # ./run.sh start   start part 001 on a fresh local database, with the stand-ins
 # ./run.sh backup  start part 002 (backs up the SMGS.mdb beside part 001)
-set -e
+set -e -o pipefail
 cd "$(dirname "$0")"
 ROOT=$PWD
 export MONO_IOMAP=all
@@ -43,6 +43,7 @@ case "$1" in
       cp "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
       dll=$(basename "$(ls $t/*.vbproj)" .vbproj).dll
       (cd "$out" && timeout 1800 mono xunit.console.exe "$dll" -parallel none -noshadow) | tee "$LOGS/test.log" | grep -v "^\s*at " || status=1
+      grep -q "Total: " "$LOGS/test.log" || { echo "$dll: the runner ended without its summary"; status=1; }
       total=$(grep -o "Total: [0-9]*" "$LOGS/test.log" | grep -o "[0-9]*" || echo 0)
       bad=$(grep -o "Failed: [0-9]*" "$LOGS/test.log" | grep -o "[0-9]*" || echo 0)
       errs=$(grep -o "Errors: [0-9]*" "$LOGS/test.log" | grep -o "[0-9]*" || echo 0)

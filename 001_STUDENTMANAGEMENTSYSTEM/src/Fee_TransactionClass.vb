@@ -92,7 +92,7 @@ Public Class Fee_TransactionClass
     ''' nothing), then a totals row.
     ''' </summary>
     Public Shared Function GetDailyPaidListBetweenDates(ByVal fromDate As Date, ByVal toDate As Date, ByVal year As String, ByVal pb As ProgressBar) As DataTable
-        Return Collections(fromDate, toDate, year, pb, {"ReceiptDate", "ReceiptNo", "StudentName"})
+        Return PaidList(fromDate, toDate, year, pb, {"ReceiptDate", "ReceiptNo", "StudentName"})
     End Function
 
     ''' <summary>
@@ -100,10 +100,11 @@ Public Class Fee_TransactionClass
     ''' GetDailyPaidListBetweenDates, the last row StudentName "Totals:".
     ''' </summary>
     Public Shared Function GetDailyPaidListByDate(ByVal day As Date, ByVal year As String, ByVal pb As ProgressBar) As DataTable
-        Return Collections(day, day, year, pb, {"AdminNo", "StudentName", "ReceiptNo", "ReceiptDate"})
+        Return PaidList(day, day, year, pb, {"AdminNo", "StudentName", "ReceiptNo", "ReceiptDate"})
     End Function
 
-    Private Shared Function Collections(ByVal fromDate As Date, ByVal toDate As Date, ByVal year As String, ByVal pb As ProgressBar, ByVal lead() As String) As DataTable
+    ' The receipts between two dates, one row each, led by the columns named in lead.
+    Private Shared Function PaidList(ByVal fromDate As Date, ByVal toDate As Date, ByVal year As String, ByVal pb As ProgressBar, ByVal lead() As String) As DataTable
         Dim range() As Object = {year, fromDate.Date, toDate.Date.AddDays(1)}
         Dim receipts As DataTable = Query("select t.Id, t.admin_no, t.ReceiptNo, t.tDate, t.Amount, t.fine, a.admin_no1, a.first_name, a.middle_name, a.last_name from Fee_Transaction t left join admission a on t.admin_no=a.admin_no where t.academicyear=? and t.tDate>=? and t.tDate<? order by t.tDate, t.Id", range)
         Dim lines As DataTable = Query("select d.transId, d.feeType, d.feeId, d.Fee from Fee_TransactionDetails d inner join Fee_Transaction t on d.transId=t.Id where t.academicyear=? and t.tDate>=? and t.tDate<?", range)

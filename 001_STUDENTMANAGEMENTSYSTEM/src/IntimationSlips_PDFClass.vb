@@ -18,18 +18,18 @@ Partial Public Class IntimationSlips_PDFClass
         Dim gfx As XGraphics = Nothing, width As Double = 0, y As Double
         ' Writes text from x, wrapped at the right margin, aligned left, centre or right.
         Dim write = Sub(text As String, f As XFont, x As Double, align As XStringFormat)
-                        Dim line As String = ""
+                        Dim h As Double = f.GetHeight() + 3, line As String = ""
                         For Each word As String In text.Split(" "c)
                             If line <> "" AndAlso gfx.MeasureString(line & " " & word, f).Width > width - x + Margin Then
-                                gfx.DrawString(line, f, XBrushes.Black, New XRect(x, y, width - x + Margin, lineH), align)
-                                y += lineH
+                                gfx.DrawString(line, f, XBrushes.Black, New XRect(x, y, width - x + Margin, h), align)
+                                y += h
                                 line = word
                             Else
                                 line = If(line = "", word, line & " " & word)
                             End If
                         Next
-                        gfx.DrawString(line, f, XBrushes.Black, New XRect(x, y, width - x + Margin, lineH), align)
-                        y += lineH
+                        gfx.DrawString(line, f, XBrushes.Black, New XRect(x, y, width - x + Margin, h), align)
+                        y += h
                     End Sub
         Dim cells = Sub(values() As String, f As XFont)
                         Dim x() As Double = {Margin, Margin + 40, Margin + 300, Margin + 420}

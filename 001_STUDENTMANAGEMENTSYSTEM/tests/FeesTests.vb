@@ -210,6 +210,7 @@ Public Class FeesTests
         Assert.Equal("Data Modified", w.Messages.Last)
         Assert.Equal(250.0, Scalar("select concessionAmount from Concessions"))
 
+        w.Dialogs.Remove("ConcessionViewForm")
         Dim del = Open(New ConcessionViewForm With {.AdminNo = 1})
         del.DataGridView1.CurrentCell = del.DataGridView1.Rows(0).Cells("tDate")
         del.DeleteToolStripMenuItem.PerformClick()
@@ -387,7 +388,7 @@ Public Class FeesTests
     End Function
 
     Private Shared Function PdfText(ByVal pdf As String) As String
-        Dim txt = Path.ChangeExtension(pdf, ".txt")
+        Dim txt = Path.Combine(Path.GetTempPath, "smgs-fees-slips.txt")
         Process.Start("pdftotext", """" & pdf & """ """ & txt & """").WaitForExit()
         Return File.ReadAllText(txt)
     End Function
@@ -419,8 +420,12 @@ Public Class FeesTests
             Next
         End Sub
 
+        ' The dialogs are disposed here: left to their finalizers, Mono's owned forms fail at unload.
         Public Sub Dispose() Implements IDisposable.Dispose
             TickTimer.Dispose()
+            For Each f In Handled
+                f.Dispose()
+            Next
         End Sub
     End Class
 End Class
