@@ -6,13 +6,17 @@ set -e -o pipefail
 cd "$(dirname "$0")"
 ROOT=$PWD
 export MONO_IOMAP=all
-export FONTCONFIG_FILE=$ROOT/stubs/Fonts/fonts.conf
-APP=$ROOT/001_STUDENTMANAGEMENTSYSTEM/src/bin/Debug/net48
 LOGS=${TMPDIR:-/tmp}/smgs-logs; mkdir -p "$LOGS"
+export FONTCONFIG_FILE=$ROOT/stubs/Fonts/fonts.conf
+# A pseudo-terminal has no DTR line: Mono's serial port is told to skip setting it (the phone stand-in's port).
+sed 's#^\(\s*<dllmap dll="MonoPosixHelper" target=.*\)$#\t<dllmap dll="MonoPosixHelper" os="!windows"><dllentry dll="libc.so.6" name="set_signal" target="abs"/></dllmap>\n\1#' /etc/mono/config > "$LOGS/mono.config"
+export MONO_CONFIG=$LOGS/mono.config
+APP=$ROOT/001_STUDENTMANAGEMENTSYSTEM/src/bin/Debug/net48
 
 build() {
   for p in 002_DigitalSchoolBackUp/tests/DigitalSchoolBackUp.Tests.vbproj 001_STUDENTMANAGEMENTSYSTEM/tests/STUDENTMANAGEMENTSYSTEM.Tests.vbproj stubs/*/*.vbproj; do
-    [ -f "$p" ] && dotnet build -nologo -v q "$p" >/dev/null
+    [ -f "$p" ] || continue
+    dotnet build -nologo -v q "$p" >"$LOGS/build.log" || { grep -E " error " "$LOGS/build.log" | sort -u; exit 1; }
   done
 }
 
@@ -25,6 +29,15 @@ services() {
   pgrep -x cupsd >/dev/null || cupsd
   for i in $(seq 20); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.5; done
   lpstat -d 2>/dev/null | grep -q PDF || { lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null; lpadmin -d PDF; }
+  # mail server: Debian's aiosmtpd on 127.0.0.1:25, keeping each message in the Maildir /tmp/mails
+  pgrep -f "aiosmtpd -n -l 127.0.0.1:25" >/dev/null || /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:25 -c aiosmtpd.handlers.Mailbox /tmp/mails >"$LOGS/smtpd.log" 2>&1 &
+  # the phone: a pseudo-terminal pair (the program opens /tmp/smsphone) and the phone stand-in on the other end,
+  # keeping each message in /tmp/smsphone.txt
+  if ! pgrep -f "Phone.exe /tmp/smsphone-modem" >/dev/null; then
+    socat -d -d pty,raw,echo=0,link=/tmp/smsphone pty,raw,echo=0,link=/tmp/smsphone-modem >"$LOGS/socat.log" 2>&1 &
+    for i in $(seq 50); do [ -e /tmp/smsphone-modem ] && break; sleep 0.1; done
+    mono stubs/Phone/bin/Debug/net48/Phone.exe /tmp/smsphone-modem /tmp/smsphone.txt >"$LOGS/phone.log" 2>&1 &
+  fi
   # SQL Server stand-in on 127.0.0.1:14330, a fresh web database each run
   if ! pgrep -f "SqlServer.exe 14330" >/dev/null; then
     rm -f "$LOGS/SMGSWeb.db"
@@ -55,6 +68,7 @@ case "$1" in
   start)
     dotnet build -nologo -v q 001_STUDENTMANAGEMENTSYSTEM/src/STUDENTMANAGEMENTSYSTEM.vbproj >/dev/null
     dotnet build -nologo -v q stubs/SqlServer/SqlServer.vbproj >/dev/null
+    dotnet build -nologo -v q stubs/Phone/Phone.vbproj >/dev/null
     services
     rm -f "$APP/SMGS.mdb"; sqlite3 "$APP/SMGS.mdb" < "$APP/SMGS.sql"
     # the text printer's port: a file on this machine
