@@ -48,4 +48,32 @@ Public Class StartTests
             Assert.Equal({"Help file not found"}, w.Messages)
         End Using
     End Sub
+
+    ''' <summary>The program as a user starts it: log in, then EXIT ends the whole program.</summary>
+    <Fact>
+    Public Sub LoginThenExitEndsTheProgram()
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "STUDENTMANAGEMENTSYSTEM.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True})
+        Try
+            Dim login As String = Xdo("search --sync --onlyvisible --pid " & program.Id & " --name ^Login$").Split(ChrW(10))(0)
+            Xdo("mousemove --window " & login & " 170 30 click 1")
+            Threading.Thread.Sleep(500)
+            Xdo("type Admin")
+            Xdo("key Tab")
+            Xdo("type admin")
+            Xdo("key Return")
+            Dim main As String = Xdo("search --sync --onlyvisible --pid " & program.Id & " --name ^MainForm$").Split(ChrW(10))(0)
+            Threading.Thread.Sleep(1000)
+            Xdo("mousemove --window " & main & " 100 340 click 1")
+            Assert.True(program.WaitForExit(15000))
+        Finally
+            If Not program.HasExited Then program.Kill()
+        End Try
+    End Sub
+
+    Private Shared Function Xdo(ByVal args As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output As String = p.StandardOutput.ReadToEnd
+        p.WaitForExit()
+        Return output
+    End Function
 End Class
