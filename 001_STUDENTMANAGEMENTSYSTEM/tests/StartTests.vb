@@ -62,9 +62,12 @@ Public Class StartTests
             Xdo("type admin")
             Xdo("key Return")
             Dim main As String = Xdo("search --sync --onlyvisible --pid " & program.Id & " --name ^MainForm$").Split(ChrW(10))(0)
-            Threading.Thread.Sleep(1000)
-            Xdo("mousemove --window " & main & " 100 340 click 1")
-            Assert.True(program.WaitForExit(15000))
+            For i As Integer = 1 To 10
+                Threading.Thread.Sleep(500)
+                Xdo("mousemove --window " & main & " 100 340 click 1")
+                If program.WaitForExit(1500) Then Exit For
+            Next
+            Assert.True(program.HasExited)
         Finally
             If Not program.HasExited Then program.Kill()
         End Try

@@ -29,9 +29,17 @@ Public Class BackUpTests
             Xdo("mousemove --window " & window & " 100 50 click 1")
             Xdo("type " & target)
             Xdo("mousemove --window " & window & " 50 83 click 1")
-            Threading.Thread.Sleep(2000)
-            Xdo("mousemove --window " & window & " 164 64 key Return")
-            Assert.True(program.WaitForExit(10000))
+            ' "BackUp Completed" shows once the archive is written; answering it ends the program.
+            For i As Integer = 1 To 40
+                If Directory.GetFiles(target, "SMGS_*.zip").Length > 0 Then Exit For
+                Threading.Thread.Sleep(250)
+            Next
+            For i As Integer = 1 To 10
+                Threading.Thread.Sleep(500)
+                Xdo("mousemove --window " & window & " 164 64 key Return")
+                If program.WaitForExit(1000) Then Exit For
+            Next
+            Assert.True(program.HasExited)
         Finally
             If Not program.HasExited Then program.Kill()
         End Try
