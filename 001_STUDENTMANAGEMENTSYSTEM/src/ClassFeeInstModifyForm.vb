@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Edits one instalment of a class fee structure: its due date and amount. The caller sets Id,
 ''' InstNo and tDate (the due date shown first); OK stores the change and closes with OK. Concession
-''' says which structure the instalment belongs to; the class fee master passes False.
+''' is set by the caller and not used here.
 ''' </summary>
 Public Class ClassFeeInstModifyForm
     Inherits Form

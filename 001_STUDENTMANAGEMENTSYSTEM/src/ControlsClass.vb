@@ -1,9 +1,9 @@
-''' <summary>Helpers for a screen's controls.</summary>
+''' <summary>Routines for a screen's controls.</summary>
 Public Class ControlsClass
 
     ''' <summary>
-    ''' Empties every entry control inside c, through tab pages and group boxes: text boxes are
-    ''' blanked, lists lose their selection (their items stay), pictures are cleared.
+    ''' Empties the text boxes, combo boxes and picture boxes inside c, through tab pages and group
+    ''' boxes: text boxes are blanked, combos lose their selection (their items stay), pictures are cleared.
     ''' </summary>
     Public Shared Sub ClearControls(ByVal c As Control)
         For Each child As Control In c.Controls

@@ -6,7 +6,7 @@ Imports SMS_ClassLibrary
 ''' progress cards.
 ''' </summary>
 Public Class DuesIntimationSMSForm
-    ''' <summary>Set by the caller before the form loads: AdminNo, StudentName, ClassName, SectionName, then the fee lines, Email and Mobile.</summary>
+    ''' <summary>Set by the caller before the form loads: StudentName, AdminNo, ClassName, SectionName, the fee heads, then Email and Mobile.</summary>
     Public FeeData As DataTable
     Dim mySMSClass As SMSClass
     Dim myMessagesData As New DataTable

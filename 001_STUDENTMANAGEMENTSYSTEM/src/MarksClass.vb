@@ -76,20 +76,4 @@ Public Class MarksClass
         ds.Tables.Add(sorted)
         Return ds
     End Function
-
-    Private Shared Function Num(ByVal v As Object) As Double
-        If IsDBNull(v) OrElse v Is Nothing Then Return 0
-        Return Convert.ToDouble(v)
-    End Function
-
-    Private Shared Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim cmd As New OleDb.OleDbCommand(sql, myCon)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("?", v)
-        Next
-        Dim dt As New DataTable
-        Dim da As New OleDb.OleDbDataAdapter(cmd)
-        da.Fill(dt)
-        Return dt
-    End Function
 End Class

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Values shared by every screen for the whole run, and the helpers that fill lists from a query.
+''' Values shared by every screen for the whole run, and the routines that fill lists from a query.
 ''' </summary>
 Module Mod_Main
     Public acadamicyear As String

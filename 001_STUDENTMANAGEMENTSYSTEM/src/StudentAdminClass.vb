@@ -134,24 +134,6 @@ Public Class StudentAdminClass
         Next
         Return p
     End Function
-
-    Private Shared Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim da As New OleDb.OleDbDataAdapter(sql, myCon)
-        For Each v As Object In values
-            da.SelectCommand.Parameters.AddWithValue("?", v)
-        Next
-        Dim dt As New DataTable
-        da.Fill(dt)
-        Return dt
-    End Function
-
-    Private Shared Function Execute(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Dim cmd As New OleDb.OleDbCommand(sql, myCon)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("?", v)
-        Next
-        Return cmd.ExecuteNonQuery
-    End Function
 End Class
 
 ''' <summary>One student of the admission register (table admission).</summary>

@@ -94,23 +94,4 @@ Public Class SubjectListClass
             Return False
         End Try
     End Function
-
-    Private Shared Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim cmd As New OleDb.OleDbCommand(sql, myCon)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("?", v)
-        Next
-        Dim dt As New DataTable
-        Dim da As New OleDb.OleDbDataAdapter(cmd)
-        da.Fill(dt)
-        Return dt
-    End Function
-
-    Private Shared Function Execute(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Dim cmd As New OleDb.OleDbCommand(sql, myCon)
-        For Each v As Object In values
-            cmd.Parameters.AddWithValue("?", v)
-        Next
-        Return cmd.ExecuteNonQuery
-    End Function
 End Class

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class Transport_FeeClass
 
-    ''' <summary>The class and section's students of the year (admin_no, admin_no1, StudentName).</summary>
+    ''' <summary>The class and section's students of the year, as Extra_FeeClass.GetStudents gives them.</summary>
     Public Shared Function GetStudents(ByVal cls As String, ByVal sec As String, ByVal academicYear As String) As DataTable
         Return Extra_FeeClass.GetStudents(cls, sec, academicYear)
     End Function

@@ -163,6 +163,7 @@ Partial Public Class frmschoolname
             ' Numbering continues after the rows already listed. With 5 subjects present, the
             ' checked ones get 6, 7 and so on.
             Dim i As Integer = mySubjects.Rows.Count + 1
+            ' Over a copy: Mono's list skips items when they are removed during the loop.
             For Each li As ListViewItem In ClassSubjectsListView.CheckedItems.Cast(Of ListViewItem).ToList
                 li.Remove()
                 Dim r As DataRow = mySubjects.NewRow()
@@ -188,6 +189,7 @@ Partial Public Class frmschoolname
             ' Unlike moving checked items, numbering here restarts at 1 whatever mySubjects
             ' already holds.
             Dim i As Integer = 1
+            ' Over a copy: Mono's list skips items when they are removed during the loop.
             For Each li As ListViewItem In ClassSubjectsListView.Items.Cast(Of ListViewItem).ToList
                 li.Remove()
                 Dim r As DataRow = mySubjects.NewRow()

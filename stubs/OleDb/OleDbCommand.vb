@@ -5,13 +5,6 @@ Namespace Global.System.Data.OleDb
     Public NotInheritable Class OleDbCommand
         Inherits Common.DbCommand
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(cmdText As String)
-            CommandText = cmdText
-        End Sub
-
         Public Sub New(cmdText As String, connection As OleDbConnection)
             CommandText = cmdText
             Me.Connection = connection

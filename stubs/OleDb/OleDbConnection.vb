@@ -7,9 +7,6 @@ Namespace Global.System.Data.OleDb
 
         Friend Inner As Mono.Data.Sqlite.SqliteConnection
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(connectionString As String)
             Me.ConnectionString = connectionString
         End Sub

@@ -95,7 +95,7 @@ Public Class Session
     End Sub
 
     Private Sub Handle(type As Byte, status As Byte, m As Byte())
-        If (status And &H18) <> 0 Then   ' a pooled connection taken again: its session settings start afresh
+        If (status And &H18) <> 0 Then   ' a pooled connection taken again: its connection settings start afresh
             Out.NoCount = False
             Out.ResetAck()
         End If

@@ -1,8 +1,8 @@
 ''' <summary>
-''' The small helpers that the fee classes share on the local database: a query with positional (?)
+''' The small routines that the classes share on the local database: a query with positional (?)
 ''' values into a DataTable, a command that returns the rows it changed, and a student's full name.
 ''' </summary>
-Friend Module FeeDb
+Friend Module LocalDb
     Friend Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
         Dim da As New OleDb.OleDbDataAdapter(sql, myCon)
         For Each v As Object In values
