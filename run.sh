@@ -53,7 +53,7 @@ case "$1" in
     status=0; passed=0; failed=0
     for t in 002_DigitalSchoolBackUp/tests 001_STUDENTMANAGEMENTSYSTEM/tests; do
       out=$t/bin/Debug/net48
-      cp "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
+      cp "$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')"/xunit.runner.console/2.9.3/tools/net48/* "$out"/
       dll=$(basename "$(ls $t/*.vbproj)" .vbproj).dll
       (cd "$out" && timeout 1800 mono xunit.console.exe "$dll" -parallel none -noshadow) | tee "$LOGS/test.log" | grep -v "^\s*at " || status=1
       grep -q "Total: " "$LOGS/test.log" || { echo "$dll: the runner ended without its summary"; status=1; }
