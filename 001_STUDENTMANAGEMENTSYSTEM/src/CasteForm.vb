@@ -1,39 +1,25 @@
-''' <summary>
-''' Lists the castes and adds new ones. Closed after an addition, it answers OK, with the whole
-''' list in CastesData.Tables(0) ("casteName") and the caste added last in LastChangedReligion.
-''' </summary>
+''' <summary>The castes ("casteName"); the whole list in CastesData.Tables(0).</summary>
 Public Class CasteForm
-    Public CastesData As DataSet
-    Public LastChangedReligion As String
+    Inherits EntryListForm
 
-    Private Sub CasteForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ShowList()
+    Public Sub New()
+        Text = "CASTE"
+        ListLabel.Text = "Castes"
+        NameLabel.Text = "New caste"
+        DisplayColumn = "casteName"
     End Sub
 
-    Private Sub ShowList()
-        CastesData = CasteClass.GetCastes()
-        EntriesListBox.DataSource = CastesData.Tables(0)
-        EntriesListBox.DisplayMember = "casteName"
-    End Sub
+    Public ReadOnly Property CastesData As DataSet
+        Get
+            Return Data
+        End Get
+    End Property
 
-    ''' <summary>Adds the typed name unless it is blank or listed already, and selects it in the list.</summary>
-    Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
-        Dim name As String = NameTextBox.Text.Trim
-        If name = "" Then Exit Sub
-        If EntriesListBox.FindStringExact(name) < 0 Then
-            CasteClass.Insert(name)
-            LastChangedReligion = name
-            ShowList()
-        End If
-        EntriesListBox.SelectedIndex = EntriesListBox.FindStringExact(name)
-        NameTextBox.Clear()
-    End Sub
+    Protected Overrides Function Entries() As DataSet
+        Return CasteClass.GetCastes()
+    End Function
 
-    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
-        Close()
-    End Sub
-
-    Private Sub CasteForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If LastChangedReligion IsNot Nothing Then DialogResult = Windows.Forms.DialogResult.OK
+    Protected Overrides Sub AddEntry(ByVal name As String)
+        CasteClass.Insert(name)
     End Sub
 End Class

@@ -1,39 +1,25 @@
-''' <summary>
-''' Lists the religions and adds new ones. Closed after an addition, it answers OK, with the whole
-''' list in ReligionsData.Tables(0) ("religion") and the religion added last in LastChangedReligion.
-''' </summary>
+''' <summary>The religions ("religion"); the whole list in ReligionsData.Tables(0).</summary>
 Public Class ReligionForm
-    Public ReligionsData As DataSet
-    Public LastChangedReligion As String
+    Inherits EntryListForm
 
-    Private Sub ReligionForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ShowList()
+    Public Sub New()
+        Text = "RELIGION"
+        ListLabel.Text = "Religions"
+        NameLabel.Text = "New religion"
+        DisplayColumn = "religion"
     End Sub
 
-    Private Sub ShowList()
-        ReligionsData = ReligionClass.GetReligions()
-        EntriesListBox.DataSource = ReligionsData.Tables(0)
-        EntriesListBox.DisplayMember = "religion"
-    End Sub
+    Public ReadOnly Property ReligionsData As DataSet
+        Get
+            Return Data
+        End Get
+    End Property
 
-    ''' <summary>Adds the typed name unless it is blank or listed already, and selects it in the list.</summary>
-    Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
-        Dim name As String = NameTextBox.Text.Trim
-        If name = "" Then Exit Sub
-        If EntriesListBox.FindStringExact(name) < 0 Then
-            ReligionClass.Insert(name)
-            LastChangedReligion = name
-            ShowList()
-        End If
-        EntriesListBox.SelectedIndex = EntriesListBox.FindStringExact(name)
-        NameTextBox.Clear()
-    End Sub
+    Protected Overrides Function Entries() As DataSet
+        Return ReligionClass.GetReligions()
+    End Function
 
-    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
-        Close()
-    End Sub
-
-    Private Sub ReligionForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If LastChangedReligion IsNot Nothing Then DialogResult = Windows.Forms.DialogResult.OK
+    Protected Overrides Sub AddEntry(ByVal name As String)
+        ReligionClass.Insert(name)
     End Sub
 End Class

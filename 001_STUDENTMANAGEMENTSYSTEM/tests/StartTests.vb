@@ -72,11 +72,4 @@ Public Class StartTests
             If Not program.HasExited Then program.Kill()
         End Try
     End Sub
-
-    Private Shared Function Xdo(ByVal args As String) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim output As String = p.StandardOutput.ReadToEnd
-        p.WaitForExit()
-        Return output
-    End Function
 End Class

@@ -26,32 +26,6 @@ Public Class WebExportTests
         Exec("insert into MEDIUM values('English')")
     End Sub
 
-    Private Sub Web(ByVal sql As String, ParamArray values() As Object)
-        Using c As SqlConnection = DBConnectionClass.Connection
-            Dim cmd As New SqlCommand(sql, c)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            c.Open()
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Function WebTable(ByVal sql As String, ParamArray values() As Object) As DataTable
-        Dim t As New DataTable
-        Dim da As New SqlDataAdapter(sql, DBConnectionClass.Connection)
-        For i As Integer = 0 To values.Length - 1
-            da.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
-        Next
-        da.Fill(t)
-        Return t
-    End Function
-
-    ''' <summary>The rows' columns joined: "a|b;a|b".</summary>
-    Private Function Rows(ByVal t As DataTable) As String
-        Return String.Join(";", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
-    End Function
-
     ''' <summary>A grid's table: its column names, then its rows.</summary>
     Private Function Shown(ByVal grid As DataGridView) As String
         Dim t = CType(grid.DataSource, DataTable)

@@ -32,6 +32,35 @@ Public Class WebServer
     End Sub
 End Class
 
+''' <summary>The web database as the tests reach it: SQL with @p0, @p1... values, and rows joined for comparing.</summary>
+Public Module WebDb
+    Public Sub Web(ByVal sql As String, ParamArray values() As Object)
+        Using c As SqlConnection = DBConnectionClass.Connection
+            Dim cmd As New SqlCommand(sql, c)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            c.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Function WebTable(ByVal sql As String, ParamArray values() As Object) As DataTable
+        Dim t As New DataTable
+        Dim da As New SqlDataAdapter(sql, DBConnectionClass.Connection)
+        For i As Integer = 0 To values.Length - 1
+            da.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        da.Fill(t)
+        Return t
+    End Function
+
+    ''' <summary>The rows' columns joined: "a|b;a|b".</summary>
+    Public Function Rows(ByVal t As DataTable) As String
+        Return String.Join(";", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+    End Function
+End Module
+
 ''' <summary>WEB masters and headings against the stand-in; the school is www.sampleschool.edu (web id 1).</summary>
 Public Class WebTests
     Implements IClassFixture(Of WebServer)
@@ -44,32 +73,6 @@ Public Class WebTests
         SchoolInfoClass.GetSchool()
         School_InfoClass.GetSchoolByWebSite(SchoolInfo.Website)
     End Sub
-
-    Private Sub Web(ByVal sql As String, ParamArray values() As Object)
-        Using c As SqlConnection = DBConnectionClass.Connection
-            Dim cmd As New SqlCommand(sql, c)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            c.Open()
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Function WebTable(ByVal sql As String, ParamArray values() As Object) As DataTable
-        Dim t As New DataTable
-        Dim da As New SqlDataAdapter(sql, DBConnectionClass.Connection)
-        For i As Integer = 0 To values.Length - 1
-            da.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
-        Next
-        da.Fill(t)
-        Return t
-    End Function
-
-    ''' <summary>The rows' columns joined: "a|b;a|b".</summary>
-    Private Function Rows(ByVal t As DataTable) As String
-        Return String.Join(";", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
-    End Function
 
     Private Function Open(Of F As Form)(ByVal form As F) As F
         form.Show()

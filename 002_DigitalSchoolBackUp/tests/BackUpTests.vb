@@ -49,13 +49,6 @@ Public Class BackUpTests
         End Using
     End Sub
 
-    Private Shared Function Xdo(ByVal args As String) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim output As String = p.StandardOutput.ReadToEnd
-        p.WaitForExit()
-        Return output
-    End Function
-
     <Fact>
     Public Sub ZipDataStoresTheDatabaseOnly()
         Dim source As String = Directory.CreateDirectory(Path.Combine(Work, "app")).FullName

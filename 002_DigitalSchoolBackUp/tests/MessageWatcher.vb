@@ -25,3 +25,13 @@ Public Class MessageWatcher
         TickTimer.Dispose()
     End Sub
 End Class
+
+''' <summary>Runs xdotool, which types and clicks in a program's windows as a user does; gives its output.</summary>
+Public Module Xdotool
+    Public Function Xdo(ByVal args As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output As String = p.StandardOutput.ReadToEnd
+        p.WaitForExit()
+        Return output
+    End Function
+End Module

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class CasteCategoryForm
+Partial Class EntryListForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -29,7 +29,6 @@ Partial Class CasteCategoryForm
         Me.ListLabel.AutoSize = True
         Me.ListLabel.Location = New System.Drawing.Point(12, 9)
         Me.ListLabel.Name = "ListLabel"
-        Me.ListLabel.Text = "Categories"
         '
         'EntriesListBox
         '
@@ -43,7 +42,6 @@ Partial Class CasteCategoryForm
         Me.NameLabel.AutoSize = True
         Me.NameLabel.Location = New System.Drawing.Point(12, 265)
         Me.NameLabel.Name = "NameLabel"
-        Me.NameLabel.Text = "New category"
         '
         'NameTextBox
         '
@@ -68,7 +66,7 @@ Partial Class CasteCategoryForm
         Me.CloseButton.TabIndex = 3
         Me.CloseButton.Text = "CLOSE"
         '
-        'CasteCategoryForm
+        'EntryListForm
         '
         Me.AcceptButton = Me.AddButton
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
@@ -83,10 +81,9 @@ Partial Class CasteCategoryForm
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "CasteCategoryForm"
+        Me.Name = "EntryListForm"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "CASTE CATEGORY"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
