@@ -153,9 +153,9 @@ Public Class SectionRollNoAllotmentForm
             If Val(StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value) = 0 Then Exit Sub
             ' The value is placed straight into the filter text. Blank, DBNull and anything Val
             ' reads as 0 are turned away above. On a match the cell is cleared rather than
-            ' reverted.
+            ' reverted. Only the other students' rows count: the edited row may already hold the number.
             Dim r() As DataRow = myStudents.Select("rollNo=" & StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value & "")
-            If r.Length > 0 Then
+            If r.Any(Function(x) x IsNot CType(StudentsDataGridView.Rows(e.RowIndex).DataBoundItem, DataRowView).Row) Then
                 MessageBox.Show("Roll No already exists")
                 StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value = DBNull.Value
             End If

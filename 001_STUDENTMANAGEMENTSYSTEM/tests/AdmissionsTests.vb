@@ -164,7 +164,13 @@ Public Class AdmissionsTests
         g.EndEdit()
         Assert.Equal("Roll No already exists", w.Messages.Last)
         Assert.Equal(DBNull.Value, g.Rows(0).Cells("rollNo").Value)
-        g.Rows(0).Cells("rollNo").Value = 7
+        ' A free roll number stays.
+        Dim n = w.Messages.Count
+        g.BeginEdit(True)
+        g.EditingControl.Text = "7"
+        g.EndEdit()
+        Assert.Equal(n, w.Messages.Count)
+        Assert.Equal("7", g.Rows(0).Cells("rollNo").Value.ToString)
         f.SaveButton.PerformClick()
         f.Close()
 
