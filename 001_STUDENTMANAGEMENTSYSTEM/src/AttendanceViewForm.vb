@@ -1,5 +1,7 @@
 Imports System.Data.OleDb
 Public Class AttendanceViewForm
+    ' The upload time whose rows the grid shows; Delete removes that upload.
+    Dim ShownTime As String
 
     Public Sub New()
 
@@ -42,7 +44,8 @@ Public Class AttendanceViewForm
             Dim FeesCols As String = ""
 
             Dim tRow As DataRowView = CType(tTimeComboBox.SelectedItem, DataRowView)
-            Dim dt As DataTable = AttendanceWebClass.GetAttendanceByTime(School_InfoClass.GetSchoolId, tRow.Row("ttDate").ToString)
+            ShownTime = tRow.Row("ttDate").ToString
+            Dim dt As DataTable = AttendanceWebClass.GetAttendanceByTime(School_InfoClass.GetSchoolId, ShownTime)
             FeesDataGridView.DataSource = dt
 
             Dim g As System.Drawing.Graphics = Me.CreateGraphics
@@ -54,6 +57,7 @@ Public Class AttendanceViewForm
                 ' measuring 60 pixels gives a column 85 pixels wide.
                 column.Width = Convert.ToInt32(size.Width) + 25
             Next
+            g.Dispose()
 
             FillReportColumnColor(FeesDataGridView)
 
@@ -75,9 +79,8 @@ Public Class AttendanceViewForm
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         If FeesDataGridView.RowCount > 0 Then
             If MessageBox.Show("Are you sure you want to delete", "", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) = Windows.Forms.DialogResult.Yes Then
-                Dim tRow As DataRowView = CType(tTimeComboBox.SelectedItem, DataRowView)
-
-                If AttendanceWebClass.Delete(School_InfoClass.GetSchoolId, tRow.Row("ttDate").ToString) > 0 Then
+                ' The shown upload, whatever the month and time lists hold now.
+                If AttendanceWebClass.Delete(School_InfoClass.GetSchoolId, ShownTime) > 0 Then
                     MessageLabel.Text = "Data deleted successfully"
                     DeleteButton.Visible = False
 

@@ -54,8 +54,10 @@ Public Class ClassInfoExportForm
             itm.schoolCode = School_InfoClass.GetSchoolId
             itm.className = CType(dr("cls"), String)
 
-            ' A failed insert leaves Status null, so the next click retries that row.
-            If Class_InfoClass.Insert(itm) > 0 Then
+            ' A failed insert leaves Status null, so the next click retries that row. The new
+            ' server Id replaces any deleted one, so Delete reaches the new record.
+            dr("Id") = Class_InfoClass.Insert(itm)
+            If dr("Id") > 0 Then
                 dr("Status") = "Exported"
                 c += 1
             End If

@@ -32,15 +32,15 @@ Public Class Class_InfoClass
         Return _List
     End Function
 
-    ''' <summary>Uploads one class; returns the rows added (1).</summary>
+    ''' <summary>Uploads one class; returns its new id.</summary>
     Public Shared Function Insert(ByVal NewRecord As Class_Info_Properties) As Integer
         Using _conn As SqlClient.SqlConnection = DBConnectionClass.Connection
-            Dim _cmd As New SqlClient.SqlCommand("Insert into Class_Info (schoolCode, className, orderNo) values (@schoolCode, @className, @orderNo)", _conn)
+            Dim _cmd As New SqlClient.SqlCommand("Insert into Class_Info (schoolCode, className, orderNo) values (@schoolCode, @className, @orderNo); Select SCOPE_IDENTITY()", _conn)
             _cmd.Parameters.AddWithValue("@schoolCode", NewRecord.schoolCode)
             _cmd.Parameters.AddWithValue("@className", NewRecord.className)
             _cmd.Parameters.AddWithValue("@orderNo", NewRecord.orderNo)
             _conn.Open()
-            Return _cmd.ExecuteNonQuery
+            Return Convert.ToInt32(_cmd.ExecuteScalar)
         End Using
     End Function
 

@@ -64,6 +64,7 @@ Public Class ConcessionAddForm
                 ShowButton.Text = "Modify"
             End If
         End If
+        CV.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -113,8 +113,8 @@ Public Class DuesIntimationEMailForm
                     EmailsSentClass.Insert(EmailData)
                 End If
 
-                ' The labels show the counts at this moment. Completions that arrive after the
-                ' loop update the counters but not these labels.
+                ' The labels show the counts at this moment; completions that arrive after the
+                ' loop refresh them.
                 SentMessagesLabel.Text = "Sent: " & SentEmails
                 FailedLabel.Text = "Failed: " & FailedEmails
                 ' This lets the labels repaint, and lets queued SendCompleted callbacks, which run
@@ -140,10 +140,10 @@ Public Class DuesIntimationEMailForm
             Dim client As New SmtpClient()
 
             client.Credentials = New System.Net.NetworkCredential(EmailId, Password)
-            ' Any non-zero stored port turns on SSL on port 587. With 0 the client keeps its
-            ' default port and SSL setting.
+            ' Any non-zero stored port is used, with SSL. With 0 the client keeps its default port
+            ' and SSL setting.
             If Port <> 0 Then
-                client.Port = 587
+                client.Port = Port
                 client.EnableSsl = True
             End If
             client.Host = Host
@@ -196,6 +196,9 @@ Public Class DuesIntimationEMailForm
             Next
             SentEmails = SentEmails + 1
         End If
+        ' Completions after the send loop refresh the counts too.
+        SentMessagesLabel.Text = "Sent: " & SentEmails
+        FailedLabel.Text = "Failed: " & FailedEmails
     End Sub
 
     Private Sub EmailComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmailComboBox.SelectionChangeCommitted

@@ -111,6 +111,11 @@ Public Class DuesIntimationSMSForm
         Me.Close()
     End Sub
 
+    ' The phone's port is released with the screen.
+    Private Sub DuesIntimationSMSForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If mySMSClass IsNot Nothing Then mySMSClass.Close()
+    End Sub
+
     Private Sub StudentsDataGridView_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellEnter
         TextBox1.Text = StudentsDataGridView.CurrentRow.Cells("Message").Value.ToString
     End Sub

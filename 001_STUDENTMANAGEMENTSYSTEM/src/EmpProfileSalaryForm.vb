@@ -45,6 +45,7 @@ Public Class EmpProfileSalaryForm
             myDialog.ReportColumns = myReportColumns.Tables(0)
             myDialog.EmpType = TypeComboBox.Text
             myDialog.ShowDialog()
+            myDialog.Dispose()
         End If
 
     End Sub

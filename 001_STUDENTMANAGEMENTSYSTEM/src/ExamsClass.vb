@@ -19,15 +19,15 @@ Public Class ExamsClass
         Return _List
     End Function
 
-    ''' <summary>Uploads one exam name; returns the rows added (1).</summary>
+    ''' <summary>Uploads one exam name; returns its new id.</summary>
     Public Shared Function Insert(ByVal NewRecord As Exams_Properties) As Integer
         Using _conn As SqlClient.SqlConnection = DBConnectionClass.Connection
-            Dim _cmd As New SqlClient.SqlCommand("Insert into Exams (schoolCode, examName, orderNo) values (@schoolCode, @examName, @orderNo)", _conn)
+            Dim _cmd As New SqlClient.SqlCommand("Insert into Exams (schoolCode, examName, orderNo) values (@schoolCode, @examName, @orderNo); Select SCOPE_IDENTITY()", _conn)
             _cmd.Parameters.AddWithValue("@schoolCode", NewRecord.schoolCode)
             _cmd.Parameters.AddWithValue("@examName", NewRecord.examName)
             _cmd.Parameters.AddWithValue("@orderNo", NewRecord.orderNo)
             _conn.Open()
-            Return _cmd.ExecuteNonQuery
+            Return Convert.ToInt32(_cmd.ExecuteScalar)
         End Using
     End Function
 

@@ -37,7 +37,9 @@ Public Class ExamsExportForm
             exams.orderNo = Convert.ToInt32(items.Item("OrderNo"))
             exams.schoolCode = School_InfoClass.GetSchoolId
             exams.examName = items.Item("examName")
-            If ExamsClass.Insert(exams) > 0 Then
+            ' The new server Id replaces any deleted one, so Delete reaches the new record.
+            items.Item("Id") = ExamsClass.Insert(exams)
+            If items.Item("Id") > 0 Then
                 items.Item("Status") = "Exported"
                 totalExport += 1
             End If
@@ -51,6 +53,11 @@ Public Class ExamsExportForm
     Private Sub ClassDataGridView_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ClassDataGridView.CellContentClick
         ' Column 3 is the Delete button; cell 0 is the hidden Id and cell 2 is Status.
         If e.ColumnIndex = 3 Then
+            ' An exam that was never matched on the server has no Id, so there is nothing to
+            ' delete.
+            If IsDBNull(ClassDataGridView.CurrentRow.Cells(0).Value) Then
+                Return
+            End If
             Dim Index As Integer = CType(ClassDataGridView.CurrentRow.Cells(0).Value, Integer)
             Dim ReturnResult As Integer = ExamsClass.Delete(Index)
             If ReturnResult = 1 Then

@@ -104,10 +104,6 @@ Public Class FeeDailyTransBetweenForm
             For i = 3 To myDailyFees.Columns.Count - 1
                 myDailyFees.Columns(i).AutoIncrementSeed = myDailyFees.Columns(i).Caption.Length
             Next
-            ' Renamed before filtering, so the filter below matches "Extra Fee", not "ExtraFee".
-            ' Throws if the query returns no ExtraFee column.
-            myDailyFees.Columns("ExtraFee").ColumnName = "Extra Fee"
-
             ' SelectedColumns is set by FillColumns during Show; an empty string prints every
             ' column.
             If SelectedColumns.Length > 0 Then
@@ -126,6 +122,9 @@ Public Class FeeDailyTransBetweenForm
                 Loop While ColumnRemoved
                 myDailyFees.AcceptChanges()
             End If
+            ' Renamed after filtering: the saved selection holds the name "ExtraFee" that Show
+            ' lists.
+            If myDailyFees.Columns.Contains("ExtraFee") Then myDailyFees.Columns("ExtraFee").ColumnName = "Extra Fee"
 
             ' Without LaserPrint the report is written to Report.txt and sent to PrintCom;
             ' otherwise a PDF is generated.
@@ -169,8 +168,8 @@ Public Class FeeDailyTransBetweenForm
                 ColAlign = New Single() {12, 2, 30, 12, 10, 2, 32}
 
                 ReDim ColWidth(myDailyFees.Columns.Count - 1)
-                ' Each column gets the same share, e.g. 5 columns give 100 / 4 = 25 each.
-                TotalWidth = 100 / (myDailyFees.Columns.Count - 1)
+                ' Each column gets the same share, e.g. 5 columns give 100 / 5 = 20 each.
+                TotalWidth = 100 / myDailyFees.Columns.Count
                 For i = 0 To myDailyFees.Columns.Count - 1
                     ColWidth(i) = TotalWidth
                 Next

@@ -6,8 +6,9 @@ Public Class FeeIntimationLettersForm
         mydata = ClsClass.GroupClassSections
         For Each row As DataRow In mydata.Rows
             ' Each Class value holds the class and section joined by the first "-". A value with
-            ' no "-" makes Substring throw.
-            ClassListView.Items.Add(row.Item("Class").ToString.Substring(0, row.Item("Class").ToString.IndexOf("-")))
+            ' no "-" makes Substring throw. A class is listed once, whatever its sections.
+            Dim cls As String = row.Item("Class").ToString.Substring(0, row.Item("Class").ToString.IndexOf("-"))
+            If Not ClassListView.Items.Cast(Of ListViewItem).Any(Function(i) i.Text = cls) Then ClassListView.Items.Add(cls)
             ' A section name is added only when it is not already listed.
             If SectionListView.FindItemWithText(row.Item("Class").ToString.Substring(row.Item("Class").ToString.IndexOf("-") + 1)) Is Nothing Then SectionListView.Items.Add(row.Item("Class").ToString.Substring(row.Item("Class").ToString.IndexOf("-") + 1))
         Next

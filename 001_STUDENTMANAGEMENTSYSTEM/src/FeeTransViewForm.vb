@@ -20,10 +20,8 @@ Public Class FeeTransViewForm
 
     Private Sub DELETEToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DELETEToolStripMenuItem.Click
 
-        Dim ID As Integer
-
-        ID = Fee_TransactionClass.Delete(FeeDataGridView.CurrentRow.Cells(0).Value)
-        If ID > 0 Then ShowButton_Click(Nothing, Nothing)
+        ' The grid's Delete button path: it asks first and records the cancelled receipt.
+        FeeDataGridView_CellContentClick(Nothing, New DataGridViewCellEventArgs(7, FeeDataGridView.CurrentRow.Index))
 
     End Sub
     Private Sub FeeDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FeeDataGridView.CellContentClick
@@ -148,6 +146,11 @@ Public Class FeeTransViewForm
             AdminNoTextBox.Tag = s.admin_no
             StudentName = s.first_name
             ClassSec = s.yea + "/" + s.sec
+        Else
+            ' An unknown number clears the student picked before.
+            AdminNoTextBox.Tag = Nothing
+            StudentName = ""
+            ClassSec = ""
         End If
     End Sub
     Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click

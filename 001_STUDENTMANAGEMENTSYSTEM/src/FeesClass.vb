@@ -93,7 +93,7 @@ Public Class FeesClass
                 Dim _List As New List(Of Fees_Properties)
                 While _dr.Read
                     Dim _rec As New Fees_Properties
-                    _rec.id = Convert.ToInt16(_dr("id"))
+                    _rec.id = Convert.ToInt32(_dr("id"))
                     _rec.col1 = _dr("col1").ToString
                     _rec.col2 = _dr("col2").ToString
                     _rec.col3 = _dr("col3").ToString
@@ -140,12 +140,13 @@ Public Class FeesClass
         End Using
     End Function
     ''' <summary>
-    ''' Lists the distinct ttDate values for the current school, one row per date, newest first.
+    ''' Lists the distinct ttDate values for the current school whose tDate falls in tDate's month,
+    ''' one row per date, newest first.
     ''' </summary>
     Public Shared Function GetFeeUploads(ByVal tDate As Date) As DataTable
         Dim _dTable As New DataTable
         Dim _endDate As Date = tDate.AddMonths(1)
-        Dim _Dad As New SqlDataAdapter("Select ttDate from Fees Where schoolCode=" & STUDENTMANAGEMENTSYSTEM.School_InfoClass.GetSchoolId & " and tDate between '" & tDate.Year & "-" & tDate.Month & "-01 00:00:00:000' and '" & _endDate.Year & "-" & _endDate.Month & "-01 23:59:00:000' group by ttDate", DBConnectionClass.Connection)
+        Dim _Dad As New SqlDataAdapter("Select ttDate from Fees Where schoolCode=" & STUDENTMANAGEMENTSYSTEM.School_InfoClass.GetSchoolId & " and tDate >= '" & tDate.Year & "-" & tDate.Month & "-01 00:00:00:000' and tDate < '" & _endDate.Year & "-" & _endDate.Month & "-01 00:00:00:000' group by ttDate", DBConnectionClass.Connection)
         _Dad.Fill(_dTable)
 
         ' ttDate is copied into a typed Date column so the sort below orders by time, whatever
@@ -163,12 +164,12 @@ Public Class FeesClass
         Return _dTable2
     End Function
     ''' <summary>
-    ''' The left join keeps fee rows whose AdminNo has no student. For those rows StudentName is
-    ''' DBNull.
+    ''' The left join keeps fee rows whose AdminNo has no student of the school. For those rows
+    ''' StudentName is DBNull.
     ''' </summary>
     Public Shared Function GetFeeByTime(ByVal tDate As String) As DataTable
         Dim _dTable As New DataTable
-        Dim _Dad As New SqlDataAdapter("Select f.AdminNo, s.StudentName, f.col1, f.col2, f.col3, f.col4, f.col5, f.col6, f.col7, f.col8, f.col9, f.col10 from (Fees f LEFT JOIN Students s ON f.AdminNo=s.AdminNo) Where f.schoolCode=@schoolCode and f.ttDate=@tDate", DBConnectionClass.Connection)
+        Dim _Dad As New SqlDataAdapter("Select f.AdminNo, s.StudentName, f.col1, f.col2, f.col3, f.col4, f.col5, f.col6, f.col7, f.col8, f.col9, f.col10 from (Fees f LEFT JOIN Students s ON f.AdminNo=s.AdminNo and s.schoolCode=f.schoolCode) Where f.schoolCode=@schoolCode and f.ttDate=@tDate", DBConnectionClass.Connection)
         _Dad.SelectCommand.Parameters.AddWithValue("@schoolCode", STUDENTMANAGEMENTSYSTEM.School_InfoClass.GetSchoolId)
         _Dad.SelectCommand.Parameters.AddWithValue("@tDate", tDate)
         ' Fill opens the unopened connection itself and closes it again afterwards.

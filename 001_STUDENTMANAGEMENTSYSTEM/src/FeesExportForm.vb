@@ -59,11 +59,13 @@ Public Class FeesExportForm
 
         myDailyFees.AcceptChanges()
 
+        Dim ordinal As Integer = 0
         For Each myRCol As FeeReceipts_Cols_Properties In myRcols
             For Each myCol As DataColumn In myDailyFees.Columns
                 If myCol.ColumnName = myRCol.colHead Then
-                    ' orderNo is 1-based; a value beyond the column count throws.
-                    myCol.SetOrdinal(myRCol.orderNo - 1)
+                    ' The headings come by orderNo, so each column found takes the next place.
+                    myCol.SetOrdinal(ordinal)
+                    ordinal += 1
                     Exit For
                 End If
             Next
@@ -71,6 +73,8 @@ Public Class FeesExportForm
 
         If myDailyFees.Rows.Count > 0 Then
             ExportButton.Visible = True
+        Else
+            ExportButton.Visible = False
         End If
 
         FeesDataGridView.DataSource = myDailyFees

@@ -82,12 +82,13 @@ Public Class FeesTotalExportForm
             End If
         Next
         myDailyFees.AcceptChanges()
+        Dim ordinal As Integer = 0
         For Each feena As Fees_Cols_Properties In fCols
             For Each myCol As DataColumn In myDailyFees.Columns
                 If myCol.ColumnName = feena.colHead Then
-                    ' orderNo is 1-based and must not exceed the remaining column count, or
-                    ' SetOrdinal throws.
-                    myCol.SetOrdinal(feena.orderNo - 1)
+                    ' The headings come by orderNo, so each column found takes the next place.
+                    myCol.SetOrdinal(ordinal)
+                    ordinal += 1
                     Exit For
                 End If
             Next
@@ -95,6 +96,8 @@ Public Class FeesTotalExportForm
 
         If myDailyFees.Rows.Count > 0 Then
             ExportButton.Visible = True
+        Else
+            ExportButton.Visible = False
         End If
         FeesDataGridView.DataSource = myDailyFees
         FillReportColumnColor(FeesDataGridView)

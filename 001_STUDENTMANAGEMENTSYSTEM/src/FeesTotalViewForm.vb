@@ -2,6 +2,8 @@
 ''' Lists the fee rows of one class. Delete removes that class's fees for the current school.
 ''' </summary>
 Public Class FeesTotalViewForm
+    ' The class whose fees the grid shows; Delete removes that class's fees.
+    Dim ShownClassId As Integer
     Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -37,7 +39,8 @@ Public Class FeesTotalViewForm
         cols = Fees_ColsClass.GetFeesCols
         admcol = ""
         ' SelectedValue is the class "id", set as ValueMember on load.
-        dt = FeesClass.GetFeeByClass(Convert.ToInt32(ClassComboBox.SelectedValue))
+        ShownClassId = Convert.ToInt32(ClassComboBox.SelectedValue)
+        dt = FeesClass.GetFeeByClass(ShownClassId)
         Dim tempFeeDataTable As New DataTable
         For Each col As Fees_Cols_Properties In cols
             dc = New DataColumn(col.colName, GetType(String))
@@ -72,6 +75,7 @@ Public Class FeesTotalViewForm
             ' Heading width plus 25 pixels, e.g. a measured 60.4 gives 85.
             col.Width = Convert.ToInt32(s.Width) + 25
         Next
+        g.Dispose()
         modCommon.FillReportColumnColor(FeesDataGridView)
         Me.Cursor = Cursors.Default
         ViewButton.Enabled = True
@@ -89,9 +93,9 @@ Public Class FeesTotalViewForm
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         If FeesDataGridView.RowCount > 0 Then
             If MessageBox.Show("Are you sure you want to delete", "", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
-                ' Uses the class selected at click time. The change is reported only when the
-                ' server returns more than zero.
-                If FeesClass.DeleteByClass(School_InfoClass.GetSchoolId, Convert.ToInt32(ClassComboBox.SelectedValue)) > 0 Then
+                ' Uses the class the grid shows. The change is reported only when the server
+                ' returns more than zero.
+                If FeesClass.DeleteByClass(School_InfoClass.GetSchoolId, ShownClassId) > 0 Then
                     MessageLabel.Text = "Data deleted successfully"
                     DeleteButton.Visible = False
                     FeesDataGridView.DataSource = Nothing

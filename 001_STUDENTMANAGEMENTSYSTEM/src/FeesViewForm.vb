@@ -3,6 +3,8 @@
 ''' the current school.
 ''' </summary>
 Public Class FeesViewForm
+    ' The upload time whose rows the grid shows; Delete removes that upload.
+    Dim ShownTime As String
     Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -48,7 +50,8 @@ Public Class FeesViewForm
         admcol = ""
         drv = tTimeComboBox.SelectedItem
         ' The same ttDate value from the selected row is the key that Delete sends.
-        dt = FeeReceiptsClass.GetReceiptByTime(drv.Row("ttDate").ToString)
+        ShownTime = drv.Row("ttDate").ToString
+        dt = FeeReceiptsClass.GetReceiptByTime(ShownTime)
         Dim tempFeeReceiptDataTable As New DataTable
         For Each col As FeeReceipts_Cols_Properties In cols
             ' Columns are named by colName so the row copy below can address them. Every column
@@ -85,6 +88,7 @@ Public Class FeesViewForm
             ' Heading width plus 25 pixels of padding, e.g. a measured 60.4 gives 85.
             col.Width = Convert.ToInt32(s.Width) + 25
         Next
+        g.Dispose()
         modCommon.FillReportColumnColor(FeesDataGridView)
         Me.Cursor = Cursors.Default
         ViewButton.Enabled = True
@@ -102,10 +106,8 @@ Public Class FeesViewForm
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         If FeesDataGridView.RowCount > 0 Then
             If MessageBox.Show("Are you sure you want to delete", "", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
-                Dim x As DataRowView
-                x = tTimeComboBox.SelectedItem
-
-                If FeeReceiptsClass.Delete(School_InfoClass.GetSchoolId, x.Row("ttDate").ToString) > 0 Then
+                ' The shown upload, whatever the month and time lists hold now.
+                If FeeReceiptsClass.Delete(School_InfoClass.GetSchoolId, ShownTime) > 0 Then
                     MessageLabel.Text = "Data deleted successfully"
                     DeleteButton.Visible = False
                     ' Refreshes the time list so the deleted upload drops out.

@@ -1,6 +1,8 @@
 Public Class MarksExportForm
     Dim myMarksData As DataTable
     Dim UploadsNo As Integer = 0
+    ' The class and exam whose marks the grid shows; Export uploads them under these.
+    Dim ShownClassId, ShownExamId As Integer
 
     Private Sub ProfilesExportForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Items_Add_Query("select MEDIUM from MEDIUM", MediumComboBox, 0, ControlNameAddEnum.ComboBox, 1)
@@ -96,19 +98,23 @@ Public Class MarksExportForm
         Next
         myMarksData.AcceptChanges()
 
+        Dim ordinal As Integer = 0
         For Each Xj As Marks_Cols_Properties In xList
             For Each myCol As DataColumn In myMarksData.Columns
                 If myCol.ColumnName = Xj.colHead Then
-                    ' orderNo is 1-based, so orderNo 1 moves the column to ordinal 0. Moves run in
-                    ' list order, and a later move can shift a column placed earlier.
-                    myCol.SetOrdinal(Xj.orderNo - 1)
+                    ' The list comes by orderNo, so each column found takes the next place, even
+                    ' when fields without a heading leave gaps in the order numbers.
+                    myCol.SetOrdinal(ordinal)
+                    ordinal += 1
                     Exit For
                 End If
             Next
         Next
 
 
-        If myMarksData.Rows.Count > 0 Then ExportButton.Visible = True
+        If myMarksData.Rows.Count > 0 Then ExportButton.Visible = True Else ExportButton.Visible = False
+        ShownClassId = Convert.ToInt32(ClassComboBox.SelectedValue)
+        ShownExamId = Convert.ToInt32(ExamComboBox.SelectedValue)
         ProfilesDataGridView.DataSource = myMarksData
         FillReportColumnColor(ProfilesDataGridView)
 
@@ -137,8 +143,8 @@ Public Class MarksExportForm
             myData = New Marks_Properties
             myData.schoolCode = School_InfoClass.GetSchoolId
 
-            myData.classId = Convert.ToInt32(ClassComboBox.SelectedValue)
-            myData.examId = Convert.ToInt32(ExamComboBox.SelectedValue)
+            myData.classId = ShownClassId
+            myData.examId = ShownExamId
             For Each col As DataColumn In dtCopy.Columns
                 ' Columns whose caption matches none of these names are skipped for this row.
                 If col.Caption = "AdminNo" Then

@@ -71,8 +71,9 @@ Public Class MarksHeadingsForm
             Dim i As Integer = 0
             For Each row1 As DataGridViewRow In ProfileHeadingsDataGridView.Rows
                 ' Cells(2) is colHeadCombo by the designer's column order; reordering the grid
-                ' columns changes which cell is locked.
-                If Not IsDBNull(row1.Cells(2).Value) Then
+                ' columns changes which cell is locked. A field with no saved heading holds "" and
+                ' stays open.
+                If Not IsDBNull(row1.Cells(2).Value) AndAlso row1.Cells(2).Value <> "" Then
                     row1.Cells(2).ReadOnly = True
 
                 End If

@@ -1,4 +1,6 @@
 Public Class MarksViewForm
+    ' The class and exam whose marks the grid shows; Delete removes those marks.
+    Dim ShownClassId, ShownExamId As Integer
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -44,7 +46,9 @@ Public Class MarksViewForm
 
             Dim AdminNoCap As String = ""
 
-            DT = MarksWebClass.GetMarksByClass(Convert.ToInt32(ClassComboBox.SelectedValue), Convert.ToInt32(ExamComboBox.SelectedValue))
+            ShownClassId = Convert.ToInt32(ClassComboBox.SelectedValue)
+            ShownExamId = Convert.ToInt32(ExamComboBox.SelectedValue)
+            DT = MarksWebClass.GetMarksByClass(ShownClassId, ShownExamId)
             DT1 = New DataTable
 
             For Each marksCol As Marks_Cols_Properties In marksCols
@@ -86,6 +90,7 @@ Public Class MarksViewForm
                 ' 60 + 25 = 85.
                 C.Width = Convert.ToInt32(S.Width) + 25
             Next
+            G.Dispose()
 
             FillReportColumnColor(MarksDataGridView)
 
@@ -105,8 +110,8 @@ Public Class MarksViewForm
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         If MarksDataGridView.RowCount > 0 Then
             If MessageBox.Show("Are you sure you want to delete", "", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
-                ' The grid clears only when the server reports deleted rows.
-                If MarksWebClass.Delete(School_InfoClass.GetSchoolId, Convert.ToInt32(ClassComboBox.SelectedValue), Convert.ToInt32(ExamComboBox.SelectedValue)) > 0 Then
+                ' The marks the grid shows; it clears only when the server reports deleted rows.
+                If MarksWebClass.Delete(School_InfoClass.GetSchoolId, ShownClassId, ShownExamId) > 0 Then
                     DeleteButton.Visible = False
                     MarksDataGridView.DataSource = Nothing
                     MessageLabel.Text = "Data deleted successfully"

@@ -83,12 +83,14 @@ Public Class ProfilesExportForm
 
 
         ' Desire order of columns.
+        Dim ordinal As Integer = 0
         For Each row As Students_Cols_Properties In studentCols
             For Each col As DataColumn In myAdmissions.Columns
                 If col.ColumnName = row.colHead Then
-                    ' orderNo counts from 1 and must stay within the remaining column count, or
-                    ' SetOrdinal throws.
-                    col.SetOrdinal(row.orderNo - 1)
+                    ' The headings come by orderNo, so each column found takes the next place,
+                    ' even when fields without a heading leave gaps in the order numbers.
+                    col.SetOrdinal(ordinal)
+                    ordinal += 1
                     Exit For
                 End If
             Next
@@ -96,6 +98,8 @@ Public Class ProfilesExportForm
 
         If myAdmissions.Rows.Count > 0 Then
             ExportButton.Visible = True
+        Else
+            ExportButton.Visible = False
         End If
 
         ProfilesDataGridView.DataSource = myAdmissions

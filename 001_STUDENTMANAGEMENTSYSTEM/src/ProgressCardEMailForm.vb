@@ -72,7 +72,7 @@ Public Class ProgressCardEMailForm
             myRows = Rankings.Tables("StudentsMarks").Select("AdminNo='" & dr("admin_no") & "'")
             MarksData = ""
             For Each dr1 As DataRow In myRows
-                MarksHeader = ""
+                MarksHeader = "<tr style='font-weight:bold'>"
                 MarksData = MarksData & "<tr>"
                 For i As Integer = 0 To Rankings.Tables("StudentsMarks").Columns.Count - 1
                     ' AdminNo is only the key used to pick this student's rows, so it is left out
@@ -102,7 +102,7 @@ Public Class ProgressCardEMailForm
                 Next
                 MarksData = MarksData & "</tr>"
             Next
-            MarksTable = MarksTable + MarksHeader + MarksData + "</table>"
+            MarksTable = MarksTable + MarksHeader + "</tr>" + MarksData + "</table>"
             ' The table appears only if the template contains the text InsertTable.
             Message = Message.Replace("InsertTable", MarksTable)
 
@@ -187,10 +187,10 @@ Public Class ProgressCardEMailForm
 
             Dim SmtpMail As New SmtpClient()
             SmtpMail.Credentials = New System.Net.NetworkCredential(EmailId, Password)
-            ' Any nonzero stored port sends on 587 with SSL. Zero keeps the client's default port
+            ' Any nonzero stored port is used, with SSL. Zero keeps the client's default port
             ' without SSL.
             If Port <> 0 Then
-                SmtpMail.Port = 587
+                SmtpMail.Port = Port
                 SmtpMail.EnableSsl = True
             End If
             SmtpMail.Host = Host
@@ -205,7 +205,8 @@ Public Class ProgressCardEMailForm
             Return True
         Catch ex As Exception
             ' Every row with this address gets the same status.
-            Dim myRows() As DataRow = myEmailsData.Select("Email='" & ToEmail & "'")
+            ' Quotes are doubled for the Select filter syntax.
+            Dim myRows() As DataRow = myEmailsData.Select("Email='" & ToEmail.Replace("'", "''") & "'")
             For Each dr As DataRow In myRows
                 dr("status") = ex.Message
             Next
@@ -223,7 +224,7 @@ Public Class ProgressCardEMailForm
 
         If e.Cancelled Then
             myMessage = String.Format("[{0}] Send canceled.", Subject)
-            myFailedRows = myEmailsData.Select("Email='" + MyMail.To(0).Address + "'")
+            myFailedRows = myEmailsData.Select("Email='" + MyMail.To(0).Address.Replace("'", "''") + "'")
             For Each dr1 As DataRow In myFailedRows
                 dr1("status") = myMessage
             Next
@@ -232,18 +233,21 @@ Public Class ProgressCardEMailForm
         If e.Error IsNot Nothing Then
             myMessage = String.Format("[{0}] {1}", _
                 Subject, e.Error.ToString())
-            myFailedRows = myEmailsData.Select("Email='" + MyMail.To(0).Address + "'")
+            myFailedRows = myEmailsData.Select("Email='" + MyMail.To(0).Address.Replace("'", "''") + "'")
             For Each dr1 As DataRow In myFailedRows
                 dr1("status") = myMessage
             Next
             FailedEmails = FailedEmails + 1
         Else
-            myFailedRows = myEmailsData.Select("Email='" + MyMail.To(0).Address + "'")
+            myFailedRows = myEmailsData.Select("Email='" + MyMail.To(0).Address.Replace("'", "''") + "'")
             For Each dr1 As DataRow In myFailedRows
                 dr1("status") = "Sent"
             Next
             SentEmails = SentEmails + 1
         End If
+        ' Completions after the send loop refresh the counts too.
+        SentMessagesLabel.Text = "Sent: " & SentEmails
+        FailedLabel.Text = "Failed: " & FailedEmails
     End Sub
 
     Private Sub EmailComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmailComboBox.SelectionChangeCommitted
@@ -271,6 +275,7 @@ Public Class ProgressCardEMailForm
             Dim EmailPreview As New EmailPreviewForm
             EmailPreview.Message = m
             EmailPreview.ShowDialog()
+            EmailPreview.Dispose()
         End If
     End Sub
 

@@ -178,6 +178,11 @@ Public Class ProgressCardSMSForm
         Me.Close()
     End Sub
 
+    ' The phone's port is released with the screen.
+    Private Sub ProgressCardSMSForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If mySMSClass IsNot Nothing Then mySMSClass.Close()
+    End Sub
+
     Private Sub StudentsDataGridView_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellEnter
         ' The Message cell can be read even while its column is hidden.
         TextBox1.Text = StudentsDataGridView.CurrentRow.Cells("Message").Value.ToString

@@ -133,7 +133,7 @@ Public Class ProgressCardSingleEMailForm
                     EmailsSentClass.Insert(EmailSend)
                 End If
                 ' These counters change only in SendCompleted and in SendEmail's catch block, so
-                ' the labels can lag behind the loop.
+                ' the labels can lag behind the loop until SendCompleted refreshes them.
                 SentMessagesLabel.Text = "Sent: " & SentEmails
                 FailedLabel.Text = "Failed: " & FailedEmails
                 ' Lets queued SendCompleted callbacks and label repaints run on the UI thread
@@ -161,10 +161,10 @@ Public Class ProgressCardSingleEMailForm
 
             Dim client As New SmtpClient()
             client.Credentials = New System.Net.NetworkCredential(EmailId, Password)
-            ' Any non-zero stored port sends on 587 with SSL. Zero keeps the client's default port
+            ' Any non-zero stored port is used, with SSL. Zero keeps the client's default port
             ' without SSL.
             If Port <> 0 Then
-                client.Port = 587
+                client.Port = Port
                 client.EnableSsl = True
             End If
             client.Host = Host
@@ -214,6 +214,9 @@ Public Class ProgressCardSingleEMailForm
             SentEmails += 1
 
         End If
+        ' Completions after the send loop refresh the counts too.
+        SentMessagesLabel.Text = "Sent: " & SentEmails
+        FailedLabel.Text = "Failed: " & FailedEmails
     End Sub
 
     Private Sub EmailComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmailComboBox.SelectionChangeCommitted
@@ -243,6 +246,7 @@ Public Class ProgressCardSingleEMailForm
             Dim EmailPreviewForm As New EmailPreviewForm
             EmailPreviewForm.Message = MessageText
             EmailPreviewForm.ShowDialog()
+            EmailPreviewForm.Dispose()
         End If
     End Sub
 

@@ -24,12 +24,14 @@ Public Class SchoolFeeStructureForm
             ' here.
             ParticularsDataGridView.Columns(i).Tag = myParticularsData.Columns(i).Caption
         Next
+        myGraph.Dispose()
         'Add the button column after each column
         Dim myColumnString As String = ""
         For i As Integer = 1 To ParticularsDataGridView.Columns.Count - 2
             myColumnString &= Convert.ToString(i + 1) & ","
         Next
-        ' Needs at least three grid columns, or the list is empty.
+        ' With fewer than three grid columns (no fee head yet) no column takes a button.
+        If myColumnString = "" Then Exit Sub
         myColumnString = myColumnString.Substring(0, myColumnString.Length - 1)
         Dim index As Integer = 0
         For Each myVal As String In myColumnString.Split(",")
@@ -45,7 +47,8 @@ Public Class SchoolFeeStructureForm
         Next
     End Sub
     Private Sub ParticularsDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ParticularsDataGridView.CellContentClick
-        If ParticularsDataGridView.CurrentRow.Cells(e.ColumnIndex).Value.ToString = "..." Then
+        ' The blank new row's cells hold Nothing, which Convert.ToString reads as "".
+        If Convert.ToString(ParticularsDataGridView.CurrentRow.Cells(e.ColumnIndex).Value) = "..." Then
             Dim myClassName As String = ParticularsDataGridView.CurrentRow.Cells(0).Value
             ' The fee column sits just left of its button, and its Tag holds the data column
             ' caption.

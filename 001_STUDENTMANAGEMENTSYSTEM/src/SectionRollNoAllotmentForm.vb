@@ -59,8 +59,10 @@ Public Class SectionRollNoAllotmentForm
 
     Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
         If Not myStudents Is Nothing Then
-            ' These removals and the renames below change the same table the grid and Save use.
-            ' They hold only until the reload at the end of this block.
+            ' The removals and renames below change a copy, so the grid and Save keep the table
+            ' with the unsaved edits; it is put back at the end of this block.
+            Dim shownStudents As DataTable = myStudents
+            myStudents = myStudents.Copy
             myStudents.Columns.Remove("grp")
             myStudents.Columns.Remove("yea")
             If LaserPrint = False Then
@@ -139,10 +141,8 @@ Public Class SectionRollNoAllotmentForm
                     PDFReportClass.GenerateReport(myStudents, "Section Allotment", cellsWidth, cols, t, Nothing, Nothing, "A4")
                 End If
             End If
-            ' Printing removed and renamed columns in myStudents, so this reload is needed.
-            ' Without it a second Print fails because "grp" is already gone, and Save would
-            ' receive the trimmed table.
-            ShowButton_Click(Nothing, Nothing)
+            ' Printing removed and renamed columns in the copy only.
+            myStudents = shownStudents
         End If
     End Sub
 
@@ -185,21 +185,22 @@ Public Class SectionRollNoAllotmentForm
     End Sub
 
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
-        If StartingNoTextBox.Text = String.Empty Then
+        If Not Integer.TryParse(StartingNoTextBox.Text, Nothing) Then
             MessageBox.Show("Starting Roll No is required")
             Exit Sub
         End If
+        ' Nothing is loaded until a class is chosen.
+        If myStudents Is Nothing Then Exit Sub
         Dim r() As DataRow
         If SortComboBox.Text = "Admin No" Then
-            ' This needs myStudents loaded by ShowButton_Click; there is no null check here.
             r = myStudents.Select("", "admin_no1")
         ElseIf SortComboBox.Text = "Student Name" Then
             r = myStudents.Select("", "StudentName")
         Else
             r = myStudents.Select("", "gender")
         End If
-        ' Convert.ToInt32 throws on non-numeric text. Numbers follow the Select sort order, not
-        ' the grid order. For example, start 5 with three rows gives 5, 6, 7.
+        ' The text was checked to be a whole number above. Numbers follow the Select sort order,
+        ' not the grid order. For example, start 5 with three rows gives 5, 6, 7.
         Dim k As Integer = Convert.ToInt32(StartingNoTextBox.Text)
         For Each row As DataRow In r
             row("rollNo") = k

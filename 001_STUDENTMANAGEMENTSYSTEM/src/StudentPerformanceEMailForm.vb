@@ -51,7 +51,7 @@ Public Class StudentPerformanceEMailForm
         For Each row As DataRow In Rankings.Tables("Classes").Rows
             ' The caption cells are rebuilt for every row, so the table ends up with one set of
             ' captions rather than one per row.
-            SMSTitle = ""
+            SMSTitle = "<tr style='font-weight:bold'>"
             ' now the data
             SMSData = SMSData & "<tr>"
             For c As Integer = 0 To Rankings.Tables("Classes").Columns.Count - 1
@@ -70,7 +70,7 @@ Public Class StudentPerformanceEMailForm
 
             SMSData = SMSData & "</tr>"
         Next
-        table = table & SMSTitle & SMSData & "</table>"
+        table = table & SMSTitle & "</tr>" & SMSData & "</table>"
 
         ' The results table goes wherever the template contains the literal marker InsertTable.
         smessage = smessage.Replace("InsertTable", table)
@@ -153,10 +153,10 @@ Public Class StudentPerformanceEMailForm
             Dim client As New SmtpClient
             client.Credentials = New System.Net.NetworkCredential(EmailId, Password)
 
-            ' Any non-zero stored port means port 587 with SSL. A zero port keeps the SmtpClient
+            ' Any non-zero stored port is used, with SSL. A zero port keeps the SmtpClient
             ' defaults.
             If Port <> 0 Then
-                client.Port = 587
+                client.Port = Port
                 client.EnableSsl = True
             End If
             client.Host = Host
@@ -206,7 +206,9 @@ Public Class StudentPerformanceEMailForm
             Next
             SentEmails = SentEmails + 1
         End If
-
+        ' Completions after the send loop refresh the counts too.
+        SentMessagesLabel.Text = "Sent: " & SentEmails
+        FailedLabel.Text = "Failed: " & FailedEmails
     End Sub
     Private Sub EmailComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmailComboBox.SelectionChangeCommitted
         If EmailComboBox.SelectedIndex >= 0 Then

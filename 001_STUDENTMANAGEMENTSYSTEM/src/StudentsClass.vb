@@ -206,7 +206,7 @@ Public Class StudentsClass
                 If dr.HasRows Then
                     dr.Read()
                     Dim studentInfo As New Students_Properties
-                    studentInfo.id = Convert.ToInt16(dr.Item("id"))
+                    studentInfo.id = Convert.ToInt32(dr.Item("id"))
                     ' ToString turns a DBNull column into an empty string, so no property set
                     ' here is ever Nothing.
                     studentInfo.StudentName = dr.Item("StudentName").ToString

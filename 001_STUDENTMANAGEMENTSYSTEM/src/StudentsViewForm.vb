@@ -1,4 +1,6 @@
 Public Class StudentsViewForm
+    ' The class whose students the grid shows; Delete removes that class's students.
+    Dim ShownClassId As Integer
 
     Private Sub StudentsViewForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ClassComboBox.DataSource = Class_InfoClass.GetClassInfo
@@ -13,7 +15,7 @@ Public Class StudentsViewForm
         If StudentsDataGridView.RowCount > 0 Then
             If MessageBox.Show("Are you sure you want to delete", "", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                 ' The grid and Delete button are cleared only when at least one row was removed.
-                If StudentsClass.Delete(School_InfoClass.GetSchoolId, Convert.ToInt32(ClassComboBox.SelectedValue)) > 0 Then
+                If StudentsClass.Delete(School_InfoClass.GetSchoolId, ShownClassId) > 0 Then
                     DeleteButton.Visible = False
                     MessageLabel.Text = "Data deleted successfully"
                     StudentsDataGridView.DataSource = Nothing
@@ -31,7 +33,8 @@ Public Class StudentsViewForm
             Application.DoEvents()
 
             Dim StudentCols As List(Of Students_Cols_Properties) = Students_ColsClass.GetStudentCols
-            Dim StudentInfo As DataTable = StudentsClass.GetStudentsByClass(Convert.ToInt32(ClassComboBox.SelectedValue))
+            ShownClassId = Convert.ToInt32(ClassComboBox.SelectedValue)
+            Dim StudentInfo As DataTable = StudentsClass.GetStudentsByClass(ShownClassId)
 
 
             Dim AdminNo As String = ""
@@ -84,6 +87,7 @@ Public Class StudentsViewForm
                 ' 80.4 gives 105.
                 column.Width = Convert.ToInt32(sz.Width) + 25
             Next
+            gr.Dispose()
 
             FillReportColumnColor(Me.StudentsDataGridView)
             '---------------------------------------------------------------------------

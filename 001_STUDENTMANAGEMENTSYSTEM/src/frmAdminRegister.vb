@@ -240,6 +240,7 @@ Public Class frmAdminRegister
             CasteTextBox.SelectedValue = "NA"
             CasteTextBox_SelectionChangeCommitted(Nothing, Nothing)
         Catch ex As Exception
+            MessageLabel.Text = ex.Message
         End Try
 
 
@@ -424,6 +425,10 @@ Public Class frmAdminRegister
 
         If IdNoTextBox.Text = String.Empty Then
             MessageLabel.Text = "Admission No is required."
+            Exit Sub
+        End If
+        If (FatherAnnualIncomeTextBox.Text <> String.Empty And Not IsNumeric(FatherAnnualIncomeTextBox.Text)) Or (MotherAnnualIncomeTextBox.Text <> String.Empty And Not IsNumeric(MotherAnnualIncomeTextBox.Text)) Then
+            MessageLabel.Text = "Annual Income should be a number."
             Exit Sub
         End If
         Dim P As New ParentInfoClass_Properties

@@ -31,8 +31,6 @@ Public Class frmClassFeeMaster
             InstallmentsSaved = True
         Else
             InstallmentsSaved = False
-            ' With nothing stored, the grid shows a preview built from the current inputs.
-            FillInstallments()
         End If
         InstsDataGridView.AutoGenerateColumns = False
         InstsDataGridView.DataSource = l
@@ -61,6 +59,9 @@ Public Class frmClassFeeMaster
             amt = amt + it.amt
         Next
         TotalFeesTextBox.Text = amt
+        ' With nothing stored, the grid and the total show a preview built from the current
+        ' inputs.
+        If l.Count = 0 Then FillInstallments()
         If IDs.Length > 0 Then
             IDs = IDs.Substring(0, IDs.Length - 2)
         End If
@@ -120,9 +121,9 @@ Public Class frmClassFeeMaster
             If inst = 1 Then
                 d = FirstInstDatePicker.Value.Date
             Else
-                ' Spacing is 12 divided by the count, rounded to whole months. 4 installments fall
-                ' 3 months apart, and 5 fall 2 months apart. Each date builds on the previous one.
-                d = d.AddMonths(12 / Val(NoofInstTextBox.Text))
+                ' Installment n falls (n - 1) * 12 / count whole months after the first, so they
+                ' spread over the year: 4 fall 3 months apart, and 5 fall at months 0, 2, 4, 7, 9.
+                d = FirstInstDatePicker.Value.Date.AddMonths(Fix((inst - 1) * 12 / Val(NoofInstTextBox.Text)))
             End If
             Dim toadd As New FeeParticularsClass_Properties
             toadd.instno = inst
@@ -139,6 +140,10 @@ Public Class frmClassFeeMaster
             ' Account rows with no account chosen are skipped. The grid's blank new row is one of
             ' them.
             If Not IsDBNull(r("accountId")) Then
+                If IsDBNull(r("fee")) Then
+                    MessageLabel.Text = "Fee is required."
+                    Exit Sub
+                End If
                 Dim fa As New FeeParticularsAccountsClass_Properties
                 fa.grp = "No"
                 fa.classfor = ClassComboBox.Text
@@ -154,14 +159,15 @@ Public Class frmClassFeeMaster
         ' The checked classes receive copies only after the current class saved successfully. Each
         ' copy has the same dates, amounts and account split.
         If i > 0 Then
-            l = New List(Of FeeParticularsClass_Properties)
-            l1 = New List(Of FeeParticularsAccountsClass_Properties)
             For Each it As String In ClassesCheckedListBox.CheckedItems
+                ' Each class is stored with its own lists only.
+                l = New List(Of FeeParticularsClass_Properties)
+                l1 = New List(Of FeeParticularsAccountsClass_Properties)
                 For inst As Integer = 1 To Val(NoofInstTextBox.Text)
                     If inst = 1 Then
                         d = FirstInstDatePicker.Value.Date
                     Else
-                        d = d.AddMonths(12 / Val(NoofInstTextBox.Text))
+                        d = FirstInstDatePicker.Value.Date.AddMonths(Fix((inst - 1) * 12 / Val(NoofInstTextBox.Text)))
                     End If
                     Dim toadd As New FeeParticularsClass_Properties
                     toadd.instno = inst
@@ -374,7 +380,7 @@ Public Class frmClassFeeMaster
             If inst = 1 Then
                 d = FirstInstDatePicker.Value.Date
             Else
-                d = d.AddMonths(12 / Val(NoofInstTextBox.Text))
+                d = FirstInstDatePicker.Value.Date.AddMonths(Fix((inst - 1) * 12 / Val(NoofInstTextBox.Text)))
             End If
             trl = tDatatable.NewRow
             trl("instno") = inst

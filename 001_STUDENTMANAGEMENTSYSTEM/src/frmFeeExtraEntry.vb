@@ -23,7 +23,7 @@ Public Class frmFeeExtraEntry
     End Sub
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
-        If InstAmountTextBox.Text = String.Empty Then
+        If Not IsNumeric(InstAmountTextBox.Text) Then
             MessageBox.Show("Installment Amount is required")
             Return
         End If
@@ -53,9 +53,9 @@ Public Class frmFeeExtraEntry
                         ' .Date drops the picker's time of day.
                         myDate = myInstDate.Date
                     Else
-                        ' The gap is 12 / count months as a Double, rounded to whole months by VB:
-                        ' 4 instalments give 3, 5 give 2.4 → 2, and from 24 on it rounds to 0.
-                        myDate = myDate.AddMonths((12 / Val(NoofInstTextBox.Text)))
+                        ' Instalment i falls (i - 1) * 12 / count whole months after the first, so
+                        ' they spread over the year: 4 give months 0, 3, 6, 9 and 5 give 0, 2, 4, 7, 9.
+                        myDate = FirstInstDatePicker.Value.Date.AddMonths(Fix((i - 1) * 12 / Val(NoofInstTextBox.Text)))
                     End If
 
                     Dim myFees As New Extra_FeeClass_Properties

@@ -37,6 +37,10 @@ Public Class frmFeeExtraModify
 
     Private Sub ModifyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifyButton.Click
 
+        If Not IsNumeric(AmountTextBox.Text) Then
+            MessageBox.Show("Amount is required")
+            Return
+        End If
         Dim extraProperties As New Extra_FeeClass_Properties
 
         extraProperties.ID = myTransId

@@ -15,7 +15,12 @@ Public Class frmFeeExtraView
     End Sub
 
     Private Sub ShowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowButton.Click
-        Dim dtStartDate As Date = DateSerial(Date.Now.Year, CommonClass.GetMonthNo(MonthComboBox.Text), 1)
+        ' The months run from the academic year's start month, so a month before it falls in the
+        ' next calendar year (June 2026 ... May 2027).
+        myCmd = New OleDb.OleDbCommand("Select STDATE from ACADEMIC Where ACADEMIC=?", myCon)
+        myCmd.Parameters.AddWithValue("@ACADEMIC", AcademicYearComboBox.Text)
+        Dim dtYearStart As Date = Convert.ToDateTime(myCmd.ExecuteScalar)
+        Dim dtStartDate As Date = DateSerial(dtYearStart.Year + If(CommonClass.GetMonthNo(MonthComboBox.Text) < dtYearStart.Month, 1, 0), CommonClass.GetMonthNo(MonthComboBox.Text), 1)
         ' The end date is the last day of the month, e.g. 1 Feb 2024 becomes 29 Feb 2024.
         Dim dtEndDate As Date = dtStartDate.AddMonths(1).AddDays(-1)
         myStudents = Extra_FeeClass.GetStudentsByMonth(ClassComboBox.Text, SectionComboBox.Text, AcademicYearComboBox.Text, dtStartDate, dtEndDate)

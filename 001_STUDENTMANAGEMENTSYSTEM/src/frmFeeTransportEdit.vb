@@ -38,6 +38,7 @@ Public Class frmFeeTransportEdit
                 If (myEditForm.ShowDialog = Windows.Forms.DialogResult.OK) Then
                     ShowButton_Click(Nothing, Nothing)
                 End If
+                myEditForm.Dispose()
             End If
         End If
     End Sub
@@ -66,6 +67,7 @@ Public Class frmFeeTransportEdit
             AdminNoTextBox.Text = myForm.StudentsSelected.Text
             AdminNoTextBox.Tag = myForm.StudentsSelected.SubItems(2).Text
         End If
+        myForm.Dispose()
     End Sub
 
     Private Sub AdminNoTextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdminNoTextBox.Leave

@@ -7,29 +7,38 @@ Partial Public Class frmschoolname
 
     Private Sub ButSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSave.Click
 
-        myCmd = New OleDb.OleDbCommand("delete from schoolname", myCon)
-        myCmd.ExecuteNonQuery()
-
-        Dim mm As New IO.MemoryStream
-        Dim dd As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
-        Dim b As Byte()
         Dim TT
-        If (LogoPictureBox.Image Is Nothing) Then
-        Else
-            dd.Serialize(mm, LogoPictureBox.Image)
-        End If
+        ' The delete and the insert go together: if the insert fails, the old record stays.
+        Dim trans As OleDb.OleDbTransaction = myCon.BeginTransaction
+        Try
+            myCmd = New OleDb.OleDbCommand("delete from schoolname", myCon, trans)
+            myCmd.ExecuteNonQuery()
 
-        b = mm.ToArray
-        myCmd = New OleDb.OleDbCommand("insert into schoolname(schname,address1,address2,cityortown,phonenum,email,logo,website) values(@schname,@address1,@address2,@cityortown,@phonenum,@email,@logo,@website)", myCon)
-        myCmd.Parameters.AddWithValue("@schname", txtSCHOOL.Text)
-        myCmd.Parameters.AddWithValue("@address1", txtadd.Text)
-        myCmd.Parameters.AddWithValue("@address2", txtadd1.Text)
-        myCmd.Parameters.AddWithValue("@cityortown", txtplace.Text)
-        myCmd.Parameters.AddWithValue("@phonenum", txtphone.Text)
-        myCmd.Parameters.AddWithValue("@email", txtemail.Text)
-        myCmd.Parameters.AddWithValue("@logo", b)
-        myCmd.Parameters.AddWithValue("@website", WebsiteTextBox.Text)
-        TT = myCmd.ExecuteNonQuery
+            Dim mm As New IO.MemoryStream
+            Dim dd As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            Dim b As Byte()
+            If (LogoPictureBox.Image Is Nothing) Then
+            Else
+                dd.Serialize(mm, LogoPictureBox.Image)
+            End If
+
+            b = mm.ToArray
+            myCmd = New OleDb.OleDbCommand("insert into schoolname(schname,address1,address2,cityortown,phonenum,email,logo,website) values(@schname,@address1,@address2,@cityortown,@phonenum,@email,@logo,@website)", myCon, trans)
+            myCmd.Parameters.AddWithValue("@schname", txtSCHOOL.Text)
+            myCmd.Parameters.AddWithValue("@address1", txtadd.Text)
+            myCmd.Parameters.AddWithValue("@address2", txtadd1.Text)
+            myCmd.Parameters.AddWithValue("@cityortown", txtplace.Text)
+            myCmd.Parameters.AddWithValue("@phonenum", txtphone.Text)
+            myCmd.Parameters.AddWithValue("@email", txtemail.Text)
+            myCmd.Parameters.AddWithValue("@logo", b)
+            myCmd.Parameters.AddWithValue("@website", WebsiteTextBox.Text)
+            TT = myCmd.ExecuteNonQuery
+            trans.Commit()
+        Catch ex As Exception
+            trans.Rollback()
+            MessageLabel.Text = ex.Message
+            Exit Sub
+        End Try
         If TT = 1 Then
 
             MessageLabel.Text = "School Information Updated. Please Re login to view changes."
@@ -145,6 +154,7 @@ Partial Public Class frmschoolname
     End Sub
 
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
+        If ClassDataGridView.CurrentRow Is Nothing Then Exit Sub
         If ClsClass.Delete(CStr(ClassDataGridView.CurrentRow.Cells(0).Value)) > 0 Then
             MessageLabel.Text = "Data deleted successfully"
             TabControl1_SelectedIndexChanged(Nothing, Nothing)
@@ -243,8 +253,8 @@ Partial Public Class frmschoolname
                     xRow("ShortName") = ro("ShortName")
                     TTable.Rows.Add(xRow)
                 Next
-                SubjectListClass.SaveSubjects(TTable)
-                ss = ss & chkVar.Text & ", "
+                ' Only the classes whose copy was saved are named.
+                If SubjectListClass.SaveSubjects(TTable) Then ss = ss & chkVar.Text & ", "
             Next
             MessageBox.Show("Subject List Saved For the Class(s) " & ss.Substring(0, ss.Length - 2), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             cmbyear_SelectedIndexChanged(Nothing, Nothing)

@@ -481,8 +481,10 @@ Partial Public Class frmschoolname
     Private Sub SaveSubjectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSubjectButton.Click
         Dim nU As Boolean = False
         ' Every row needs values in its first two columns. One empty cell blocks the whole save.
+        ' A deleted row has no values to check.
         For Each r As DataRow In mySubjectLists.Tables(0).Rows
-            If IsDBNull(r(0)) = True Then
+            If r.RowState = DataRowState.Deleted Then
+            ElseIf IsDBNull(r(0)) = True Then
                 nU = True
             ElseIf IsDBNull(r(1)) = True Then
                 nU = True

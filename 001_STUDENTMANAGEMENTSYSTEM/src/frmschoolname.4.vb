@@ -186,9 +186,8 @@ Partial Public Class frmschoolname
 
     Private Sub MoveAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveAllButton.Click
         If ClassSubjectsListView.Items.Count > 0 Then
-            ' Unlike moving checked items, numbering here restarts at 1 whatever mySubjects
-            ' already holds.
-            Dim i As Integer = 1
+            ' As with moving checked items, numbering continues after the rows already listed.
+            Dim i As Integer = mySubjects.Rows.Count + 1
             ' Over a copy: Mono's list skips items when they are removed during the loop.
             For Each li As ListViewItem In ClassSubjectsListView.Items.Cast(Of ListViewItem).ToList
                 li.Remove()

@@ -76,56 +76,62 @@ Public Class clsZip
 
         '***************** ZIP *****************'
         myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
-        ' Define the zip level
-        ' 0 - store only
-        ' 1 - fastest algorithm
-        ' 9 - maximun compression rate
-        myZFRead.SetLevel(6)
+        ' The streams are closed in Finally, also when the database cannot be opened or read.
+        Try
+            ' Define the zip level
+            ' 0 - store only
+            ' 1 - fastest algorithm
+            ' 9 - maximun compression rate
+            myZFRead.SetLevel(6)
 
-        For Each i In myFiles
+            For Each i In myFiles
 
-            If i IsNot Nothing Then
+                If i IsNot Nothing Then
 
-                sCurFile = i
+                    sCurFile = i
 
-                ' Reduces "C:\App\SMGS.mdb" to "SMGS.mdb"; the comparison is case-sensitive, so
-                ' "smgs.mdb" is skipped.
-                sLFCurFile = Path.GetFileName(sCurFile)
-                If sLFCurFile = "SMGS.mdb" Then
-                    ' open file to read
-                    fsReadFile = File.OpenRead(sCurFile)
+                    ' Reduces "C:\App\SMGS.mdb" to "SMGS.mdb"; the comparison is case-sensitive, so
+                    ' "smgs.mdb" is skipped.
+                    sLFCurFile = Path.GetFileName(sCurFile)
+                    If sLFCurFile = "SMGS.mdb" Then
+                        ' open file to read
+                        fsReadFile = File.OpenRead(sCurFile)
 
-                    ' The upper bound is Length - 1, so the buffer holds exactly Length bytes.
-                    ReDim zipBuffer(fsReadFile.Length - 1)
+                        ' The upper bound is Length - 1, so the buffer holds exactly Length bytes.
+                        ReDim zipBuffer(fsReadFile.Length - 1)
 
-                    fsReadFile.Read(zipBuffer, 0, zipBuffer.Length)
+                        fsReadFile.Read(zipBuffer, 0, zipBuffer.Length)
 
-                    ' Make a new ZipEntry
-                    entryZip = New ICSharpCode.SharpZipLib.Zip.ZipEntry(sLFCurFile)
-                    entryZip.DateTime = DateTime.Now
-                    ' Specify the file size
-                    entryZip.Size = fsReadFile.Length
-                    ' Close the file
-                    fsReadFile.Close()
+                        ' Make a new ZipEntry
+                        entryZip = New ICSharpCode.SharpZipLib.Zip.ZipEntry(sLFCurFile)
+                        entryZip.DateTime = DateTime.Now
+                        ' Specify the file size
+                        entryZip.Size = fsReadFile.Length
+                        ' Close the file
+                        fsReadFile.Close()
 
-                    ' Calculate and specify the CRC for this file
-                    crcValue.Reset()
-                    crcValue.Update(zipBuffer)
-                    entryZip.Crc = crcValue.Value()
-                    ' Add the next file to be zipped
-                    myZFRead.PutNextEntry(entryZip)
-                    ' Add the file to the zip
-                    myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
-                    ' Only the first matching file is stored; if none matches, the archive has no
-                    ' entries.
-                    Exit For
+                        ' Calculate and specify the CRC for this file
+                        crcValue.Reset()
+                        crcValue.Update(zipBuffer)
+                        entryZip.Crc = crcValue.Value()
+                        ' Add the next file to be zipped
+                        myZFRead.PutNextEntry(entryZip)
+                        ' Add the file to the zip
+                        myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
+                        ' Only the first matching file is stored; if none matches, the archive has no
+                        ' entries.
+                        Exit For
+                    End If
                 End If
-            End If
-        Next
+            Next
 
-        ' Finish writes the archive's closing directory; Close then releases the output file.
-        myZFRead.Finish()
-        myZFRead.Close()
+            ' Finish writes the archive's closing directory; Close in Finally then releases the output
+            ' file, and the database file too when reading it failed.
+            myZFRead.Finish()
+        Finally
+            If fsReadFile IsNot Nothing Then fsReadFile.Close()
+            myZFRead.Close()
+        End Try
 
 
     End Sub
@@ -148,44 +154,49 @@ Public Class clsZip
         crcValue = New ICSharpCode.SharpZipLib.Checksum.Crc32()
 
         myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
-        ' Define the zip level
-        ' 0 - store only
-        ' 1 - fastest algorithm
-        ' 9 - maximun compression rate
-        myZFRead.SetLevel(6)
-        'Password used
-        myZFRead.Password = "ZIP_PASSWORD_PLACEHOLDER" '*********Password Sets To Zip*******
+        ' The streams are closed in Finally, also when a file cannot be opened or read.
+        Try
+            ' Define the zip level
+            ' 0 - store only
+            ' 1 - fastest algorithm
+            ' 9 - maximun compression rate
+            myZFRead.SetLevel(6)
+            'Password used
+            myZFRead.Password = "ZIP_PASSWORD_PLACEHOLDER" '*********Password Sets To Zip*******
 
-        For Each sCurFile In myFiles
+            For Each sCurFile In myFiles
 
-            ' open File1 to read
-            fsReadFile = File.OpenRead(sCurFile)
+                ' open File1 to read
+                fsReadFile = File.OpenRead(sCurFile)
 
-            ReDim zipBuffer(fsReadFile.Length - 1)
+                ReDim zipBuffer(fsReadFile.Length - 1)
 
-            fsReadFile.Read(zipBuffer, 0, zipBuffer.Length)
+                fsReadFile.Read(zipBuffer, 0, zipBuffer.Length)
 
-            ' Make a new ZipEntry
-            entryZip = New ICSharpCode.SharpZipLib.Zip.ZipEntry(GetFileNameFromFullPath(sCurFile))
-            entryZip.DateTime = DateTime.Now
-            ' Specify the file size
-            entryZip.Size = fsReadFile.Length
-            ' Close the file
-            fsReadFile.Close()
+                ' Make a new ZipEntry
+                entryZip = New ICSharpCode.SharpZipLib.Zip.ZipEntry(GetFileNameFromFullPath(sCurFile))
+                entryZip.DateTime = DateTime.Now
+                ' Specify the file size
+                entryZip.Size = fsReadFile.Length
+                ' Close the file
+                fsReadFile.Close()
 
-            ' Calculate and specify the CRC for this file
-            crcValue.Reset()
-            ' Reset before each file keeps one file's bytes out of the next file's CRC.
-            crcValue.Update(zipBuffer)
-            entryZip.Crc = crcValue.Value()
-            ' Add the next file to be zipped
-            myZFRead.PutNextEntry(entryZip)
-            ' Add the file to the zip
-            myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
-        Next
+                ' Calculate and specify the CRC for this file
+                crcValue.Reset()
+                ' Reset before each file keeps one file's bytes out of the next file's CRC.
+                crcValue.Update(zipBuffer)
+                entryZip.Crc = crcValue.Value()
+                ' Add the next file to be zipped
+                myZFRead.PutNextEntry(entryZip)
+                ' Add the file to the zip
+                myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
+            Next
 
-        myZFRead.Finish()
-        myZFRead.Close()
+            myZFRead.Finish()
+        Finally
+            If fsReadFile IsNot Nothing Then fsReadFile.Close()
+            myZFRead.Close()
+        End Try
 
 
     End Sub
@@ -225,8 +236,11 @@ Public Class clsZip
         myZFWrite.Password = "ZIP_PASSWORD_PLACEHOLDER" 'Set Password
         ' Position the stream at the first byte
         entryZip = myZFWrite.GetNextEntry()
-        sPath = System.IO.Path.GetDirectoryName(entryZip.Name)
-        sFName = System.IO.Path.GetFileName(entryZip.Name)
+        ' An archive with no entry (ZipData finding no database) leaves sFName empty: invalid.
+        If entryZip IsNot Nothing Then
+            sPath = System.IO.Path.GetDirectoryName(entryZip.Name)
+            sFName = System.IO.Path.GetFileName(entryZip.Name)
+        End If
 
 
         ' Any folder part of the entry name is ignored; only the file name must match.
@@ -245,18 +259,21 @@ Public Class clsZip
             ' file is the uncompressed file
             ReDim zipBuffer(iZippedByte)
 
-            While True
-                ' Read returns 0 at the end of the entry, which ends the copy.
-                iZippedByte = myZFWrite.Read(zipBuffer, 0, 2049)
-                If (iZippedByte > 0) Then
-                    ZFwriteFile.Write(zipBuffer, 0, iZippedByte)
-                Else
-                    Exit While
-                End If
-            End While
-
-            ZFwriteFile.Close()
-            myZFWrite.Close()
+            ' Both files are closed in Finally, also when the entry cannot be read.
+            Try
+                While True
+                    ' Read returns 0 at the end of the entry, which ends the copy.
+                    iZippedByte = myZFWrite.Read(zipBuffer, 0, 2049)
+                    If (iZippedByte > 0) Then
+                        ZFwriteFile.Write(zipBuffer, 0, iZippedByte)
+                    Else
+                        Exit While
+                    End If
+                End While
+            Finally
+                ZFwriteFile.Close()
+                myZFWrite.Close()
+            End Try
 
             Return True
         Else
