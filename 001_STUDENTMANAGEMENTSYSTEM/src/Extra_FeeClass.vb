@@ -34,9 +34,7 @@ Public Class Extra_FeeClass
 
     ''' <summary>
     ''' The class and section's students with an extra fee of the year due from fromDate to toDate, a
-    ''' row a fee (admin_no, admin_no1, studentname, particulars, status). The screen dates the month
-    ''' in the current calendar year while the academic year may hold it in the next or the last, so
-    ''' the days are matched in each due date's own calendar year.
+    ''' row a fee (admin_no, admin_no1, studentname, particulars, status).
     ''' </summary>
     Public Shared Function GetStudentsByMonth(ByVal cls As String, ByVal sec As String, ByVal year As String, ByVal fromDate As Date, ByVal toDate As Date) As DataTable
         Dim cmd As New OleDb.OleDbCommand("select admin_no, particulars, status, dueDate from Extra_Fee where academicYear=? order by dueDate", myCon)
@@ -48,8 +46,8 @@ Public Class Extra_FeeClass
         Next
         For Each s As DataRow In GetStudents(cls, sec, year).Rows
             For Each f As DataRow In fees.Select("admin_no=" & CInt(s("admin_no")))
-                Dim due As Date = CDate(f("dueDate")), k As Integer = due.Year - fromDate.Year
-                If due >= fromDate.AddYears(k) AndAlso due <= toDate.AddYears(k) Then
+                Dim due As Date = CDate(f("dueDate"))
+                If due >= fromDate AndAlso due <= toDate Then
                     dt.Rows.Add(s("admin_no"), s("admin_no1"), s("StudentName"), f("particulars"), f("status"))
                 End If
             Next

@@ -47,8 +47,7 @@ Public Class SchoolFeeStructureForm
         Next
     End Sub
     Private Sub ParticularsDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ParticularsDataGridView.CellContentClick
-        ' The blank new row's cells hold Nothing, which Convert.ToString reads as "".
-        If Convert.ToString(ParticularsDataGridView.CurrentRow.Cells(e.ColumnIndex).Value) = "..." Then
+        If ParticularsDataGridView.CurrentRow.Cells(e.ColumnIndex).Value.ToString = "..." Then
             Dim myClassName As String = ParticularsDataGridView.CurrentRow.Cells(0).Value
             ' The fee column sits just left of its button, and its Tag holds the data column
             ' caption.

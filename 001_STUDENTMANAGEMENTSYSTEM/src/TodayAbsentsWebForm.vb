@@ -1,11 +1,14 @@
 Imports System.Data
 Public Class TodayAbsentsWebForm
     Dim myAbsents As DataTable
+    ' The date whose absents View fetched; Export uploads them under it.
+    Dim myAbsentsDate As Date
     Private Sub TodayAbsentsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
     Private Sub ViewButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewButton.Click
+        myAbsentsDate = tDateTimePicker.Value.Date
         myAbsents = AttendanceClass.GetAbsentsforWeb(tDateTimePicker.Value, Mod_Main.acadamicyear)
         StudentsDataGridView.AutoGenerateColumns = False
         StudentsDataGridView.DataSource = myAbsents
@@ -31,9 +34,8 @@ Public Class TodayAbsentsWebForm
             AP.AM = MRow.Item("AM")
             AP.PM = MRow.Item("PM")
             AP.schoolCode = School_InfoClass.GetSchoolId
-            ' The picker is read again here, not taken from the View call; .Date drops the time
-            ' part.
-            AP.tDate = tDateTimePicker.Value.Date
+            ' The date View fetched, whatever the picker shows now.
+            AP.tDate = myAbsentsDate
             AP.ttDate = tnow
 
             ' Only a result above zero counts as uploaded; k counts successes, so it can trail the

@@ -59,6 +59,10 @@ Public Class AdmissionsTests
 
         f.TabControl1.SelectedIndex = 1
         f.FatherNameTextBox.Text = "Mohan"
+        ' The number box takes a lone ".": no number, so nothing is saved.
+        f.FatherAnnualIncomeTextBox.Text = "."
+        f.SaveParentButton.PerformClick()
+        Assert.Equal("Annual Income should be a number.", f.MessageLabel.Text)
         f.FatherAnnualIncomeTextBox.Text = "120000"
         f.GuardianRelationshipTextBox.Text = "Uncle"
         f.SaveParentButton.PerformClick()
@@ -137,6 +141,9 @@ Public Class AdmissionsTests
         StoreStudent("S2", "Arun", "1")
         StoreStudent("S9", "Other", "2")
         Dim f = Open(New SectionRollNoAllotmentForm)
+        ' Apply before a class is chosen has no students to number.
+        f.StartingNoTextBox.Text = "1"
+        f.ApplyButton.PerformClick()
         Combo(f, "ClassComboBox").Text = "1"
         Assert.Equal({"S1", "S2", "S3"}, Column(f, "admin_no1"))
         For Each r As DataGridViewRow In f.StudentsDataGridView.Rows
@@ -152,6 +159,9 @@ Public Class AdmissionsTests
         Combo(f, "SectionComboBox").Text = "A"
         f.RollNoRadioButton.Checked = True
         Combo(f, "SortComboBox").Text = "Student Name"
+        f.StartingNoTextBox.Text = "x"
+        f.ApplyButton.PerformClick()
+        Assert.Equal("Starting Roll No is required", w.Messages.Last)
         f.StartingNoTextBox.Text = "1"
         f.ApplyButton.PerformClick()
         Assert.Equal({"Arun:1", "Chitra:2", "Zubin:3"}, (From r As DataGridViewRow In f.StudentsDataGridView.Rows Order By r.Cells("rollNo").Value Select c = r.Cells("StudentName").Value & ":" & r.Cells("rollNo").Value).ToArray)

@@ -39,6 +39,11 @@ Public Class ExtraTransportTests
         Combo(f, "ClassComboBox").Text = "1"
         f.SaveButton.PerformClick()
         Assert.Equal({"Installment Amount is required", "No of Installments is required", "Class is required", "Section is required"}, w.Messages)
+        ' The number box takes a lone ".": no amount.
+        f.InstAmountTextBox.Text = "."
+        f.SaveButton.PerformClick()
+        Assert.Equal("Installment Amount is required", w.Messages.Last)
+        f.InstAmountTextBox.Text = "500"
 
         Combo(f, "SectionComboBox").Text = "A"
         f.ShowButton.PerformClick()
@@ -52,6 +57,13 @@ Public Class ExtraTransportTests
         Assert.Equal({#7/10/2026#, #10/10/2026#, #1/10/2027#, #4/10/2027#}, (From r As DataRow In fees.Rows Select d = CDate(r("dueDate"))).ToArray)
         Assert.All(fees.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"Extra Fees", "Running", "500"}, {r("particulars"), r("status"), r("amount").ToString}))
         Assert.Equal(4L, Scalar("select count(*) from Extra_Fee"))
+
+        ' Five instalments, which do not divide the year, still spread over it.
+        f.ShowButton.PerformClick()
+        f.StudentsDataGridView.Rows(0).Cells(0).Value = True
+        f.NoofInstTextBox.Text = "5"
+        f.SaveButton.PerformClick()
+        Assert.Equal({#7/10/2026#, #9/10/2026#, #11/10/2026#, #2/10/2027#, #4/10/2027#}, (From r As DataRow In Extra_FeeClass.GetExtraFeeMonths("A1", Year).Rows Select d = CDate(r("dueDate"))).ToArray)
     End Sub
 
     <Fact>
@@ -106,6 +118,12 @@ Public Class ExtraTransportTests
         f.DeleteAllButton.PerformClick()
         Assert.Null(g.DataSource)
         Assert.Equal(0L, Scalar("select count(*) from Extra_Fee"))
+
+        ' A cleared amount is asked for, not stored.
+        Dim m2 = Open(New frmFeeExtraModify With {.myAdminNo = "1", .myStatus = "Running", .myDueDate = #7/1/2026#, .myAmount = 650})
+        m2.AmountTextBox.Text = ""
+        m2.ModifyButton.PerformClick()
+        Assert.Equal("Amount is required", w.Messages.Last)
     End Sub
 
     <Fact>

@@ -52,6 +52,11 @@ Public Class FeesTests
         f.FirstInstDatePicker.Value = #6/10/2026#
         Assert.Equal("2000", f.TotalFeesTextBox.Text)
         f.ClassesCheckedListBox.SetItemChecked(f.ClassesCheckedListBox.Items.IndexOf("2"), True)
+        ' The account's fee left empty is asked for.
+        f.AccountsDataGridView.Rows(0).Cells("fee").Value = DBNull.Value
+        f.SaveButton.PerformClick()
+        Assert.Equal("Fee is required.", f.MessageLabel.Text)
+        f.AccountsDataGridView.Rows(0).Cells("fee").Value = 1000.0
         f.SaveButton.PerformClick()
         Assert.Equal("Fee Details Saved", f.MessageLabel.Text)
         Assert.Equal({"1:1:2026-06-10:1000", "1:2:2026-12-10:1000", "2:1:2026-06-10:1000", "2:2:2026-12-10:1000"}, Instalments(1))
@@ -95,6 +100,8 @@ Public Class FeesTests
         g.DeleteButton.PerformClick()
         Assert.Equal("data deleted", g.MessageLabel.Text)
         Assert.Empty(Instalments(1, "1"))
+        ' With nothing stored, the grid previews what the inputs (1 of 1000) would store.
+        Assert.Equal({1, 1000}, {g.InstsDataGridView.Rows.Count, CInt(g.TotalFeesTextBox.Text)})
     End Sub
 
     <Fact>
@@ -112,6 +119,10 @@ Public Class FeesTests
                                          End Sub
         CellClick(grid, 4, 0)
         Assert.Equal("1:Lab Fee", opened)
+        ' With no fee head yet, the classes show with their totals only.
+        Exec("delete from FeeMaster")
+        f.RefreshButton.PerformClick()
+        Assert.Equal({"Class Name", "Total"}, (From c As DataGridViewColumn In grid.Columns Select c.HeaderText).ToArray)
     End Sub
 
     <Fact>
@@ -172,6 +183,18 @@ Public Class FeesTests
         c.ShowButton.PerformClick()
         Dim row = c.DailyFeesDataGridView.Rows(0)
         Assert.Equal({"A1", "Ravi Kumar", "R2", "950", "Admin"}, {"AdminNo", "StudentName", "ReceiptNo", "ReceiptAmount", "CancelledBy"}.Select(Function(n) row.Cells(n).Value.ToString))
+
+        ' The context menu's Delete asks too, and the receipt is listed as cancelled.
+        Dim said = w.Messages.Count
+        grid.CurrentCell = grid.Rows(0).Cells(1)
+        f.DELETEToolStripMenuItem.PerformClick()
+        Assert.Equal({said + 1, 2}, {w.Messages.Count, CInt(Scalar("select count(*) from CancelledReceipts"))})
+        ' An unknown admission number shows no one's receipts.
+        Exec("insert into Fee_Transaction (admin_no, ReceiptNo, tDate, Amount, fine, academicyear) values (1, 'R3', ?, 100, 0, ?)", #11/12/2026#, Year)
+        f.AdminNoTextBox.Text = "ZZ"
+        Raise(f.AdminNoTextBox, "OnLeave")
+        f.ShowButton.PerformClick()
+        Assert.Equal({"Totals:"}, (From r As DataGridViewRow In grid.Rows Select s = r.Cells("ReceiptNo").Value.ToString).ToArray)
     End Sub
 
     <Fact>
@@ -224,6 +247,9 @@ Public Class FeesTests
         Dim f = Open(New FeeDailyTransBetweenForm)
         f.FromDateTimePicker.Value = #6/1/2026#
         f.ToDateTimePicker.Value = #12/31/2026#
+        ' Print before any Show prints every column.
+        f.PrintButton.PerformClick()
+        Assert.Contains(File.ReadAllLines(Port), Function(l) l.Contains("Lab Fee"))
         f.ShowButton.PerformClick()
         Dim g = f.DailyFeesDataGridView
         Assert.Equal("ReceiptDate,ReceiptNo,StudentName,Tuition Fee,Lab Fee,Transport,ExtraFee,Fine,Concession,Due,Amount", String.Join(",", From c As DataGridViewColumn In g.Columns Select c.HeaderText))
@@ -232,13 +258,13 @@ Public Class FeesTests
         w.Dialogs("FeeDailyTransReqColumnsForm") = Sub(d)
                                                        Dim cl = CType(d, FeeDailyTransReqColumnsForm).ColumnsCheckedListBox
                                                        Assert.Equal(11, cl.CheckedItems.Count)
-                                                       For Each n In {"Lab Fee", "Transport", "ExtraFee", "Due"}
+                                                       For Each n In {"Lab Fee", "Transport", "Due"}
                                                            cl.SetItemChecked(cl.Items.IndexOf(n), False)
                                                        Next
                                                        CType(d, FeeDailyTransReqColumnsForm).OKButton.PerformClick()
                                                    End Sub
         f.ReqColumnsCheckBox.Checked = True
-        Assert.Equal("ReceiptDate,ReceiptNo,StudentName,Tuition Fee,Fine,Concession,Amount,", ColumnsClass.GetColumns("Between Dates Fee Collection"))
+        Assert.Equal("ReceiptDate,ReceiptNo,StudentName,Tuition Fee,ExtraFee,Fine,Concession,Amount,", ColumnsClass.GetColumns("Between Dates Fee Collection"))
         Dim again = Open(New FeeDailyTransBetweenForm)
         again.FromDateTimePicker.Value = #6/1/2026#
         again.ShowButton.PerformClick()
@@ -249,6 +275,8 @@ Public Class FeesTests
         Dim lines = File.ReadAllLines(Port)
         Assert.Contains(lines, Function(l) l.Contains("Daily Fee Collection"))
         Assert.DoesNotContain(lines, Function(l) l.Contains("Lab Fee"))
+        ' The saved "ExtraFee" is printed under its heading "Extra Fee" (cut to its width).
+        Assert.Contains(lines, Function(l) l.Contains("Extra Fe"))
         Assert.Equal("Total", lines.Last(Function(l) l.Trim.StartsWith("Total")).Trim.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).First)
         Assert.EndsWith("2450", lines.Last(Function(l) l.Trim.StartsWith("Total")))
         LaserPrint = True
@@ -260,7 +288,10 @@ Public Class FeesTests
     Public Sub IntimationLetters_StudentsWithDues_PdfAndWordSlips()
         StoreStructure("1")
         Pay(1, 1, "R1", #6/12/2026 10:00:00 AM#, 1500, 0, Inst("1", 1, 1), Inst("1", 2, 1))
+        Exec("insert into sec values ('B')")
         Dim f = Open(New FeeIntimationLettersForm)
+        ' Each class is listed once, whatever its sections.
+        Assert.Equal({"1", "2"}, From i As ListViewItem In f.ClassListView.Items Select s = i.Text)
         f.ToMonthPicker.Value = #12/1/2026#
         f.ClassListView.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "1").Checked = True
         f.SectionCheckBox.Checked = True

@@ -121,12 +121,33 @@ Public Class MailSmsTests
         mk.Columns("s1").Caption = "Mathematics"
         mk.Rows.Add("1", "1", "A1", "Ravi Kumar", "1", "A", "1", "Quarterly", "78", "65", "143", "71.5", "B", "1")
         mk.Rows.Add("2", "1", "A1", "Ravi Kumar", "1", "A", "2", "Half Yearly", "88", "75", "163", "81.5", "A", "1")
+        Dim again = many.Copy
         SendAll(New ProgressCardEMailForm With {.Rankings = many, .myClassSec = "5"}, 2)
         m = MailTo("ravi@home.in", "Progress Card - Multiple Exam")
         For Each t In {"Ravi Kumar", "in the exams so far", "Quarterly", "Half Yearly", "Mathematics", "88"}
             Assert.Contains(t, m)
         Next
         Assert.Equal({"Progress Card - Multiple Exam", "Progress Card - One Exam"}, Column("select ReportName from EmailsSent order by ReportName"))
+        ' An account's own port is the one the mail goes to.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Exec("update Emails set Port=?", CType(listener.LocalEndpoint, Net.IPEndPoint).Port.ToString)
+        Dim f As New ProgressCardEMailForm With {.Rankings = again, .myClassSec = "5"}
+        f.Show()
+        f.EmailComboBox.SelectedIndex = 0
+        Raise(f.EmailComboBox, "OnSelectionChangeCommitted", EventArgs.Empty)
+        f.ViewButton.PerformClick()
+        Dim until = Date.Now.AddSeconds(10)
+        Do While Date.Now < until AndAlso Not listener.Pending
+            Application.DoEvents()
+        Loop
+        Assert.True(listener.Pending)
+        listener.AcceptTcpClient().Close()
+        listener.Stop()
+        Dim rows = CType(f.StudentsDataGridView.DataSource, DataTable)
+        Do While Date.Now < until.AddSeconds(10) AndAlso rows.Select("status is null").Length > 0
+            Application.DoEvents()
+        Loop
     End Sub
 
     <Fact>
@@ -170,6 +191,9 @@ Public Class MailSmsTests
         Assert.Equal("Failed: 1", f.FailedLabel.Text)
         Assert.Equal({"9876543210" & vbTab & "GVS:Marks of Ravi Kumar (A1) in Quarterly: Mat:78, Sci:65, Tot:143, Per:71.5, Ran:1, "}, File.ReadAllLines(PhoneFile))
         Assert.Equal({"Progress Card|9876543210"}, Column("select ReportName || '|' || MobileNo from MobileSMS"))
+        ' Closing the screen frees the phone's port.
+        f.Close()
+        Assert.False(CType(Field(Field(f, "mySMSClass"), "Port"), IO.Ports.SerialPort).IsOpen)
     End Sub
 
     <Fact>

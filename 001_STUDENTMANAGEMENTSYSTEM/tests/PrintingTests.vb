@@ -55,10 +55,15 @@ Public Class PrintingTests
         Assert.Contains("  A2          Sita Devi                       Female  A        2", lines)
         Assert.DoesNotContain(lines, Function(l) l.Contains("John"))
         Assert.Equal(File.ReadAllBytes(Report), File.ReadAllBytes(Port))
-        ' The grid is reloaded whole, so printing again gives the same report.
+        ' Printing works on a copy, so printing again gives the same report.
         File.Delete(Port)
         f.PrintButton.PerformClick()
         Assert.Equal(lines, File.ReadAllLines(Port))
+        ' A roll number not yet saved stays for Save, and is printed.
+        CType(f.StudentsDataGridView.DataSource, DataTable).Rows(0)("rollNo") = 5
+        f.PrintButton.PerformClick()
+        Assert.Equal(5, CType(f.StudentsDataGridView.DataSource, DataTable).Rows(0)("rollNo"))
+        Assert.Contains("  A1          Ravi Kumar                      Male    A        5", File.ReadAllLines(Port))
         Assert.Empty(w.Messages)
     End Sub
 

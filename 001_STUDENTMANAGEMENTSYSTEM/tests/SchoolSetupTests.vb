@@ -72,6 +72,13 @@ Public Class SchoolSetupTests
             f.LogoPictureBox.Image = New Bitmap(6, 4)
             f.ButSave.PerformClick()
             Assert.StartsWith("School Information Updated", f.MessageLabel.Text)
+            ' A save whose insert fails (a name too long for its column, which Jet refuses) keeps the saved school.
+            Exec("create trigger schname_size before insert on schoolname when length(new.schname) > 50 begin select raise(abort, 'The field is too small'); end")
+            f.txtSCHOOL.Text = New String("G"c, 51)
+            f.ButSave.PerformClick()
+            Assert.Contains("The field is too small", f.MessageLabel.Text)
+            Assert.Equal("Green Valley School", Scalar("select schname from schoolname"))
+            f.txtSCHOOL.Text = "Green Valley School"
 
             f.TabControl1.SelectedIndex = 1
             AddRows(Grid(f, "SubjectListDataGridView"), {"Maths", "Mat"}, {"Science", "Sci"})
@@ -191,6 +198,10 @@ Public Class SchoolSetupTests
         Assert.Equal({"Are you sure you want to delete"}, AnswerYes(Sub() f.DeleteToolStripMenuItem2.PerformClick()))
         Assert.Equal({"Maths", "Science"}, Cells(g, 0))
         Assert.Equal({"Mat", "Sci"}, (From r In Table("select ShortName from SubjectList order by SubjectName").Rows.Cast(Of DataRow) Select CStr(r(0))).ToArray)
+        ' A row deleted in the grid (its row header, then the Delete key) goes on Save.
+        CType(g.Rows(0).DataBoundItem, DataRowView).Delete()
+        f.SaveSubjectButton.PerformClick()
+        Assert.Equal({"Sci"}, (From r In Table("select ShortName from SubjectList").Rows.Cast(Of DataRow) Select CStr(r(0))).ToArray)
     End Sub
 
     <Fact>

@@ -81,6 +81,8 @@ Public Class WebExportTests
         Student("A2", "Ravi", "", "I", "B", "")
         Student("B1", "Mini", "", "II", "A", "9000000003")
         Heads("Students_Cols", "AdminNo:Admin No,StudentName:Student Name,ClassId:Class,col1:Mobile")
+        ' Fields without a heading leave a gap in the order numbers.
+        Web("Update Students_Cols set orderNo=9 Where colName='col1'")
         Dim f = Open(New ProfilesExportForm)
         f.ClassComboBox.Text = "I"
         f.ShowButton.PerformClick()
@@ -116,6 +118,8 @@ Public Class WebExportTests
         f.ExamComboBox.SelectedIndex = 0
         f.ShowButton.PerformClick()
         Assert.Equal("Admin No|Student Name|ENG|MAT|Total|Grade|ClsRank;A1|Asha Rao|80|70|150|A|1;A3|Kiran|||0|B|3;A2|Ravi|50|40|90|B|2", Shown(f.ProfilesDataGridView))
+        ' The shown marks go under the shown class, whatever the list holds at Export.
+        f.ClassComboBox.SelectedIndex = 1
         f.ExportButton.PerformClick()
         Assert.Equal("Marks Data Exported", f.MessageLabel.Text)
         Assert.Equal(String.Format("{0}|{1}|A1|80|70|150|A|1|;{0}|{1}|A2|50|40|90|B|2|;{0}|{1}|A3|||0|B|3|", ClassI, examId),
@@ -174,7 +178,10 @@ Public Class WebExportTests
         f.ViewButton.PerformClick()
         Assert.Equal("admin_no1|StudentName|AM|PM;A1|SA1|A|P;A3|SA3|A|A", Shown(f.StudentsDataGridView))
         Using w As New MessageWatcher
+            ' The absents shown go under the day they are of, whatever the picker holds at Export.
+            f.tDateTimePicker.Value = Day.AddDays(1)
             f.ExportButton.PerformClick()
+            f.tDateTimePicker.Value = Day
             f.ViewButton.PerformClick()
             f.ExportButton.PerformClick()
             Assert.Equal({"Attendance data Exported", "Data already exists"}, w.Messages)
@@ -199,6 +206,8 @@ Public Class WebExportTests
         Ctl(Of Button)(f, "ShowButton").PerformClick()
         Dim g = Ctl(Of DataGridView)(f, "StudentsDataGridView")
         Assert.Equal("Admin No|Student Name|Mobile;A1|Asha|111;A2|Ravi|222", Shown(g))
+        ' Delete removes the class shown, not the one picked since.
+        Ctl(Of ComboBox)(f, "ClassComboBox").SelectedIndex = 1
         Assert.Equal({"Are you sure you want to delete"}, AnswerYes(Ctl(Of Button)(f, "DeleteButton")))
         Assert.Equal("Data deleted successfully", Ctl(Of Label)(f, "MessageLabel").Text)
         Assert.Equal("B1", Rows(WebTable("Select AdminNo from Students")))
@@ -216,6 +225,7 @@ Public Class WebExportTests
         Ctl(Of ComboBox)(f, "ExamComboBox").SelectedIndex = 0
         Ctl(Of Button)(f, "ShowButton").PerformClick()
         Assert.Equal("Admin No|Student Name|ENG|Total;A1|Asha|80|150;A2|Ravi|50|90", Shown(Ctl(Of DataGridView)(f, "MarksDataGridView")))
+        Ctl(Of ComboBox)(f, "ExamComboBox").SelectedIndex = 1
         AnswerYes(Ctl(Of Button)(f, "DeleteButton"))
         Assert.Equal("Data deleted successfully", Ctl(Of Label)(f, "MessageLabel").Text)
         Assert.Equal("A1|60", Rows(WebTable("Select AdminNo, col1 from Marks")))
@@ -243,6 +253,8 @@ Public Class WebExportTests
         times.SelectedIndex = 1
         Ctl(Of Button)(f, "ViewButton").PerformClick()
         Assert.Equal("Admin No|Student Name|Receipt No;A1|Asha|R1;A2|Ravi|R2", Shown(Ctl(Of DataGridView)(f, "FeesDataGridView")))
+        ' Delete removes the upload shown, not the first of the month picked since.
+        Ctl(Of DateTimePicker)(f, "tDateTimePicker").Value = New Date(2026, 4, 5)
         AnswerYes(Ctl(Of Button)(f, "DeleteButton"))
         Assert.Equal("Data deleted successfully", Ctl(Of Label)(f, "MessageLabel").Text)
         Assert.Equal(1, times.Items.Count)
@@ -260,6 +272,7 @@ Public Class WebExportTests
         Ctl(Of ComboBox)(f, "ClassComboBox").SelectedIndex = 0
         Ctl(Of Button)(f, "ViewButton").PerformClick()
         Assert.Equal("Admin No|Student Name|Tuition;A1|Asha|A100;A2|Ravi|A200", Shown(Ctl(Of DataGridView)(f, "FeesDataGridView")))
+        Ctl(Of ComboBox)(f, "ClassComboBox").SelectedIndex = 1
         AnswerYes(Ctl(Of Button)(f, "DeleteButton"))
         Assert.Equal("Data deleted successfully", Ctl(Of Label)(f, "MessageLabel").Text)
         Assert.Equal("B1", Rows(WebTable("Select AdminNo from Fees")))
@@ -278,6 +291,8 @@ Public Class WebExportTests
         Assert.Equal(1, Ctl(Of ComboBox)(f, "tTimeComboBox").Items.Count)
         Ctl(Of Button)(f, "ViewButton").PerformClick()
         Assert.Equal("AdminNo|StudentName|AM|PM;A1|Asha|A|P;B1|Mini|A|P", Shown(Ctl(Of DataGridView)(f, "FeesDataGridView")))
+        ' Delete removes the upload shown, not the first of the month picked since.
+        Ctl(Of DateTimePicker)(f, "tDateTimePicker").Value = Day.AddMonths(1)
         AnswerYes(Ctl(Of Button)(f, "DeleteButton"))
         Assert.Equal("Data deleted successfully", Ctl(Of Label)(f, "MessageLabel").Text)
         Assert.Equal("A2", Rows(WebTable("Select AdminNo from Attendance")))
@@ -325,6 +340,9 @@ Public Class WebExportTests
         WebStudents()
         Assert.Equal("Asha", StudentsClass.GetStudentName("A1"))
         Assert.Equal("", StudentsClass.GetStudentName("Z9"))
+        ' A grown table: ids past 32767.
+        Web("Insert into Students (id, AdminNo, schoolCode, StudentName, ClassId, col1) values (40000, 'B2', 1, 'Hari', @p0, '444')", ClassII)
+        Assert.Equal(40000, StudentsClass.GetStudentInfo("B2").id)
         Dim s = StudentsClass.GetStudentInfo("B1")
         Assert.Equal("Mini|II|333|", s.StudentName & "|" & s.ClassName & "|" & s.col1 & "|" & s.col2)
         Assert.Null(StudentsClass.GetStudentInfo("Z9"))
@@ -338,7 +356,12 @@ Public Class WebExportTests
         For Each s In {"A1", "A2"}
             Assert.Equal(1, FeesClass.Insert(New Fees_Properties With {.schoolCode = 1, .AdminNo = s, .col1 = s & "00", .tDate = up}))
         Next
-        Assert.Equal(1, FeesClass.Insert(New Fees_Properties With {.schoolCode = 1, .AdminNo = "B1", .col1 = "B100", .tDate = New Date(2026, 4, 2)}))
+        ' Uploaded on the next month's first day: listed under April only.
+        Assert.Equal(1, FeesClass.Insert(New Fees_Properties With {.schoolCode = 1, .AdminNo = "B1", .col1 = "B100", .tDate = New Date(2026, 4, 1, 8, 0, 0)}))
+        ' Another school's student with the same admission number; a fee row past id 32767.
+        Web("Insert into Students (AdminNo, schoolCode, StudentName, ClassId) values ('A1', 2, 'Other', 0)")
+        Web("Insert into Fees (id, AdminNo, schoolCode, col1, tDate, ttDate) values (40000, 'C1', 1, 'C100', @p0, @p0)", New Date(2026, 5, 1))
+        Assert.Equal(40000, FeesClass.GetFeesByAdminNo("C1").Single.id)
         Assert.Equal(0, FeesClass.Insert(New Fees_Properties With {.schoolCode = 1, .AdminNo = "A1", .tDate = up}))
         Assert.Equal({"A100|"}, FeesClass.GetFeesByAdminNo("A1").Select(Function(x) x.col1 & "|" & x.col2))
         Dim ups = FeesClass.GetFeeUploads(#3/1/2026#)
@@ -347,6 +370,6 @@ Public Class WebExportTests
         Assert.Equal("A1|Asha|A100;A2|Ravi|A200", String.Join(";", FeesClass.GetFeeByTime(time).Rows.Cast(Of DataRow).Select(Function(r) r("AdminNo") & "|" & r("StudentName") & "|" & r("col1"))))
         Assert.Equal(2, FeesClass.Delete(1, time))
         Assert.Equal(0, FeesClass.GetFeeUploads(#3/1/2026#).Rows.Count)
-        Assert.Equal("B1", Rows(WebTable("Select AdminNo from Fees")))
+        Assert.Equal("B1;C1", Rows(WebTable("Select AdminNo from Fees order by AdminNo")))
     End Sub
 End Class

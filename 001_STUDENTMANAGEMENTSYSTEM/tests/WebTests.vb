@@ -117,11 +117,16 @@ Public Class WebTests
             Assert.Equal("Exported", g.Rows(2).Cells(2).Value)
             Dim used As Integer = WebTable("Select id from Class_Info Where className=@p0", "I").Rows(0)(0)
             Web("Insert into Students (AdminNo, schoolCode, StudentName, ClassId) values (@p0, 1, @p1, @p2)", "1", "Asha", used)
-            g = Open(New ClassInfoExportForm).ClassDataGridView
+            f = Open(New ClassInfoExportForm)
+            g = f.ClassDataGridView
             ClickCell(g, 3, 0)
             ClickCell(g, 3, 2)
             Assert.Equal({"Classes information exported", "Class Data Exists", "Class deleted"}, w.Messages)
             Assert.Equal(DBNull.Value, g.Rows(2).Cells(2).Value)
+            ' Exported again, the class is deleted by its new server Id.
+            f.ExportButton.PerformClick()
+            ClickCell(g, 3, 2)
+            Assert.Equal("Class deleted", w.Messages.Last)
         End Using
         Assert.Equal("I;II", Rows(WebTable("Select className from Class_Info order by className")))
     End Sub
@@ -140,12 +145,15 @@ Public Class WebTests
             Assert.Equal("Exported", g.Rows(1).Cells(2).Value)
             f.ExportButton.PerformClick()
             Assert.Equal("Annual|3;Term 1|2;Unit 1|1", Rows(WebTable("Select examName, orderNo from Exams Where schoolCode=1 order by examName")))
+            ' An exam exported here is deleted by its new server Id.
+            ClickCell(g, 3, 2)
             Dim used As Integer = WebTable("Select id from Exams Where examName=@p0", "Unit 1").Rows(0)(0)
             Web("Insert into Marks (schoolCode, classId, examId, AdminNo) values (1, 1, @p0, @p1)", used, "1")
             g = Open(New ExamsExportForm).ClassDataGridView
             ClickCell(g, 3, 0)
+            ' An exam not on the server has no Id: nothing to delete.
             ClickCell(g, 3, 2)
-            Assert.Equal({"Exams information exported", "Exam Data Exists", "Exam deleted"}, w.Messages)
+            Assert.Equal({"Exams information exported", "Exam deleted", "Exam Data Exists"}, w.Messages)
         End Using
         Assert.Equal("Term 1;Unit 1", Rows(WebTable("Select examName from Exams order by examName")))
     End Sub
@@ -201,6 +209,8 @@ Public Class WebTests
                               "Insert into Marks (schoolCode, classId, examId, AdminNo) values (1, @p0, 1, '1')", classII)
         Assert.Equal("AdminNo|Admin No;StudentName|Student Name;col1|MAT", stored)
         Assert.Equal(classII.ToString, Rows(WebTable("Select distinct classId from Marks_Cols")))
+        ' A field with no saved heading can still take one.
+        Assert.False(CType(openII().Controls.Find("ProfileHeadingsDataGridView", True)(0), DataGridView).Rows(3).Cells(2).ReadOnly)
     End Sub
 
     <Fact>
