@@ -142,8 +142,10 @@ Public Class AdmissionsTests
         StoreStudent("S9", "Other", "2")
         Dim f = Open(New SectionRollNoAllotmentForm)
         ' Apply before a class is chosen has no students to number.
+        f.RollNoRadioButton.Checked = True
         f.StartingNoTextBox.Text = "1"
         f.ApplyButton.PerformClick()
+        f.SectionRadioButton.Checked = True
         Combo(f, "ClassComboBox").Text = "1"
         Assert.Equal({"S1", "S2", "S3"}, Column(f, "admin_no1"))
         For Each r As DataGridViewRow In f.StudentsDataGridView.Rows

@@ -39,13 +39,13 @@ Public Class ExtraTransportTests
         Combo(f, "ClassComboBox").Text = "1"
         f.SaveButton.PerformClick()
         Assert.Equal({"Installment Amount is required", "No of Installments is required", "Class is required", "Section is required"}, w.Messages)
+
+        Combo(f, "SectionComboBox").Text = "A"
         ' The number box takes a lone ".": no amount.
         f.InstAmountTextBox.Text = "."
         f.SaveButton.PerformClick()
         Assert.Equal("Installment Amount is required", w.Messages.Last)
         f.InstAmountTextBox.Text = "500"
-
-        Combo(f, "SectionComboBox").Text = "A"
         f.ShowButton.PerformClick()
         Assert.Equal({"A1:Ravi", "A2:Asha"}, (From r As DataGridViewRow In f.StudentsDataGridView.Rows Select s = r.Cells(2).Value & ":" & r.Cells(3).Value).ToArray)
         f.StudentsDataGridView.Rows(1).Cells(0).Value = True
