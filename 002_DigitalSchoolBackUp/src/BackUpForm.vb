@@ -58,37 +58,32 @@ Public Class clsZip
 
     ' BackUp Access Database File 
     Public Shared Sub ZipData(ByVal sSourceDir As String, ByVal sFileName As String)
-        Dim sSubDir As String
         Dim crcValue As ICSharpCode.SharpZipLib.Checksum.Crc32
         Dim myFiles() As String
-        Dim i As String
         Dim sCurFile As String
         Dim sLFCurFile As String
         Dim zipBuffer() As Byte
         Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
-        Dim myZFRead As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
+        Dim zipFileStream As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
         Dim fsReadFile As FileStream
 
-        sSubDir = sSourceDir
         crcValue = New ICSharpCode.SharpZipLib.Checksum.Crc32()
         ' Find all the files
         myFiles = Directory.GetFiles(sSourceDir)
 
         '***************** ZIP *****************'
-        myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
+        zipFileStream = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
         ' The streams are closed in Finally, also when the database cannot be opened or read.
         Try
             ' Define the zip level
             ' 0 - store only
             ' 1 - fastest algorithm
             ' 9 - maximun compression rate
-            myZFRead.SetLevel(6)
+            zipFileStream.SetLevel(6)
 
-            For Each i In myFiles
+            For Each sCurFile In myFiles
 
-                If i IsNot Nothing Then
-
-                    sCurFile = i
+                If sCurFile IsNot Nothing Then
 
                     ' Reduces "C:\App\SMGS.mdb" to "SMGS.mdb"; the comparison is case-sensitive, so
                     ' "smgs.mdb" is skipped.
@@ -115,9 +110,9 @@ Public Class clsZip
                         crcValue.Update(zipBuffer)
                         entryZip.Crc = crcValue.Value()
                         ' Add the next file to be zipped
-                        myZFRead.PutNextEntry(entryZip)
+                        zipFileStream.PutNextEntry(entryZip)
                         ' Add the file to the zip
-                        myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
+                        zipFileStream.Write(zipBuffer, 0, zipBuffer.Length)
                         ' Only the first matching file is stored; if none matches, the archive has no
                         ' entries.
                         Exit For
@@ -127,10 +122,10 @@ Public Class clsZip
 
             ' Finish writes the archive's closing directory; Close in Finally then releases the output
             ' file, and the database file too when reading it failed.
-            myZFRead.Finish()
+            zipFileStream.Finish()
         Finally
             If fsReadFile IsNot Nothing Then fsReadFile.Close()
-            myZFRead.Close()
+            zipFileStream.Close()
         End Try
 
 
@@ -147,22 +142,22 @@ Public Class clsZip
         Dim zipBuffer() As Byte
         Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
         ' zipFileStream object is where the zipped file is stored
-        Dim myZFRead As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
+        Dim zipFileStream As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
         Dim fsReadFile As FileStream
 
         myFiles = Directory.GetFiles(sSourceDir)
         crcValue = New ICSharpCode.SharpZipLib.Checksum.Crc32()
 
-        myZFRead = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
+        zipFileStream = New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sFileName))
         ' The streams are closed in Finally, also when a file cannot be opened or read.
         Try
             ' Define the zip level
             ' 0 - store only
             ' 1 - fastest algorithm
             ' 9 - maximun compression rate
-            myZFRead.SetLevel(6)
+            zipFileStream.SetLevel(6)
             'Password used
-            myZFRead.Password = "ZIP_PASSWORD_PLACEHOLDER" '*********Password Sets To Zip*******
+            zipFileStream.Password = "ZIP_PASSWORD_PLACEHOLDER" '*********Password Sets To Zip*******
 
             For Each sCurFile In myFiles
 
@@ -187,15 +182,15 @@ Public Class clsZip
                 crcValue.Update(zipBuffer)
                 entryZip.Crc = crcValue.Value()
                 ' Add the next file to be zipped
-                myZFRead.PutNextEntry(entryZip)
+                zipFileStream.PutNextEntry(entryZip)
                 ' Add the file to the zip
-                myZFRead.Write(zipBuffer, 0, zipBuffer.Length)
+                zipFileStream.Write(zipBuffer, 0, zipBuffer.Length)
             Next
 
-            myZFRead.Finish()
+            zipFileStream.Finish()
         Finally
             If fsReadFile IsNot Nothing Then fsReadFile.Close()
-            myZFRead.Close()
+            zipFileStream.Close()
         End Try
 
 
@@ -222,23 +217,21 @@ Public Class clsZip
     Public Shared Function UnzipIT(ByVal sFileName As String, ByVal sDirName As String) As Boolean
 
         ' unzipFileStream takes the compressed file 
-        Dim myZFWrite As ICSharpCode.SharpZipLib.Zip.ZipInputStream
-        ' unzipFileStream1 is where the uncompressed file is stored
-        Dim ZFwriteFile As FileStream
+        Dim unzipFileStream As ICSharpCode.SharpZipLib.Zip.ZipInputStream
+        ' unzippedFile is where the uncompressed file is stored
+        Dim unzippedFile As FileStream
         Dim entryZip As ICSharpCode.SharpZipLib.Zip.ZipEntry
         ' Define the actual data for data to be moved from the zip to the
         ' unzip file. Size is defined as a bit stream in increments of 2048 bytes.
         Dim zipBuffer() As Byte
         Dim iZippedByte As Integer
-        Dim sPath As String
         Dim sFName As String
-        myZFWrite = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(File.OpenRead(sFileName))
-        myZFWrite.Password = "ZIP_PASSWORD_PLACEHOLDER" 'Set Password
+        unzipFileStream = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(File.OpenRead(sFileName))
+        unzipFileStream.Password = "ZIP_PASSWORD_PLACEHOLDER" 'Set Password
         ' Position the stream at the first byte
-        entryZip = myZFWrite.GetNextEntry()
+        entryZip = unzipFileStream.GetNextEntry()
         ' An archive with no entry (ZipData finding no database) leaves sFName empty: invalid.
         If entryZip IsNot Nothing Then
-            sPath = System.IO.Path.GetDirectoryName(entryZip.Name)
             sFName = System.IO.Path.GetFileName(entryZip.Name)
         End If
 
@@ -249,7 +242,7 @@ Public Class clsZip
             Directory.CreateDirectory(sDirName)
 
             ' Open the file for writing
-            ZFwriteFile = File.Create(sDirName & "tempDb.mdb")
+            unzippedFile = File.Create(sDirName & "tempDb.mdb")
 
             ' Start reading from the position where the current zip is tested
             ' The next step is to move the actual data over to zipped Files
@@ -263,21 +256,21 @@ Public Class clsZip
             Try
                 While True
                     ' Read returns 0 at the end of the entry, which ends the copy.
-                    iZippedByte = myZFWrite.Read(zipBuffer, 0, 2049)
+                    iZippedByte = unzipFileStream.Read(zipBuffer, 0, zipBuffer.Length)
                     If (iZippedByte > 0) Then
-                        ZFwriteFile.Write(zipBuffer, 0, iZippedByte)
+                        unzippedFile.Write(zipBuffer, 0, iZippedByte)
                     Else
                         Exit While
                     End If
                 End While
             Finally
-                ZFwriteFile.Close()
-                myZFWrite.Close()
+                unzippedFile.Close()
+                unzipFileStream.Close()
             End Try
 
             Return True
         Else
-            myZFWrite.Close()
+            unzipFileStream.Close()
             MessageBox.Show("Invalid BackUp File", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
