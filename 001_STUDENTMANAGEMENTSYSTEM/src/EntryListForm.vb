@@ -1,10 +1,10 @@
 ''' <summary>
 ''' Lists entries and adds new ones; CasteForm, ReligionForm and CasteCategoryForm are this dialog over
 ''' their tables. Closed after an addition, it answers OK, with the whole list in Data.Tables(0) and the
-''' entry added last in LastChangedReligion.
+''' entry added last in LastAddedEntry.
 ''' </summary>
 Public MustInherit Class EntryListForm
-    Public LastChangedReligion As String
+    Public LastAddedEntry As String
     Protected Data As DataSet
     Protected DisplayColumn As String
 
@@ -28,7 +28,7 @@ Public MustInherit Class EntryListForm
         If name = "" Then Exit Sub
         If EntriesListBox.FindStringExact(name) < 0 Then
             AddEntry(name)
-            LastChangedReligion = name
+            LastAddedEntry = name
             ShowList()
         End If
         EntriesListBox.SelectedIndex = EntriesListBox.FindStringExact(name)
@@ -40,6 +40,6 @@ Public MustInherit Class EntryListForm
     End Sub
 
     Private Sub EntryListForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If LastChangedReligion IsNot Nothing Then DialogResult = Windows.Forms.DialogResult.OK
+        If LastAddedEntry IsNot Nothing Then DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 End Class

@@ -33,7 +33,7 @@ Public Class PickEmployeesForm
     End Sub
 
     Private Sub EmployeesListView_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles EmployeesListView.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Enter reuses the double-click path, which ignores its sender and arguments.
             EmployeesListView_DoubleClick(Nothing, Nothing)
         End If

@@ -72,50 +72,50 @@ Public Class SectionRollNoAllotmentForm
                     myStudents.Columns(4).ColumnName = "Roll No"
                     ' This is sized after the removals, so it holds 5 widths in roll-number mode
                     ' and 4 in section mode. The indexes set below must stay within that count.
-                    Dim colCount(myStudents.Columns.Count - 1) As Integer
-                    colCount(0) = 10
-                    colCount(1) = 30
-                    colCount(2) = 6
-                    colCount(3) = 7
-                    colCount(4) = 7
-                    Dim h() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
-                    DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, colCount, DataTablePrint.Align.Left, "Roll Number Allotment", h, 60, 2, 2, 1, 1, "-"c, False, "")
+                    Dim widths(myStudents.Columns.Count - 1) As Integer
+                    widths(0) = 10
+                    widths(1) = 30
+                    widths(2) = 6
+                    widths(3) = 7
+                    widths(4) = 7
+                    Dim subTitles() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
+                    DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, widths, DataTablePrint.Align.Left, "Roll Number Allotment", subTitles, 60, 2, 2, 1, 1, "-"c, False, "")
                 Else
                     myStudents.Columns(0).ColumnName = "Admin No"
                     myStudents.Columns(3).ColumnName = "Section"
                     myStudents.Columns.Remove("RollNo")
-                    Dim colCount(myStudents.Columns.Count - 1) As Integer
-                    colCount(0) = 10
-                    colCount(1) = 30
-                    colCount(2) = 6
-                    colCount(3) = 7
-                    Dim h() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
-                    DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, colCount, DataTablePrint.Align.Left, "Section Allotment", h, 60, 2, 2, 1, 1, "-"c, False, "")
+                    Dim widths(myStudents.Columns.Count - 1) As Integer
+                    widths(0) = 10
+                    widths(1) = 30
+                    widths(2) = 6
+                    widths(3) = 7
+                    Dim subTitles() As String = {"Academic Year: " & AcademicYearComboBox.Text, "Class: " & ClassComboBox.Text & "/" & SectionComboBox.Text}
+                    DataTablePrint.FilePrint(myStudents, SchoolInfo.SchoolName, widths, DataTablePrint.Align.Left, "Section Allotment", subTitles, 60, 2, 2, 1, 1, "-"c, False, "")
                 End If
                 PrintCom("Report.txt")
             Else
-                Dim t As DataTable = New DataTable()
-                t.Columns.Add("ColumnName", GetType(String))
-                t.Columns.Add("ColumnHead", GetType(String))
-                t.Columns.Add("ColumnNo", GetType(Integer))
-                t.Columns.Add("RowNo", GetType(Integer))
-                t.Columns.Add("ColSpan", GetType(String))
+                Dim headerData As DataTable = New DataTable()
+                headerData.Columns.Add("ColumnName", GetType(String))
+                headerData.Columns.Add("ColumnHead", GetType(String))
+                headerData.Columns.Add("ColumnNo", GetType(Integer))
+                headerData.Columns.Add("RowNo", GetType(Integer))
+                headerData.Columns.Add("ColSpan", GetType(String))
                 Dim r As DataRow
-                r = t.NewRow()
+                r = headerData.NewRow()
                 r("ColumnName") = "Academic Year"
                 r("ColumnHead") = AcademicYearComboBox.Text
                 r("ColumnNo") = 1
                 r("RowNo") = 1
                 r("ColSpan") = "No"
-                t.Rows.Add(r)
-                r = t.NewRow()
+                headerData.Rows.Add(r)
+                r = headerData.NewRow()
                 r("ColumnName") = "Class"
                 r("ColumnHead") = ClassComboBox.Text & "/" & SectionComboBox.Text
                 r("ColumnNo") = 2
                 r("RowNo") = 1
                 r("ColSpan") = "No"
-                t.Rows.Add(r)
-                Dim cols() As Single = New Single(6) {(15), (2), (27), (12), (15), (2), (27)}
+                headerData.Rows.Add(r)
+                Dim headerWidths() As Single = New Single(6) {(15), (2), (27), (12), (15), (2), (27)}
                 myStudents.Columns(0).ColumnName = "Admin No"
                 myStudents.Columns(3).ColumnName = "Section"
                 If RollNoRadioButton.Checked Then
@@ -129,7 +129,7 @@ Public Class SectionRollNoAllotmentForm
                         cellsWidth(i) = w
                     Next
                     cellsWidth(1) += w
-                    PDFReportClass.GenerateReport(myStudents, "Roll Number Allotment", cellsWidth, cols, t, Nothing, Nothing, "A4")
+                    PDFReportClass.GenerateReport(myStudents, "Roll Number Allotment", cellsWidth, headerWidths, headerData, Nothing, Nothing, "A4")
                 Else
                     myStudents.Columns.Remove("RollNo")
                     Dim cellsWidth(myStudents.Columns.Count - 1) As Single
@@ -138,7 +138,7 @@ Public Class SectionRollNoAllotmentForm
                         cellsWidth(i) = w
                     Next
                     cellsWidth(1) += w
-                    PDFReportClass.GenerateReport(myStudents, "Section Allotment", cellsWidth, cols, t, Nothing, Nothing, "A4")
+                    PDFReportClass.GenerateReport(myStudents, "Section Allotment", cellsWidth, headerWidths, headerData, Nothing, Nothing, "A4")
                 End If
             End If
             ' Printing removed and renamed columns in the copy only.
@@ -148,7 +148,7 @@ Public Class SectionRollNoAllotmentForm
 
 
     Private Sub StudentsDataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellEndEdit
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = rollNo.Index Then
             If IsDBNull(StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value) Then Exit Sub
             If Val(StudentsDataGridView.Rows(e.RowIndex).Cells("rollNo").Value) = 0 Then Exit Sub
             ' The value is placed straight into the filter text. Blank, DBNull and anything Val

@@ -111,17 +111,17 @@ Public Class frmAdminRegister
     ''' location, so consecutive admissions need not re-enter them.
     ''' </summary>
     Private Sub RefreshControls()
-        Dim combotxt As String = MediumComboBox.Text
+        Dim mediumtxt As String = MediumComboBox.Text
         Dim religiontxt As String = ReligionTextBox.Text
-        Dim nationtxt As String = NationalityTextBox.Text
+        Dim casteCategorytxt As String = NationalityTextBox.Text
         Dim Categorytxt As String = CategoryComboBox.Text
         Dim Countrytxt As String = CountryTextBox.Text
         Dim Statetxt As String = StateTextBox.Text
         Dim citytext As String = CityTextBox.Text
         ControlsClass.ClearControls(Me)
-        MediumComboBox.Text = combotxt
+        MediumComboBox.Text = mediumtxt
         ReligionTextBox.Text = religiontxt
-        NationalityTextBox.Text = nationtxt
+        NationalityTextBox.Text = casteCategorytxt
         CategoryComboBox.Text = Categorytxt
         AcademicYearComboBox.Text = Mod_Main.acadamicyear
         CountryTextBox.Text = Countrytxt
@@ -504,9 +504,9 @@ Public Class frmAdminRegister
         ' SelectedValue is the caste name because ValueMember is "casteName". An "NA" row is
         ' appended so the category list always has a default.
         Dim categories As DataTable = CasteCategoryClass.GetCategoryByCaste(CType(CasteTextBox.SelectedValue, String)).Tables(0)
-        Dim religion As DataRow = categories.NewRow()
-        religion("CasteCategoryName") = "NA"
-        categories.Rows.Add(religion)
+        Dim category As DataRow = categories.NewRow()
+        category("CasteCategoryName") = "NA"
+        categories.Rows.Add(category)
 
 
         NationalityTextBox.DataSource = categories
@@ -555,7 +555,7 @@ Public Class frmAdminRegister
     Private Sub CasteNewButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CasteNewButton.Click
         Dim casteForm As New CasteForm()
         If casteForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If Not Me.CasteTextBox.Items.Contains(casteForm.LastChangedReligion) Then
+            If Not Me.CasteTextBox.Items.Contains(casteForm.LastAddedEntry) Then
                 ' The dialog's table is copied before the "NA" row is added and before it is
                 ' bound.
                 Dim castes As DataTable = casteForm.CastesData.Tables(0).Copy
@@ -567,7 +567,7 @@ Public Class frmAdminRegister
                 CasteTextBox.DisplayMember = "casteName"
                 CasteTextBox.ValueMember = "casteName"
 
-                Me.CasteTextBox.Text = casteForm.LastChangedReligion
+                Me.CasteTextBox.Text = casteForm.LastAddedEntry
             End If
         End If
     End Sub
@@ -575,7 +575,7 @@ Public Class frmAdminRegister
     Private Sub ReligionNewButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReligionNewButton.Click
         Dim religionForm As New ReligionForm()
         If religionForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If Not Me.ReligionTextBox.Items.Contains(religionForm.LastChangedReligion) Then
+            If Not Me.ReligionTextBox.Items.Contains(religionForm.LastAddedEntry) Then
                 Dim religions As DataTable = religionForm.ReligionsData.Tables(0).Copy
                 Dim religion As DataRow = religions.NewRow()
                 religion("religion") = "NA"
@@ -585,7 +585,7 @@ Public Class frmAdminRegister
                 ReligionTextBox.ValueMember = "religion"
 
 
-                Me.ReligionTextBox.Text = religionForm.LastChangedReligion
+                Me.ReligionTextBox.Text = religionForm.LastAddedEntry
             End If
         End If
     End Sub
@@ -596,7 +596,7 @@ Public Class frmAdminRegister
         ' caste.
         casteCategory.CasteName = Me.CasteTextBox.Text
         If casteCategory.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If Not Me.NationalityTextBox.Items.Contains(casteCategory.LastChangedReligion) Then
+            If Not Me.NationalityTextBox.Items.Contains(casteCategory.LastAddedEntry) Then
                 Dim categories As DataTable = casteCategory.CategoriesData.Tables(0).Copy
                 Dim category As DataRow = categories.NewRow()
                 category("CasteCategoryName") = "NA"
@@ -605,7 +605,7 @@ Public Class frmAdminRegister
                 NationalityTextBox.DisplayMember = "CasteCategoryName"
                 NationalityTextBox.ValueMember = "CasteCategoryName"
 
-                Me.NationalityTextBox.Text = casteCategory.LastChangedReligion
+                Me.NationalityTextBox.Text = casteCategory.LastAddedEntry
             End If
         End If
     End Sub

@@ -92,8 +92,8 @@ Partial Public Class frmschoolname
     Friend WithEvents Label8 As System.Windows.Forms.Label
     ''' <summary>
     ''' These grid columns are Friend fields on the form, so their names share the form's member
-    ''' scope with the controls; id and id1 are different columns, and renaming one must keep every
-    ''' reference to it in step.
+    ''' scope with the controls; id is the ExamNames id column on the exam grid, and id1 the subject
+    ''' id column on the subjects grid.
     ''' </summary>
     Friend WithEvents cls_id As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents subject As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -130,7 +130,7 @@ Partial Public Class frmschoolname
     ''' whether a caller left it False or set it to False.
     ''' </summary>
     Public m_FirstLogin As Boolean
-    Private myLogins As DataSet
+    Private myMarksGrades As DataSet
     Private myAdapter As OleDbDataAdapter
     ''' <summary>
     ''' pk_et_id and ExamPKId start at 0, and an Integer has no separate unset value, so code cannot
@@ -143,7 +143,7 @@ Partial Public Class frmschoolname
 
     ''' <summary>
     ''' These three DataSets are created along with the form, so they are not Nothing at
-    ''' construction, whereas myLogins, myAdapter, myGrades and mySubjects stay Nothing until
+    ''' construction, whereas myMarksGrades, myAdapter, myGrades and mySubjects stay Nothing until
     ''' something assigns them.
     ''' </summary>
     Private myCls As New DataSet

@@ -67,10 +67,10 @@ Partial Public Class frmschoolname
                 myReader = myCmd.ExecuteReader
                 If myReader.HasRows Then
                     myReader.Close()
-                    Dim MydDs As DataSet = New DataSet()
-                    MydDs.ReadXml(Application.StartupPath & "\Settings.xml")
-                    MydDs.Tables("Data").Rows(0)("FirstLogin") = "N"
-                    MydDs.WriteXml(Application.StartupPath & "\Settings.xml")
+                    Dim settingsData As DataSet = New DataSet()
+                    settingsData.ReadXml(Application.StartupPath & "\Settings.xml")
+                    settingsData.Tables("Data").Rows(0)("FirstLogin") = "N"
+                    settingsData.WriteXml(Application.StartupPath & "\Settings.xml")
 
                 Else
                     myReader.Close()
@@ -122,9 +122,9 @@ Partial Public Class frmschoolname
         Items_Add_Query("select medium from medium", ListView7, 0, ControlNameAddEnum.ListView)
 
         Items_Add_Query("select ACADEMIC, STDATE, EDDATE from ACADEMIC order by ACADEMIC", ListView6, 0, ControlNameAddEnum.ListView, 2)
-        myLogins = New DataSet()
+        myMarksGrades = New DataSet()
         myAdapter = New OleDb.OleDbDataAdapter("Select * from marksgrade", myCon)
-        myAdapter.Fill(myLogins)
+        myAdapter.Fill(myMarksGrades)
 
         YearETComboBox.Items.Add(acadamicyear)
         YearETComboBox.Text = acadamicyear
@@ -173,7 +173,6 @@ Partial Public Class frmschoolname
 
         Dim vcnt = 0
         Try
-            vcnt = 0
             myCmd = New OleDb.OleDbCommand("delete from sec where sec=@sec", myCon)
             myCmd.Parameters.AddWithValue("@sec", Convert.ToString(SectionDataGridView.CurrentRow.Cells(0).Value))
             vcnt = myCmd.ExecuteNonQuery()
@@ -257,7 +256,7 @@ Partial Public Class frmschoolname
                 If SubjectListClass.SaveSubjects(TTable) Then ss = ss & chkVar.Text & ", "
             Next
             MessageBox.Show("Subject List Saved For the Class(s) " & ss.Substring(0, ss.Length - 2), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            cmbyear_SelectedIndexChanged(Nothing, Nothing)
+            cmbyear_SelectionChangeCommitted(Nothing, Nothing)
         End If
     End Sub
 

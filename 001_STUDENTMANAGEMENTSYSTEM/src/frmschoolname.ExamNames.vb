@@ -27,18 +27,18 @@ Partial Public Class frmschoolname
             Exit Sub
         End If
 
-        Dim clsstd As New ExamNamesClass_Properties
+        Dim exam As New ExamNamesClass_Properties
 
-        clsstd.cls = ClassComboBox.Text
-        clsstd.acyear = acadamicyear
-        clsstd.examName = ExamNameTextBox.Text
-        clsstd.medium = MediumComboBox.Text
-        clsstd.maxmarks = Convert.ToDouble(MaxMarksTextBox.Text)
-        clsstd.orderNo = Convert.ToInt32(OrderNoTextBox.Text)
+        exam.cls = ClassComboBox.Text
+        exam.acyear = acadamicyear
+        exam.examName = ExamNameTextBox.Text
+        exam.medium = MediumComboBox.Text
+        exam.maxmarks = Convert.ToDouble(MaxMarksTextBox.Text)
+        exam.orderNo = Convert.ToInt32(OrderNoTextBox.Text)
 
         If SaveExamTypesButton.Text = "&Save" Then
 
-            Dim i As Integer = ExamNamesClass.Insert(clsstd, myGrades)
+            Dim i As Integer = ExamNamesClass.Insert(exam, myGrades)
 
             ' Each checked class gets its own blank table filled from this copy, because a DataRow
             ' can belong to only one DataTable. Only PerFrom, PerTo and gra are carried across.
@@ -48,8 +48,8 @@ Partial Public Class frmschoolname
                 Dim rw As DataRow
                 Dim rwTmp As DataRow
                 ' This overwrites the class on the shared properties object. The refresh below
-                ' reads ClassComboBox.Text, not clsstd.cls.
-                clsstd.cls = li.Text
+                ' reads ClassComboBox.Text, not exam.cls.
+                exam.cls = li.Text
                 For Each rwTmp In tmpMygradesCopy.Rows
                     rw = tmpMygrades.NewRow()
                     rw("PerFrom") = rwTmp("PerFrom")
@@ -58,7 +58,7 @@ Partial Public Class frmschoolname
                     tmpMygrades.Rows.Add(rw)
                 Next
 
-                ExamNamesClass.Insert(clsstd, tmpMygrades)
+                ExamNamesClass.Insert(exam, tmpMygrades)
             Next
 
             ' The copies above run whatever the first insert returned. Only this reset depends on
@@ -90,8 +90,8 @@ Partial Public Class frmschoolname
                 ExamsDataGridView.DataSource = tblExamNames
             End If
         Else
-            clsstd.id = ExamPKId
-            Dim i As Integer = ExamNamesClass.Modify(clsstd, myGrades)
+            exam.id = ExamPKId
+            Dim i As Integer = ExamNamesClass.Modify(exam, myGrades)
             If i > 0 Then
                 ClearExamNamesButton_Click(Nothing, Nothing)
             End If
@@ -125,7 +125,7 @@ Partial Public Class frmschoolname
     Private Sub ExamsDataGridView_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ExamsDataGridView.CellContentClick
         ' Column 4 is the edit column. Cells 0 to 3 hold the id, exam name, max marks and order
         ' number.
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = EditBut.Index Then
             ExamPKId = Convert.ToInt32(ExamsDataGridView.CurrentRow.Cells(0).Value)
             ExamNameTextBox.Text = ExamsDataGridView.CurrentRow.Cells(1).Value
             MaxMarksTextBox.Text = ExamsDataGridView.CurrentRow.Cells(2).Value
@@ -213,7 +213,7 @@ Partial Public Class frmschoolname
                 Dim i As Integer = SubjectListClass.Delete(Convert.ToInt32(SubjectsDataGridView.CurrentRow.Cells("id1").Value))
 
                 If i > 0 Then
-                    cmbyear_SelectedIndexChanged(Nothing, Nothing)
+                    cmbyear_SelectionChangeCommitted(Nothing, Nothing)
                 Else
                     MessageBox.Show("Since the subject Saved. You can not move", "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 End If
@@ -238,10 +238,10 @@ Partial Public Class frmschoolname
     Private Sub ExamsDataGridView_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ExamsDataGridView.CellEndEdit
         ' Editing the order-number column saves at once by the row id in cell 0. A cleared (null)
         ' value is not saved.
-        If e.ColumnIndex = 3 Then
-            Dim rw As Integer = ExamsDataGridView.CurrentRow.Cells(0).Value
+        If e.ColumnIndex = orderNo1.Index Then
+            Dim examId As Integer = ExamsDataGridView.CurrentRow.Cells(0).Value
             If Not IsDBNull(ExamsDataGridView.CurrentRow.Cells(3).Value) Then
-                Dim i As Integer = ExamNamesClass.Modify_Order(rw, Convert.ToInt32(ExamsDataGridView.CurrentRow.Cells(3).Value))
+                ExamNamesClass.Modify_Order(examId, Convert.ToInt32(ExamsDataGridView.CurrentRow.Cells(3).Value))
             End If
         End If
     End Sub

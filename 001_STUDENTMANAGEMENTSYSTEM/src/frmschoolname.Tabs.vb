@@ -31,17 +31,17 @@ Partial Public Class frmschoolname
             End If
 
 
-            Dim deletecmd As String
-            Dim deletetrue As Object
+            Dim deleteSql As String
+            Dim deletedRows As Object
             Try
-                deletecmd = "delete from subject where ID=?"
-                Dim deleteCommand As New OleDb.OleDbCommand(deletecmd, ModDatabase.myCon)
+                deleteSql = "delete from subject where ID=?"
+                Dim deleteCommand As New OleDb.OleDbCommand(deleteSql, ModDatabase.myCon)
                 deleteCommand.Parameters.AddWithValue("?", ListView5.SelectedItems(0).Text)
                 ModDatabase.myCmd = deleteCommand
 
-                deletetrue = ModDatabase.myCmd.ExecuteNonQuery
+                deletedRows = ModDatabase.myCmd.ExecuteNonQuery
                 ' Exactly one deleted row triggers a refresh. Zero rows gives no message.
-                If deletetrue = 1 Then
+                If deletedRows = 1 Then
                     listcls()
                     Exit Sub
                 End If
@@ -136,7 +136,8 @@ Partial Public Class frmschoolname
         listcls()
     End Sub
     ''' <summary>
-    ''' Fills the class subject list with every subject, showing its name and short name.
+    ''' Fills ClassSubjectsListView, the subjects still to add to the class, with every subject,
+    ''' showing its name and short name.
     ''' </summary>
     Private Sub FillSubjects()
         ClassSubjectsListView.Items.Clear()
@@ -151,7 +152,7 @@ Partial Public Class frmschoolname
     ''' This handles SelectionChangeCommitted, so it runs only when the user picks a class, not when
     ''' the combo box is filled or set in code.
     ''' </summary>
-    Private Sub cmbyear_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbyear.SelectionChangeCommitted
+    Private Sub cmbyear_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbyear.SelectionChangeCommitted
         ' The grid is unbound before the table is rebuilt.
         SubjectsDataGridView.DataSource = Nothing
         If cmbyear.SelectedIndex >= 0 Then
@@ -284,8 +285,8 @@ Partial Public Class frmschoolname
         End If
     End Sub
     ''' <summary>
-    ''' Fills the available subject list with every subject name, before the assigned ones are
-    ''' removed.
+    ''' Fills ClassSubejctsListView, the "Not Assigned" list, with every subject name, before the
+    ''' assigned ones are removed.
     ''' </summary>
     Private Sub FillClassSubjects()
         Dim myl As DataTable = SubjectListClass.GetSubjects
@@ -307,10 +308,10 @@ Partial Public Class frmschoolname
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If myLogins.HasChanges = True Then
+        If myMarksGrades.HasChanges = True Then
             myAdapter = New OleDb.OleDbDataAdapter("Select * from marksgrade", myCon)
-            Dim belib As New OleDb.OleDbCommandBuilder(myAdapter)
-            myAdapter.Update(myLogins.Tables(0))
+            Dim commandBuilder As New OleDb.OleDbCommandBuilder(myAdapter)
+            myAdapter.Update(myMarksGrades.Tables(0))
             MessageLabel.Text = "Grades Data Saved Successfully"
         Else
             MessageLabel.Text = "Invalid Changes"
@@ -453,7 +454,7 @@ Partial Public Class frmschoolname
     End Sub
 
     Private Sub cmbexam_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim p_st As DataTable = SubjectListClass.GetGroupSubjects(cmbmedium.Text)
+        SubjectListClass.GetGroupSubjects(cmbmedium.Text)
 
     End Sub
     Private Sub cmbsubject_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -499,11 +500,10 @@ Partial Public Class frmschoolname
         End If
     End Sub
     Private Sub FillSubjectsListView()
-        Dim mylist As ListViewItem
         Dim mydt As DataTable = SubjectListClass.GetSubjects
         SubjectsListView.Items.Clear()
         For Each myr As DataRow In mydt.Rows
-            mylist = SubjectsListView.Items.Add(myr("SubjectName"))
+            SubjectsListView.Items.Add(myr("SubjectName"))
         Next
     End Sub
     Private Sub DeleteToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem2.Click
