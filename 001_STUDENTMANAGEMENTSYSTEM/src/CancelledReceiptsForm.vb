@@ -11,7 +11,7 @@ Public Class CancelledReceiptsForm
         FillReportColumnColor(DailyFeesDataGridView)
     End Sub
 
-    Private Sub FeeDailyTransForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CancelledReceiptsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -19,7 +19,7 @@ Public Class CancelledReceiptsForm
 
     End Sub
 
-    Private Sub FeeDailyTransForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub CancelledReceiptsForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
     End Sub
 

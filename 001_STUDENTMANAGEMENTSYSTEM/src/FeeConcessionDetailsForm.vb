@@ -25,19 +25,19 @@ Public Class FeeConcessionDetailsForm
         DataGridView1.AutoGenerateColumns = False
         DataGridView1.DataSource = TableData
         FillReportColumnColor(DataGridView1)
-        ' Headings are set by position after binding: 0 Particulars, 1 tDate, 2 Amount.
+        ' Headings are set after binding.
         If TableType = "Fees" Then
-            DataGridView1.Columns.Item(0).HeaderText = "Fee Name"
-            DataGridView1.Columns.Item(1).HeaderText = "Due Date"
-            DataGridView1.Columns.Item(2).HeaderText = "Amount"
+            Particulars.HeaderText = "Fee Name"
+            tDate.HeaderText = "Due Date"
+            Amount.HeaderText = "Amount"
         ElseIf TableType = "Paid" Then
-            DataGridView1.Columns.Item(0).HeaderText = "Receipt No"
-            DataGridView1.Columns.Item(1).HeaderText = "Receipt Date"
-            DataGridView1.Columns.Item(2).HeaderText = "Amount"
+            Particulars.HeaderText = "Receipt No"
+            tDate.HeaderText = "Receipt Date"
+            Amount.HeaderText = "Amount"
         Else
-            DataGridView1.Columns.Item(0).HeaderText = "Receipt No"
-            DataGridView1.Columns.Item(1).HeaderText = "Receipt Date"
-            DataGridView1.Columns.Item(2).HeaderText = "Amount"
+            Particulars.HeaderText = "Receipt No"
+            tDate.HeaderText = "Receipt Date"
+            Amount.HeaderText = "Amount"
         End If
     End Sub
 

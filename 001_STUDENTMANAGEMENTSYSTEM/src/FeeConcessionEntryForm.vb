@@ -3,7 +3,6 @@ Imports System.Windows.Forms
 Public Class FeeConcessionEntryForm
     Private myFeeDetails As DataSet
     Private StudentName As String
-    Private ClassSec As String
     Private mClass, Medium As String
 
     Private Sub ShowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowButton.Click
@@ -25,7 +24,7 @@ Public Class FeeConcessionEntryForm
 
     End Sub
 
-    Private Sub FeeTransViewForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FeeConcessionEntryForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Only the current academic year is offered, and the list is disabled in the designer.
         AcademicYearComboBox.Items.Add(Mod_Main.acadamicyear)
@@ -46,7 +45,6 @@ Public Class FeeConcessionEntryForm
             ' The key comes from a different subitem than the displayed number and is stored as
             ' text. CInt converts it when it is used.
             AdminNoTextBox.Tag = p.StudentsSelected.SubItems(2).Text
-            ClassSec = p.StudentsSelected.SubItems(4).Text & "/" & p.StudentsSelected.SubItems(5).Text
             mClass = p.StudentsSelected.SubItems(4).Text
             Medium = p.StudentsSelected.SubItems(7).Text
             ShowButton_Click(Nothing, Nothing)
@@ -63,7 +61,6 @@ Public Class FeeConcessionEntryForm
         If studentRecord IsNot Nothing Then
             Me.AdminNoTextBox.Tag = studentRecord.admin_no
             StudentName = studentRecord.first_name
-            ClassSec = studentRecord.yea & "/" & studentRecord.sec
             mClass = studentRecord.yea
             Medium = studentRecord.medium
 
@@ -143,16 +140,16 @@ Public Class FeeConcessionEntryForm
     End Sub
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = Details1.Index Then
             Dim ConcessionDetails As New FeeConcessionDetailsForm
 
             ' The row is matched by its Particulars text. Any label other than these two opens
             ' concessions.
-            If DataGridView1.CurrentRow.Cells(0).Value = "Total Fees" Then
+            If DataGridView1.CurrentRow.Cells(Particulars.Index).Value = "Total Fees" Then
                 ConcessionDetails.TableType = "Fees"
                 ConcessionDetails.TableData = myFeeDetails.Tables("Fees").Copy
 
-            ElseIf DataGridView1.CurrentRow.Cells(0).Value = "Paid Fees" Then
+            ElseIf DataGridView1.CurrentRow.Cells(Particulars.Index).Value = "Paid Fees" Then
                 ConcessionDetails.TableType = "Paid"
                 ConcessionDetails.TableData = myFeeDetails.Tables("FeeTransactions").Copy
 

@@ -3,7 +3,6 @@ Public Class FeeDailyTransBetweenForm
     Dim myDailyFees As DataTable
     Dim ReportName As String = "Between Dates Fee Collection"
     Dim ReportColumns As String
-    Dim myItem As ListViewItem
     Dim AllColumns As String
     Dim SelectedColumns As String = ""
 
@@ -28,7 +27,6 @@ Public Class FeeDailyTransBetweenForm
 
     Private Sub ShowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowButton.Click
         Dim i As Integer
-        Dim ColumnName As String
         myDailyFees = Fee_TransactionClass.GetDailyPaidListBetweenDates(FromDateTimePicker.Value, ToDateTimePicker.Value, Me.AcademicYearComboBox.Text, ProgressBar1)
         DailyFeesDataGridView.DataSource = myDailyFees
 
@@ -40,7 +38,6 @@ Public Class FeeDailyTransBetweenForm
         ' An empty selection leaves every column visible.
         If SelectedColumns.Length > 0 Then
             For i = 0 To DailyFeesDataGridView.Columns.Count - 1
-                ColumnName = DailyFeesDataGridView.Columns(i).HeaderText
                 ' Saved names are comma-terminated, so the trailing comma stops "Fee" from
                 ' matching inside "Fee Paid,".
                 If SelectedColumns.Contains(DailyFeesDataGridView.Columns(i).HeaderText & ",") = True Then
@@ -69,22 +66,21 @@ Public Class FeeDailyTransBetweenForm
     End Sub
 
     ''' <summary>
-    ''' The list holds only the current academic year, and its text goes straight into the query.
+    ''' The list holds only the current academic year, and its text is the year the query uses.
     ''' </summary>
-    Private Sub FeeDailyTransForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FeeDailyTransBetweenForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AcademicYearComboBox.Items.Add(acadamicyear)
         AcademicYearComboBox.Text = acadamicyear
     End Sub
 
     Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
-        Dim AutoSeed() As Integer
+        Dim printWidths() As Integer
         Dim i, j As Integer
         Dim ColWidth() As Single
         Dim dtHeaderData As DataTable
-        Dim TotalWidth As Single
-        Dim ColumnsWidth(), ColTitleWidth As Single
+        Dim columnShare As Single
         Dim Titles As String()
-        Dim ColAlign() As Single
+        Dim headerWidths() As Single
 
         myDailyFees = Fee_TransactionClass.GetDailyPaidListBetweenDates(FromDateTimePicker.Value, ToDateTimePicker.Value, Me.AcademicYearComboBox.Text, ProgressBar1)
         ProgressBar1.Value = 0
@@ -96,7 +92,7 @@ Public Class FeeDailyTransBetweenForm
             End If
             ' AutoIncrementSeed carries each column's print width: 10, 10 and 30 for the first
             ' three, caption length for the rest. It stays with its column through the removals
-            ' below, so AutoSeed lines up with whatever columns survive. Needs at least three
+            ' below, so printWidths lines up with whatever columns survive. Needs at least three
             ' columns.
             myDailyFees.Columns(0).AutoIncrementSeed = 10
             myDailyFees.Columns(1).AutoIncrementSeed = 10
@@ -129,9 +125,9 @@ Public Class FeeDailyTransBetweenForm
             ' Without LaserPrint the report is written to Report.txt and sent to PrintCom;
             ' otherwise a PDF is generated.
             If LaserPrint = False Then
-                ReDim AutoSeed(myDailyFees.Columns.Count - 1)
+                ReDim printWidths(myDailyFees.Columns.Count - 1)
                 For i = 0 To myDailyFees.Columns.Count - 1
-                    AutoSeed(i) = myDailyFees.Columns(i).AutoIncrementSeed
+                    printWidths(i) = myDailyFees.Columns(i).AutoIncrementSeed
                 Next
                 myDailyFees.AcceptChanges()
 
@@ -141,7 +137,7 @@ Public Class FeeDailyTransBetweenForm
                     DataTablePrint.Col_Total(j)
                 Next
                 Titles = New String() {"From Date: " & FromDateTimePicker.Value.ToString("dd/MM/yyyy") & "     To Date: " & ToDateTimePicker.Value.ToString("dd/MM/yyyy")}
-                DataTablePrint.FilePrint(myDailyFees, SchoolInfo.SchoolName, AutoSeed, DataTablePrint.Align.Left, "Daily Fee Collection", Titles, 60, 2, 2, 1, 1, "-"c, False, "")
+                DataTablePrint.FilePrint(myDailyFees, SchoolInfo.SchoolName, printWidths, DataTablePrint.Align.Left, "Daily Fee Collection", Titles, 60, 2, 2, 1, 1, "-"c, False, "")
                 Mod_Main.PrintCom("Report.txt")
             Else
                 dtHeaderData = New DataTable
@@ -165,15 +161,15 @@ Public Class FeeDailyTransBetweenForm
                 RowHeaderData("RowNo") = 1
                 RowHeaderData("ColSpan") = "No"
                 dtHeaderData.Rows.Add(RowHeaderData)
-                ColAlign = New Single() {12, 2, 30, 12, 10, 2, 32}
+                headerWidths = New Single() {12, 2, 30, 12, 10, 2, 32}
 
                 ReDim ColWidth(myDailyFees.Columns.Count - 1)
                 ' Each column gets the same share, e.g. 5 columns give 100 / 5 = 20 each.
-                TotalWidth = 100 / myDailyFees.Columns.Count
+                columnShare = 100 / myDailyFees.Columns.Count
                 For i = 0 To myDailyFees.Columns.Count - 1
-                    ColWidth(i) = TotalWidth
+                    ColWidth(i) = columnShare
                 Next
-                PDFReportClass.GenerateReport(myDailyFees, "Daily Fee Collection", ColWidth, ColAlign, dtHeaderData, Nothing, Nothing, "A4")
+                PDFReportClass.GenerateReport(myDailyFees, "Daily Fee Collection", ColWidth, headerWidths, dtHeaderData, Nothing, Nothing, "A4")
             End If
             ' Fetches again so myDailyFees is once more the full, unrenamed table that FillColumns
             ' and the column filter expect.
@@ -181,7 +177,7 @@ Public Class FeeDailyTransBetweenForm
         End If
     End Sub
 
-    Private Sub FeeDailyTransForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FeeDailyTransBetweenForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 

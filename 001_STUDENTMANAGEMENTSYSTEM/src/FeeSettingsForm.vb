@@ -7,15 +7,13 @@ Public Class FeeSettingsForm
             MessageBox.Show("Starting Receipt No should be filled")
         Else
             Dim myReceiptNo As New ReceiptNoClass_Properties
-            Dim result As Integer
             ' The starting receipt number is stored in feereceiptype. AllowDecimal = False blocks
             ' decimals, but a value beyond Integer range makes Convert.ToInt32 throw.
             myReceiptNo.feereceiptype = Convert.ToInt32(ReceiptNoTextBox.Text)
             ' The Format column text is saved, not the example; Load reselects the item by this
             ' same text.
             myReceiptNo.receiptFormat = ReceiptFormatListView.SelectedItems(0).Text
-            result = ReceiptNoClass.Modify(myReceiptNo)
-            If result > 0 Then
+            If ReceiptNoClass.Modify(myReceiptNo) > 0 Then
                 Me.Close()
             End If
         End If

@@ -24,16 +24,16 @@ Public Class FeeTransViewDetailsForm
     Private Sub ReceiptPrint()
         Dim myStudentAdmin As StudentAdminClass_Properties
         Dim yea As String
-        Dim Name As String
+        Dim studentName As String
         Dim ColumnW() As Integer
         Dim extra() As String
         Dim fs As DataTable
         ' The copy keeps the print from changing the table bound to the grid.
         fs = myFeesData.Copy
         myStudentAdmin = StudentAdminClass.GetStudentNormalByAdmNo(Me.AdminNo)
-        ' With no student found, Name and yea stay Nothing and print as empty text.
+        ' With no student found, studentName and yea stay Nothing and print as empty text.
         If Not myStudentAdmin Is Nothing Then
-            Name = myStudentAdmin.first_name
+            studentName = myStudentAdmin.first_name
             yea = myStudentAdmin.yea & "/" & myStudentAdmin.sec
         End If
         ' Fewer than three columns make the next lines throw; extra columns keep width 0.
@@ -41,7 +41,7 @@ Public Class FeeTransViewDetailsForm
         ColumnW(0) = 10
         ColumnW(1) = 20
         ColumnW(2) = 10
-        extra = New String() {"Student: " & Name & " - " & AdminNo, "Class: " & yea, "Receipt No: " & RecNo, "Date: " & RecDate.ToString("dd/MMM/yyyy")}
+        extra = New String() {"Student: " & studentName & " - " & AdminNo, "Class: " & yea, "Receipt No: " & RecNo, "Date: " & RecDate.ToString("dd/MMM/yyyy")}
 
         DataTablePrint.m_Col_Totals.Clear()
         DataTablePrint.FilePrint_Receipt(fs, SchoolInfo.SchoolName & vbNewLine & SchoolInfo.City, ColumnW, DataTablePrint.Align.Left, "Fee Receipt", extra, 60, 2, 2, 1, 1, "-"c, False, vbNewLine & vbNewLine & vbNewLine & "Authorised Signature")

@@ -21,20 +21,20 @@ Public Class FeeTransViewForm
     Private Sub DELETEToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DELETEToolStripMenuItem.Click
 
         ' The grid's Delete button path: it asks first and records the cancelled receipt.
-        FeeDataGridView_CellContentClick(Nothing, New DataGridViewCellEventArgs(7, FeeDataGridView.CurrentRow.Index))
+        FeeDataGridView_CellContentClick(Nothing, New DataGridViewCellEventArgs(CancelBill.Index, FeeDataGridView.CurrentRow.Index))
 
     End Sub
     Private Sub FeeDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FeeDataGridView.CellContentClick
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = Details.Index Then
             Dim mt As New DataTable
             mt.Columns.Add("MonthName", GetType(String))
             mt.Columns.Add("Particulars", GetType(String))
             mt.Columns.Add("Fee", GetType(Double))
 
-            If Not IsDBNull(FeeDataGridView.CurrentRow.Cells(2).Value) Then
+            If Not IsDBNull(FeeDataGridView.CurrentRow.Cells(tDate.Index).Value) Then
 
                 Dim foundrows() As DataRow
-                foundrows = myFeeDetails.Tables("FeeParticulars").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "'")
+                foundrows = myFeeDetails.Tables("FeeParticulars").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "'")
 
                 Dim m1 As DataRow
 
@@ -49,7 +49,7 @@ Public Class FeeTransViewForm
                     total += Convert.ToDouble(row1.Item("Fee"))
                 Next
 
-                foundrows = myFeeDetails.Tables("FeeTransactions").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "'")
+                foundrows = myFeeDetails.Tables("FeeTransactions").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "'")
 
                 If foundrows.Length > 0 Then
                     If Not IsDBNull(foundrows(0)("fine")) AndAlso Convert.ToDouble(foundrows(0)("fine")) > 0 Then
@@ -62,7 +62,7 @@ Public Class FeeTransViewForm
                     End If
                 End If
 
-                Dim disc As Object = myFeeDetails.Tables("Concessions").Compute("sum(concessionAmount)", "recDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "'")
+                Dim disc As Object = myFeeDetails.Tables("Concessions").Compute("sum(concessionAmount)", "recDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "'")
                 If Not IsDBNull(disc) Then
                     m1 = mt.NewRow
                     m1("MonthName") = ""
@@ -72,7 +72,7 @@ Public Class FeeTransViewForm
                     total -= Val(disc)
                 End If
 
-                foundrows = myFeeDetails.Tables("FeeDueVouchers").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "' and (debit=36 or credit=36)")
+                foundrows = myFeeDetails.Tables("FeeDueVouchers").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "' and (debit=36 or credit=36)")
 
 
                 If foundrows.Length > 0 Then ' found row
@@ -97,27 +97,26 @@ Public Class FeeTransViewForm
                 m1("Fee") = total
                 mt.Rows.Add(m1)
 
-                Dim rt As New FeeTransViewDetailsForm
-                rt.myFeesData = mt
-                rt.ShowDialog()
+                Dim detailsForm As New FeeTransViewDetailsForm
+                detailsForm.myFeesData = mt
+                detailsForm.ShowDialog()
             End If
 
-        ElseIf e.ColumnIndex = 6 Then
+        ElseIf e.ColumnIndex = Print.Index Then
             ReceiptPrint()
-        ElseIf e.ColumnIndex = 7 Then
+        ElseIf e.ColumnIndex = CancelBill.Index Then
 
 
             If MessageBox.Show("Are you sure you want to delete", "", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
 
-                Dim b As Integer = Fee_TransactionClass.Delete(FeeDataGridView.CurrentRow.Cells(0).Value)
-                If b > 0 Then
+                If Fee_TransactionClass.Delete(FeeDataGridView.CurrentRow.Cells(Id.Index).Value) > 0 Then
 
                     Dim obj As CancelledReceipts_Properties
                     obj = New CancelledReceipts_Properties
                     obj.AdminNo = AdminNoTextBox.Tag
-                    obj.ReceiptNo = FeeDataGridView.CurrentRow.Cells(1).Value
-                    obj.ReceiptDate = FeeDataGridView.CurrentRow.Cells(2).Value
-                    obj.ReceiptAmount = FeeDataGridView.CurrentRow.Cells(3).Value
+                    obj.ReceiptNo = FeeDataGridView.CurrentRow.Cells(ReceiptNo.Index).Value
+                    obj.ReceiptDate = FeeDataGridView.CurrentRow.Cells(tDate.Index).Value
+                    obj.ReceiptAmount = FeeDataGridView.CurrentRow.Cells(Amount.Index).Value
                     obj.CancelledDate = Date.Now.Date
                     obj.CancelledBy = P_user
                     CancelledReceiptsClass.Insert(obj)
@@ -130,8 +129,7 @@ Public Class FeeTransViewForm
     End Sub
     Private Sub PickButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PickButton.Click
         Dim fr As PickStudentsForm = New PickStudentsForm
-        Dim li As New ListViewItem
-        fr.StudentsSelected = li
+        fr.StudentsSelected = New ListViewItem
         If fr.ShowDialog = Windows.Forms.DialogResult.OK Then
             AdminNoTextBox.Text = fr.StudentsSelected.Text
             StudentName = fr.StudentsSelected.SubItems(1).Text
@@ -193,10 +191,10 @@ Public Class FeeTransViewForm
         mt.Columns.Add("Particulars", GetType(String))
         mt.Columns.Add("Fee", GetType(Double))
 
-        If Not IsDBNull(FeeDataGridView.CurrentRow.Cells(2).Value) Then
+        If Not IsDBNull(FeeDataGridView.CurrentRow.Cells(tDate.Index).Value) Then
 
             Dim foundrows() As DataRow
-            foundrows = myFeeDetails.Tables("FeeParticulars").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "'")
+            foundrows = myFeeDetails.Tables("FeeParticulars").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "'")
 
             Dim m1 As DataRow
 
@@ -211,7 +209,7 @@ Public Class FeeTransViewForm
                 total += Convert.ToDouble(row1.Item("Fee"))
             Next
 
-            foundrows = myFeeDetails.Tables("FeeTransactions").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "'")
+            foundrows = myFeeDetails.Tables("FeeTransactions").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "'")
 
             If foundrows.Length > 0 Then
                 If Not IsDBNull(foundrows(0)("fine")) AndAlso Convert.ToDouble(foundrows(0)("fine")) > 0 Then
@@ -224,7 +222,7 @@ Public Class FeeTransViewForm
                 End If
             End If
 
-            Dim disc As Object = myFeeDetails.Tables("Concessions").Compute("sum(concessionAmount)", "recDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "'")
+            Dim disc As Object = myFeeDetails.Tables("Concessions").Compute("sum(concessionAmount)", "recDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "'")
             If Not IsDBNull(disc) Then
                 m1 = mt.NewRow
                 m1("MonthName") = ""
@@ -234,7 +232,7 @@ Public Class FeeTransViewForm
                 total -= Val(disc)
             End If
 
-            foundrows = myFeeDetails.Tables("FeeDueVouchers").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(2).Value & "' and (debit=36 or credit=36)")
+            foundrows = myFeeDetails.Tables("FeeDueVouchers").Select("tDate='" & FeeDataGridView.CurrentRow.Cells(tDate.Index).Value & "' and (debit=36 or credit=36)")
 
             If foundrows.Length > 0 Then ' found row
                 If foundrows(0)("credit") = 26 Then
@@ -270,72 +268,72 @@ Public Class FeeTransViewForm
             DataTablePrint.m_Col_Totals.Clear()
             DataTablePrint.FilePrint(mt, SchoolInfo.SchoolName & vbCrLf & SchoolInfo.City, aryPrintWd, DataTablePrint.Align.Left, "Fee Receipt", New String() _
             {"Student: " & StudentName & " - " & AdminNoTextBox.Text, "Class: " & ClassSec, _
-            "Rec.No: " & FeeDataGridView.CurrentRow.Cells(1).Value & "Date: " & Convert.ToDateTime(FeeDataGridView.CurrentRow.Cells(2).Value).ToString("dd/MMM/yyyy")}, _
+            "Rec.No: " & FeeDataGridView.CurrentRow.Cells(ReceiptNo.Index).Value & "Date: " & Convert.ToDateTime(FeeDataGridView.CurrentRow.Cells(tDate.Index).Value).ToString("dd/MMM/yyyy")}, _
             60, 2, 2, 1, 1, "-"c, False, vbCrLf & vbCrLf & vbCrLf & "Authorised Signature")
             PrintCom("report.txt")
         Else
-            Dim dt1_columndetails As New DataTable
-            dt1_columndetails.Columns.Add("ColumnName", GetType(String))
-            dt1_columndetails.Columns.Add("ColumnHead", GetType(String))
-            dt1_columndetails.Columns.Add("ColumnNo", GetType(Integer))
-            dt1_columndetails.Columns.Add("RowNo", GetType(Integer))
-            dt1_columndetails.Columns.Add("ColSpan", GetType(String))
+            Dim headerData As New DataTable
+            headerData.Columns.Add("ColumnName", GetType(String))
+            headerData.Columns.Add("ColumnHead", GetType(String))
+            headerData.Columns.Add("ColumnNo", GetType(Integer))
+            headerData.Columns.Add("RowNo", GetType(Integer))
+            headerData.Columns.Add("ColSpan", GetType(String))
 
-            Dim td1 As DataRow = dt1_columndetails.NewRow
-            td1("ColumnName") = "Rec.No"
-            td1("ColumnHead") = FeeDataGridView.CurrentRow.Cells(1).Value
-            td1("ColumnNo") = 1
-            td1("RowNo") = 1
-            td1("ColSpan") = "No"
-            dt1_columndetails.Rows.Add(td1)
+            Dim infoRow As DataRow = headerData.NewRow
+            infoRow("ColumnName") = "Rec.No"
+            infoRow("ColumnHead") = FeeDataGridView.CurrentRow.Cells(ReceiptNo.Index).Value
+            infoRow("ColumnNo") = 1
+            infoRow("RowNo") = 1
+            infoRow("ColSpan") = "No"
+            headerData.Rows.Add(infoRow)
 
-            td1 = dt1_columndetails.NewRow
-            td1("ColumnName") = "Date"
-            td1("ColumnHead") = Convert.ToDateTime(FeeDataGridView.CurrentRow.Cells(2).Value).ToString("dd/MMM/yyyy")
-            td1("ColumnNo") = 2
-            td1("RowNo") = 1
-            td1("ColSpan") = "No"
-            dt1_columndetails.Rows.Add(td1)
+            infoRow = headerData.NewRow
+            infoRow("ColumnName") = "Date"
+            infoRow("ColumnHead") = Convert.ToDateTime(FeeDataGridView.CurrentRow.Cells(tDate.Index).Value).ToString("dd/MMM/yyyy")
+            infoRow("ColumnNo") = 2
+            infoRow("RowNo") = 1
+            infoRow("ColSpan") = "No"
+            headerData.Rows.Add(infoRow)
 
-            td1 = dt1_columndetails.NewRow
-            td1("ColumnName") = "Student"
-            td1("ColumnHead") = StudentName + " - " + AdminNoTextBox.Text
-            td1("ColumnNo") = 1
-            td1("RowNo") = 2
-            td1("ColSpan") = "Yes"
-            dt1_columndetails.Rows.Add(td1)
+            infoRow = headerData.NewRow
+            infoRow("ColumnName") = "Student"
+            infoRow("ColumnHead") = StudentName + " - " + AdminNoTextBox.Text
+            infoRow("ColumnNo") = 1
+            infoRow("RowNo") = 2
+            infoRow("ColSpan") = "Yes"
+            headerData.Rows.Add(infoRow)
 
 
-            td1 = dt1_columndetails.NewRow
-            td1("ColumnName") = "Class"
-            td1("ColumnHead") = ClassSec
-            td1("ColumnNo") = 1
-            td1("RowNo") = 3
-            td1("ColSpan") = "No"
-            dt1_columndetails.Rows.Add(td1)
+            infoRow = headerData.NewRow
+            infoRow("ColumnName") = "Class"
+            infoRow("ColumnHead") = ClassSec
+            infoRow("ColumnNo") = 1
+            infoRow("RowNo") = 3
+            infoRow("ColSpan") = "No"
+            headerData.Rows.Add(infoRow)
 
-            Dim dt1_ColumnWidths() As Single = {20, 5, 20, 5, 15, 5, 30}
+            Dim headerWidths() As Single = {20, 5, 20, 5, 15, 5, 30}
 
-            Dim dt2_columndetails As New DataTable
-            dt2_columndetails.Columns.Add("ColumnName", GetType(String))
-            dt2_columndetails.Columns.Add("ColumnHead", GetType(String))
-            dt2_columndetails.Columns.Add("ColumnNo", GetType(Integer))
-            dt2_columndetails.Columns.Add("RowNo", GetType(Integer))
-            dt2_columndetails.Columns.Add("ColSpan", GetType(String))
+            Dim footerData As New DataTable
+            footerData.Columns.Add("ColumnName", GetType(String))
+            footerData.Columns.Add("ColumnHead", GetType(String))
+            footerData.Columns.Add("ColumnNo", GetType(Integer))
+            footerData.Columns.Add("RowNo", GetType(Integer))
+            footerData.Columns.Add("ColSpan", GetType(String))
 
-            td1 = dt2_columndetails.NewRow
-            td1("ColumnName") = "Authorised Signature"
-            td1("ColumnHead") = ""
-            td1("ColumnNo") = 1
-            td1("RowNo") = 1
-            td1("ColSpan") = "No"
-            dt2_columndetails.Rows.Add(td1)
+            infoRow = footerData.NewRow
+            infoRow("ColumnName") = "Authorised Signature"
+            infoRow("ColumnHead") = ""
+            infoRow("ColumnNo") = 1
+            infoRow("RowNo") = 1
+            infoRow("ColSpan") = "No"
+            footerData.Rows.Add(infoRow)
 
-            Dim dt2_ColumnWidths() As Single = {90, 10}
+            Dim footerWidths() As Single = {90, 10}
 
-            Dim dt3_ColumnWidths() As Single = {30, 50, 20}
+            Dim colWidths() As Single = {30, 50, 20}
 
-            PDFReportClass.GenerateReport(mt, "Fee Receipt", dt3_ColumnWidths, dt1_ColumnWidths, dt1_columndetails, dt2_ColumnWidths, dt2_columndetails, "HL")
+            PDFReportClass.GenerateReport(mt, "Fee Receipt", colWidths, headerWidths, headerData, footerWidths, footerData, "HL")
 
         End If
 

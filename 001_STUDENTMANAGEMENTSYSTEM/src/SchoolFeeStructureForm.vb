@@ -14,7 +14,7 @@ Public Class SchoolFeeStructureForm
         
         Dim myGraph As Graphics
         myGraph = CreateGraphics()
-        'To autofit the class coumns
+        'Fit each column to its header
         For i As Integer = 0 To ParticularsDataGridView.Columns.Count - 1
             Dim mySize As SizeF
             mySize = myGraph.MeasureString(ParticularsDataGridView.Columns(i).HeaderText, Font)
@@ -25,7 +25,7 @@ Public Class SchoolFeeStructureForm
             ParticularsDataGridView.Columns(i).Tag = myParticularsData.Columns(i).Caption
         Next
         myGraph.Dispose()
-        'Add the button column after each column
+        'Add a button column after each fee-head column
         Dim myColumnString As String = ""
         For i As Integer = 1 To ParticularsDataGridView.Columns.Count - 2
             myColumnString &= Convert.ToString(i + 1) & ","

@@ -41,11 +41,11 @@ Public Class frmClassFeeMaster
         ' head, with its fee left empty.
         If myAccounts.Rows.Count = 0 Then
             Dim r As DataRow
-            Dim fee As FeeMasterClass_Properties
+            Dim feeHead As FeeMasterClass_Properties
             r = myAccounts.NewRow()
-            fee = FeeNameComboBox.SelectedItem
-            If Not fee Is Nothing Then
-                r("accountId") = fee.SHNo
+            feeHead = FeeNameComboBox.SelectedItem
+            If Not feeHead Is Nothing Then
+                r("accountId") = feeHead.SHNo
             End If
             myAccounts.Rows.Add(r)
         End If
@@ -91,7 +91,7 @@ Public Class frmClassFeeMaster
         End If
     End Sub
 
-    Private Sub ButReSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+    Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Dim d As DateTime
         If ClassComboBox.Text = "" Then
             MessageLabel.Text = "Class is required."
@@ -155,10 +155,9 @@ Public Class frmClassFeeMaster
                 l1.Add(fa)
             End If
         Next
-        Dim i As Integer = FeeParticularsClass.Insert(l, l1)
         ' The checked classes receive copies only after the current class saved successfully. Each
         ' copy has the same dates, amounts and account split.
-        If i > 0 Then
+        If FeeParticularsClass.Insert(l, l1) > 0 Then
             For Each it As String In ClassesCheckedListBox.CheckedItems
                 ' Each class is stored with its own lists only.
                 l = New List(Of FeeParticularsClass_Properties)
@@ -251,7 +250,7 @@ Public Class frmClassFeeMaster
         AccountsDataGridView.DataSource = myAccounts
     End Sub
 
-    Private Sub ButClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+    Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         If MessageBox.Show("Are you sure you want to delete?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
             Dim etd As New FeeParticularsClass_Properties
             etd.grp = "No"
@@ -260,9 +259,8 @@ Public Class frmClassFeeMaster
             etd.academicyear = acadamicyear
             etd.feeId = FeeNameComboBox.SelectedValue
 
-            Dim i As Integer = FeeParticularsClass.DeleteByFeeType(etd)
             ' A zero result is taken to mean payments are recorded against this structure.
-            If i > 0 Then
+            If FeeParticularsClass.DeleteByFeeType(etd) > 0 Then
                 ViewFeeTypeData()
                 ' The account split is cleared after a delete so it is not saved again by mistake.
                 FillGrid()
@@ -273,7 +271,7 @@ Public Class frmClassFeeMaster
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+    Private Sub ExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
         Me.Close()
     End Sub
 
@@ -285,7 +283,7 @@ Public Class frmClassFeeMaster
             etd.medium = MediumComboBox.Text
             etd.academicyear = acadamicyear
             etd.feeId = FeeNameComboBox.SelectedValue
-            etd.instno = InstsDataGridView.CurrentRow.Cells(0).Value
+            etd.instno = InstsDataGridView.CurrentRow.Cells("InstNo").Value
             etd.ID = InstsDataGridView.CurrentRow.Cells("myId").Value
             If FeeParticularsClass.DeleteByInstallment(etd) > 0 Then
                 ViewFeeTypeData()
@@ -323,7 +321,7 @@ Public Class frmClassFeeMaster
             etd.medium = MediumComboBox.Text
             etd.academicyear = acadamicyear
             etd.feeId = FeeNameComboBox.SelectedValue
-            etd.instno = InstsDataGridView.CurrentRow.Cells(0).Value
+            etd.instno = InstsDataGridView.CurrentRow.Cells("InstNo").Value
             ' The row is removed only if the database delete succeeded. A declined prompt or a
             ' zero result keeps the row.
             If FeeParticularsClass.DeleteByInstallment(etd) > 0 Then
@@ -341,22 +339,22 @@ Public Class frmClassFeeMaster
     ''' charged per installment. Empty fee cells are skipped.
     ''' </summary>
     Private Sub AccountsDataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles AccountsDataGridView.CellEndEdit
-        Dim fee As Double = 0
+        Dim instAmount As Double = 0
         For Each r As DataGridViewRow In AccountsDataGridView.Rows
             If Not IsDBNull(r.Cells("fee").Value) Then
-                fee = fee + Convert.ToDouble(r.Cells("fee").Value)
+                instAmount = instAmount + Convert.ToDouble(r.Cells("fee").Value)
             End If
         Next
-        InstAmountTextBox.Text = fee
+        InstAmountTextBox.Text = instAmount
     End Sub
 
     Private Sub ModifyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModifyToolStripMenuItem.Click
-        Dim ModuleType As New ClassFeeInstModifyForm
-        ModuleType.Id = InstsDataGridView.CurrentRow.Cells("myId").Value
-        ModuleType.InstNo = InstsDataGridView.CurrentRow.Cells("InstNo").Value
-        ModuleType.tDate = InstsDataGridView.CurrentRow.Cells("DueDate").Value
-        ModuleType.Concession = False
-        If ModuleType.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        Dim modifyForm As New ClassFeeInstModifyForm
+        modifyForm.Id = InstsDataGridView.CurrentRow.Cells("myId").Value
+        modifyForm.InstNo = InstsDataGridView.CurrentRow.Cells("InstNo").Value
+        modifyForm.tDate = InstsDataGridView.CurrentRow.Cells("DueDate").Value
+        modifyForm.Concession = False
+        If modifyForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ViewFeeTypeData()
         End If
     End Sub

@@ -1,16 +1,16 @@
 Imports SMS_ClassLibrary
 
 Public Class frmFeeExtraEdit
-    Dim myTransportMonths As DataTable
+    Dim myExtraFees As DataTable
 
     Private Sub ShowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowButton.Click
         'Populate Datagrid
-        myTransportMonths = Extra_FeeClass.GetExtraFeeMonths(AdminNoTextBox.Text, acadamicyear)
+        myExtraFees = Extra_FeeClass.GetExtraFeeMonths(AdminNoTextBox.Text, acadamicyear)
         FeesDataGridView.AllowUserToAddRows = False
         ' Only the designer columns appear, matched by DataPropertyName, so the cell indexes used
         ' for editing stay fixed.
         FeesDataGridView.AutoGenerateColumns = False
-        FeesDataGridView.DataSource = myTransportMonths
+        FeesDataGridView.DataSource = myExtraFees
         FillReportColumnColor(FeesDataGridView)
     End Sub
 
@@ -26,7 +26,7 @@ Public Class frmFeeExtraEdit
         End If
 
         ''allow editing
-        Dim afrm As New frmFeeExtraModify() With {.myTransId = FeesDataGridView.CurrentRow.Cells(0).Value, _
+        Dim afrm As New frmFeeExtraModify() With {.myExtraFeeId = FeesDataGridView.CurrentRow.Cells(0).Value, _
         .myDueDate = FeesDataGridView.CurrentRow.Cells(1).Value, .myStatus = FeesDataGridView.CurrentRow.Cells(3).Value, .myParticulars = FeesDataGridView.CurrentRow.Cells(2).Value, _
         .myAdminNo = AdminNoTextBox.Tag, .myAmount = FeesDataGridView.CurrentRow.Cells(4).Value}
         If afrm.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -39,8 +39,7 @@ Public Class frmFeeExtraEdit
         If FeesDataGridView.Rows.Count > 0 Then
             'if data is only unpaid, delete all
             Dim aId As Integer = StudentAdminClass.GetAdminNoByAdmNo(AdminNoTextBox.Text)
-            Dim aReturn As Integer = Extra_FeeClass.Delete_ExtraFeeByStudent(aId, acadamicyear)
-            If aReturn > 0 Then
+            If Extra_FeeClass.Delete_ExtraFeeByStudent(aId, acadamicyear) > 0 Then
                 'all data was unpaid and deleted
                 FeesDataGridView.DataSource = Nothing
 
@@ -55,8 +54,7 @@ Public Class frmFeeExtraEdit
 
     Private Sub PickButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PickButton.Click
         Dim afrm As New PickStudentsForm
-        Dim aStudent As New ListViewItem
-        afrm.StudentsSelected = aStudent
+        afrm.StudentsSelected = New ListViewItem
         If afrm.ShowDialog = Windows.Forms.DialogResult.OK Then
             AdminNoTextBox.Text = afrm.StudentsSelected.Text
             ' Tag carries the value passed to the edit form as myAdminNo, while Text is what the

@@ -1,7 +1,7 @@
 Public Class frmFeeExtraEntry
     Dim myStudents As DataTable
     Dim myAmount As Double
-    Private Sub frmFeeTransportEntry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFeeExtraEntry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Items_Add_Query("select cls from cls", ClassComboBox, 0, ControlNameAddEnum.ComboBox, 1)
         Items_Add_Query("select SEC from SEC", SectionComboBox, 0, ControlNameAddEnum.ComboBox, 1)
         Items_Add_Query("select ACADEMIC from ACADEMIC", AcademicYearComboBox, 0, ControlNameAddEnum.ComboBox, 1)
@@ -48,10 +48,8 @@ Public Class frmFeeExtraEntry
                 Dim myDate As Date
                 For i As Integer = 1 To Val(NoofInstTextBox.Text)
                     If i = 1 Then
-                        Dim myInstDate As Date
-                        myInstDate = FirstInstDatePicker.Value
                         ' .Date drops the picker's time of day.
-                        myDate = myInstDate.Date
+                        myDate = FirstInstDatePicker.Value.Date
                     Else
                         ' Instalment i falls (i - 1) * 12 / count whole months after the first, so
                         ' they spread over the year: 4 give months 0, 3, 6, 9 and 5 give 0, 2, 4, 7, 9.
@@ -71,9 +69,7 @@ Public Class frmFeeExtraEntry
                 Next
             End If
         Next
-        Dim recAff As Integer
-        recAff = Extra_FeeClass.Insert_ExtraFeeDetails(myFeesList)
-        If recAff > 0 Then
+        If Extra_FeeClass.Insert_ExtraFeeDetails(myFeesList) > 0 Then
             ' The grid is cleared only when rows were inserted, so the ticks stay otherwise.
             StudentsDataGridView.DataSource = Nothing
         End If

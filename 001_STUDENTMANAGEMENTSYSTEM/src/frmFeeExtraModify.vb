@@ -6,7 +6,7 @@ Public Class frmFeeExtraModify
     ''' The caller must set these before showing the form, because Load copies them into the
     ''' controls only once.
     ''' </summary>
-    Public myTransId As Integer    ' To be set
+    Public myExtraFeeId As Integer    ' To be set
     Public myParticulars As String  ' To be set
     Public myAdminNo As String      ' To be set
     Public myStatus As String       ' To be set
@@ -14,7 +14,7 @@ Public Class frmFeeExtraModify
     Public myAmount As Double       ' To be set
 
 
-    Private Sub frmFeeTransportModify_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFeeExtraModify_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         AmountTextBox.Text = CStr(Me.myAmount)
 
@@ -43,15 +43,13 @@ Public Class frmFeeExtraModify
         End If
         Dim extraProperties As New Extra_FeeClass_Properties
 
-        extraProperties.ID = myTransId
+        extraProperties.ID = myExtraFeeId
         extraProperties.status = Me.StatusComboBox.Text
         extraProperties.particulars = Me.ParticularsTextBox.Text
         extraProperties.amount = Convert.ToDouble(AmountTextBox.Text)
 
-        Dim result As Integer = Extra_FeeClass.Modify_SingleRecord(extraProperties)
-
         ' If the result is zero or less, the dialog stays open and shows no message.
-        If result > 0 Then
+        If Extra_FeeClass.Modify_SingleRecord(extraProperties) > 0 Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         End If

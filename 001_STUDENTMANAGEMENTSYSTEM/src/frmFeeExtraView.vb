@@ -3,7 +3,7 @@ Imports STUDENTMANAGEMENTSYSTEM.Transport_SettingsClass
 Public Class frmFeeExtraView
     Dim myStudents As DataTable
 
-    Private Sub frmFeeTransportView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFeeExtraView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Items_Add_Query("select cls from cls", ClassComboBox, 0, ControlNameAddEnum.ComboBox, 1)
         Items_Add_Query("select SEC from SEC", SectionComboBox, 0, ControlNameAddEnum.ComboBox, 1)
         Items_Add_Query("select ACADEMIC from ACADEMIC", AcademicYearComboBox, 0, ControlNameAddEnum.ComboBox, 1)

@@ -14,25 +14,22 @@ Public Class frmFeeTransportEdit
 
     Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
         If FeesDataGridView.CurrentRow Is Nothing Then Exit Sub
-        If Not IsDBNull(FeesDataGridView.CurrentRow.Cells(0).Value) Then
+        If Not IsDBNull(FeesDataGridView.CurrentRow.Cells(id.Index).Value) Then
             Dim myEditForm As frmFeeTransportModify
             ' Rows whose status is "Completed" cannot be edited.
-            If FeesDataGridView.CurrentRow.Cells(4).Value = "Completed" Then
+            If FeesDataGridView.CurrentRow.Cells(status.Index).Value = "Completed" Then
                 MessageBox.Show("Invalid")
             Else
                 myEditForm = New frmFeeTransportModify
-                ' Cell indexes follow the designer's column order (id, tMonth, routeName,
-                ' pointName, status, route, point, amount), so reordering the columns breaks this
-                ' mapping.
-                myEditForm.myTransId = FeesDataGridView.CurrentRow.Cells(0).Value
-                myEditForm.myMonth = FeesDataGridView.CurrentRow.Cells(1).Value
-                myEditForm.myStatus = FeesDataGridView.CurrentRow.Cells(4).Value
-                myEditForm.myRouteId = FeesDataGridView.CurrentRow.Cells(5).Value
-                myEditForm.myPointId = FeesDataGridView.CurrentRow.Cells(6).Value
+                myEditForm.myTransId = FeesDataGridView.CurrentRow.Cells(id.Index).Value
+                myEditForm.myMonth = FeesDataGridView.CurrentRow.Cells(tMonth.Index).Value
+                myEditForm.myStatus = FeesDataGridView.CurrentRow.Cells(status.Index).Value
+                myEditForm.myRouteId = FeesDataGridView.CurrentRow.Cells(route.Index).Value
+                myEditForm.myPointId = FeesDataGridView.CurrentRow.Cells(point.Index).Value
                 ' The Tag holds the admin_no looked up from the admission number, set by
                 ' PickButton_Click or AdminNoTextBox_Leave, not the typed text.
                 myEditForm.myAdminNo = AdminNoTextBox.Tag
-                myEditForm.myAmount = FeesDataGridView.CurrentRow.Cells(7).Value
+                myEditForm.myAmount = FeesDataGridView.CurrentRow.Cells(amount.Index).Value
 
                 ' Reload the grid only when the edit was saved.
                 If (myEditForm.ShowDialog = Windows.Forms.DialogResult.OK) Then
@@ -46,10 +43,9 @@ Public Class frmFeeTransportEdit
     Private Sub DeleteAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteAllButton.Click
         If FeesDataGridView.Rows.Count > 0 Then
             Dim admin As Integer = StudentAdminClass.GetAdminNoByAdmNo(AdminNoTextBox.Text)
-            Dim i As Integer = Transport_FeeClass.Delete_TransportByStudent(admin, acadamicyear)
             ' A count of zero means no rows were deleted, which is reported as paid fee data
             ' already existing.
-            If (i > 0) Then
+            If (Transport_FeeClass.Delete_TransportByStudent(admin, acadamicyear) > 0) Then
                 FeesDataGridView.DataSource = Nothing
             Else
                 MessageBox.Show("Fees Paid data already exists", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -61,8 +57,7 @@ Public Class frmFeeTransportEdit
     Private Sub PickButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PickButton.Click
         Dim myForm As New PickStudentsForm
 
-        Dim selectedItem As New ListViewItem
-        myForm.StudentsSelected = selectedItem
+        myForm.StudentsSelected = New ListViewItem
         If myForm.ShowDialog = DialogResult.OK Then
             AdminNoTextBox.Text = myForm.StudentsSelected.Text
             AdminNoTextBox.Tag = myForm.StudentsSelected.SubItems(2).Text

@@ -95,11 +95,9 @@ Public Class frmFeeTransportEntry
             End If
         Next
 
-        Dim r2 As Integer
-        r2 = Transport_FeeClass.Insert_TransportDetails(li)
         ' The list is still passed when no row is ticked. The grid is kept when nothing was
         ' inserted, so the ticks remain for another try.
-        If r2 > 0 Then
+        If Transport_FeeClass.Insert_TransportDetails(li) > 0 Then
 
             StudentsDataGridView.DataSource = Nothing
         End If
