@@ -41,7 +41,6 @@ Public Class AttendanceViewForm
             ' the UI thread.
             Application.DoEvents()
             Dim lstColsProp As List(Of Attendance_Cols_Properties) = Attendance_ColsClass.GetAttendanceCols()
-            Dim FeesCols As String = ""
 
             Dim tRow As DataRowView = CType(tTimeComboBox.SelectedItem, DataRowView)
             ShownTime = tRow.Row("ttDate").ToString
@@ -93,7 +92,7 @@ Public Class AttendanceViewForm
         End If
     End Sub
 
-    Private Sub FeesViewForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AttendanceViewForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tDateTimePicker_ValueChanged(Nothing, Nothing)
     End Sub
 End Class

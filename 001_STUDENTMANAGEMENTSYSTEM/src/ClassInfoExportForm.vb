@@ -41,7 +41,7 @@ Public Class ClassInfoExportForm
     End Sub
 
     Private Sub ExportButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
-        Dim c As Integer = 0
+        Dim exportedCount As Integer = 0
 
         Me.Cursor = Cursors.WaitCursor
         ' Picks only rows not yet exported, so a second click does not insert them again.
@@ -59,13 +59,13 @@ Public Class ClassInfoExportForm
             dr("Id") = Class_InfoClass.Insert(itm)
             If dr("Id") > 0 Then
                 dr("Status") = "Exported"
-                c += 1
+                exportedCount += 1
             End If
         Next
 
         Me.Cursor = Cursors.Default
 
-        If c > 0 Then
+        If exportedCount > 0 Then
             MessageBox.Show("Classes information exported", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
@@ -80,8 +80,8 @@ Public Class ClassInfoExportForm
             If IsDBNull(ClassDataGridView.CurrentRow.Cells(0).Value) Then
                 Return
             End If
-            Dim id As Integer = CType(ClassDataGridView.CurrentRow.Cells(0).Value, Integer)
-            Dim d As Integer = Class_InfoClass.Delete(id)
+            Dim classId As Integer = CType(ClassDataGridView.CurrentRow.Cells(0).Value, Integer)
+            Dim d As Integer = Class_InfoClass.Delete(classId)
 
             If d = 1 Then
                 ' Clearing Status puts the row back into the set that Export sends.

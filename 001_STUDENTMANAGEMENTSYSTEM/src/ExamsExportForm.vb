@@ -9,17 +9,17 @@ Public Class ExamsExportForm
         LocalExamsData.Columns.Add("Status", GetType(String))
         LocalExamsData.Columns.Add("OrderNo", GetType(Integer))
         Dim OrderNo As Integer = 1
-        For Each items As DataRow In LocalExamsData.Rows
+        For Each row As DataRow In LocalExamsData.Rows
             ' Apostrophes are doubled so exam names containing a quote do not break the Select
             ' filter; only the first match supplies the Id.
-            FindRows = WebExamsData.Select("examName='" & items.Item("examName").ToString().Replace("'", "''") & "'")
+            FindRows = WebExamsData.Select("examName='" & row.Item("examName").ToString().Replace("'", "''") & "'")
             If FindRows.Length > 0 Then
-                items.Item("Id") = FindRows(0).Item("id")
-                items.Item("Status") = "Exported"
+                row.Item("Id") = FindRows(0).Item("id")
+                row.Item("Status") = "Exported"
             End If
             ' Numbered over every local row, exported or not, so uploaded exams keep their local
             ' position, e.g. the third row gets 3.
-            items.Item("OrderNo") = OrderNo
+            row.Item("OrderNo") = OrderNo
             OrderNo += 1
         Next
         ClassDataGridView.AutoGenerateColumns = False
@@ -32,15 +32,15 @@ Public Class ExamsExportForm
         Me.Cursor = Cursors.WaitCursor
         ' Only rows with no status are uploaded; marking successes Exported stops a second click
         ' inserting them again.
-        For Each items As DataRow In LocalExamsData.Select("Status is null")
-            Dim exams As New Exams_Properties
-            exams.orderNo = Convert.ToInt32(items.Item("OrderNo"))
-            exams.schoolCode = School_InfoClass.GetSchoolId
-            exams.examName = items.Item("examName")
+        For Each row As DataRow In LocalExamsData.Select("Status is null")
+            Dim exam As New Exams_Properties
+            exam.orderNo = Convert.ToInt32(row.Item("OrderNo"))
+            exam.schoolCode = School_InfoClass.GetSchoolId
+            exam.examName = row.Item("examName")
             ' The new server Id replaces any deleted one, so Delete reaches the new record.
-            items.Item("Id") = ExamsClass.Insert(exams)
-            If items.Item("Id") > 0 Then
-                items.Item("Status") = "Exported"
+            row.Item("Id") = ExamsClass.Insert(exam)
+            If row.Item("Id") > 0 Then
+                row.Item("Status") = "Exported"
                 totalExport += 1
             End If
         Next
@@ -58,8 +58,8 @@ Public Class ExamsExportForm
             If IsDBNull(ClassDataGridView.CurrentRow.Cells(0).Value) Then
                 Return
             End If
-            Dim Index As Integer = CType(ClassDataGridView.CurrentRow.Cells(0).Value, Integer)
-            Dim ReturnResult As Integer = ExamsClass.Delete(Index)
+            Dim examId As Integer = CType(ClassDataGridView.CurrentRow.Cells(0).Value, Integer)
+            Dim ReturnResult As Integer = ExamsClass.Delete(examId)
             If ReturnResult = 1 Then
                 ' Clearing Status makes the row eligible for the next export.
                 ClassDataGridView.CurrentRow.Cells(2).Value = DBNull.Value

@@ -115,28 +115,26 @@ Public Class FeesClass
     ''' Removes every row of the school that shares this ttDate, so all fee rows written with the
     ''' same date go together. Returns the number of rows deleted.
     ''' </summary>
-    Public Shared Function Delete(ByVal SchoolId As Integer, ByVal tDate As String) As Integer
+    Public Shared Function Delete(ByVal SchoolId As Integer, ByVal ttDate As String) As Integer
         Using _conn As SqlConnection = DBConnectionClass.Connection
             Dim _cmd As New SqlCommand("Delete from Fees Where schoolCode=@schoolCode and ttDate=@tDate", _conn)
             _cmd.Parameters.AddWithValue("@schoolCode", SchoolId)
-            _cmd.Parameters.AddWithValue("@tDate", tDate)
+            _cmd.Parameters.AddWithValue("@tDate", ttDate)
             _conn.Open()
-            Dim val As Integer = _cmd.ExecuteNonQuery
-            Return val
+            Return _cmd.ExecuteNonQuery
         End Using
     End Function
     ''' <summary>
-    ''' ClassName is matched against Students.ClassId. Fees are removed only for students who are in
+    ''' ClassId is matched against Students.ClassId. Fees are removed only for students who are in
     ''' that class when this runs. A class with no students deletes nothing and returns 0.
     ''' </summary>
-    Public Shared Function DeleteByClass(ByVal SchoolId As Integer, ByVal ClassName As String) As Integer
+    Public Shared Function DeleteByClass(ByVal SchoolId As Integer, ByVal ClassId As String) As Integer
         Using _conn As SqlConnection = DBConnectionClass.Connection
             Dim _cmd As New SqlCommand("Delete from Fees Where schoolCode=@schoolCode and AdminNo in (Select AdminNo from Students Where schoolCode=@schoolCode and ClassId=@ClassId)", _conn)
             _cmd.Parameters.AddWithValue("@schoolCode", SchoolId)
-            _cmd.Parameters.AddWithValue("@ClassId", ClassName)
+            _cmd.Parameters.AddWithValue("@ClassId", ClassId)
             _conn.Open()
-            Dim val As Integer = _cmd.ExecuteNonQuery
-            Return val
+            Return _cmd.ExecuteNonQuery
         End Using
     End Function
     ''' <summary>
@@ -160,18 +158,17 @@ Public Class FeesClass
 
         Dim _dView As New DataView(_dTable)
         _dView.Sort = "tDate desc"
-        Dim _dTable2 As DataTable = _dView.ToTable
-        Return _dTable2
+        Return _dView.ToTable
     End Function
     ''' <summary>
     ''' The left join keeps fee rows whose AdminNo has no student of the school. For those rows
     ''' StudentName is DBNull.
     ''' </summary>
-    Public Shared Function GetFeeByTime(ByVal tDate As String) As DataTable
+    Public Shared Function GetFeeByTime(ByVal ttDate As String) As DataTable
         Dim _dTable As New DataTable
         Dim _Dad As New SqlDataAdapter("Select f.AdminNo, s.StudentName, f.col1, f.col2, f.col3, f.col4, f.col5, f.col6, f.col7, f.col8, f.col9, f.col10 from (Fees f LEFT JOIN Students s ON f.AdminNo=s.AdminNo and s.schoolCode=f.schoolCode) Where f.schoolCode=@schoolCode and f.ttDate=@tDate", DBConnectionClass.Connection)
         _Dad.SelectCommand.Parameters.AddWithValue("@schoolCode", STUDENTMANAGEMENTSYSTEM.School_InfoClass.GetSchoolId)
-        _Dad.SelectCommand.Parameters.AddWithValue("@tDate", tDate)
+        _Dad.SelectCommand.Parameters.AddWithValue("@tDate", ttDate)
         ' Fill opens the unopened connection itself and closes it again afterwards.
         _Dad.Fill(_dTable)
         Return _dTable
@@ -181,11 +178,11 @@ Public Class FeesClass
     ''' Because the filter is on s.ClassId, fee rows with no matching student drop out. Only
     ''' students found in that class are listed.
     ''' </summary>
-    Public Shared Function GetFeeByClass(ByVal ClassName As String) As DataTable
+    Public Shared Function GetFeeByClass(ByVal ClassId As String) As DataTable
         Dim _dTable As New DataTable
         Dim _Dad As New SqlDataAdapter("Select f.AdminNo, s.StudentName, f.col1, f.col2, f.col3, f.col4, f.col5, f.col6, f.col7, f.col8, f.col9, f.col10 from (Fees f LEFT JOIN Students s ON f.AdminNo=s.AdminNo) Where f.schoolCode=@schoolCode and s.ClassId=@ClassId", DBConnectionClass.Connection)
         _Dad.SelectCommand.Parameters.AddWithValue("@schoolCode", STUDENTMANAGEMENTSYSTEM.School_InfoClass.GetSchoolId)
-        _Dad.SelectCommand.Parameters.AddWithValue("@ClassId", ClassName)
+        _Dad.SelectCommand.Parameters.AddWithValue("@ClassId", ClassId)
         _Dad.Fill(_dTable)
         Return _dTable
     End Function

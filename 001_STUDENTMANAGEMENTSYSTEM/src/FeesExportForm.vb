@@ -1,7 +1,7 @@
 Public Class FeesExportForm
     Dim myDailyFees As DataTable
 
-    Private Sub ProfilesExportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FeesExportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -105,45 +105,45 @@ Public Class FeesExportForm
         For Each myRow As DataRow In myCopy.Rows
 
 
-            Dim myFees As New FeeReceipts_Properties()
-            myFees.schoolCode = School_InfoClass.GetSchoolId
-            myFees.tDate = ExportDateTime
+            Dim myReceipt As New FeeReceipts_Properties()
+            myReceipt.schoolCode = School_InfoClass.GetSchoolId
+            myReceipt.tDate = ExportDateTime
             For Each myColumn As DataColumn In myCopy.Columns
 
 
                 ' Columns whose Caption matches none of these names are not uploaded.
                 If myColumn.Caption = "AdminNo" Then
-                    myFees.AdminNo = myRow(myColumn.ColumnName).ToString
+                    myReceipt.AdminNo = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col1" Then
-                    myFees.col1 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col1 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col2" Then
-                    myFees.col2 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col2 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col3" Then
-                    myFees.col3 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col3 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col4" Then
-                    myFees.col4 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col4 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col5" Then
-                    myFees.col5 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col5 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col6" Then
-                    myFees.col6 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col6 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col7" Then
-                    myFees.col7 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col7 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col8" Then
-                    myFees.col8 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col8 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col9" Then
-                    myFees.col9 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col9 = myRow(myColumn.ColumnName).ToString
                 ElseIf myColumn.Caption = "col10" Then
-                    myFees.col10 = myRow(myColumn.ColumnName).ToString
+                    myReceipt.col10 = myRow(myColumn.ColumnName).ToString
                 End If
 
 
             Next
 
-            If FeeReceiptsClass.Insert(myFees) > 0 Then
+            If FeeReceiptsClass.Insert(myReceipt) > 0 Then
                 UploadSuccess = True
                 UploadedLabel.Visible = True
                 UploadedLabel.Text = "Uploaded: " & UploadsNo.ToString
-                MessageLabel.Text = myFees.AdminNo & " data uploaded."
+                MessageLabel.Text = myReceipt.AdminNo & " data uploaded."
                 Windows.Forms.Application.DoEvents()
                 UploadsNo += 1
             End If

@@ -77,9 +77,9 @@ Public Class FeesHeadingsForm
         colHeadCombo.DisplayMember = "ColumnHead"
         colHeadCombo.ValueMember = "ColumnHead"
 
-        Dim dt1 As List(Of MarksColumnNames_Properties) = MarksColumnNamesClass.GetFeeReceiptsColumnNames
+        Dim colNames As List(Of MarksColumnNames_Properties) = MarksColumnNamesClass.GetFeeReceiptsColumnNames
         Dim dt As DataTable = FeeReceipts_ColsClass.GetReceiptColsData
-        For Each r As MarksColumnNames_Properties In dt1
+        For Each r As MarksColumnNames_Properties In colNames
             newrow = datatable.NewRow
             Dim drs() As DataRow = dt.Select("colName='" & r.ColName & "'")
             newrow("colName") = r.ColName
@@ -151,12 +151,12 @@ Public Class FeesHeadingsForm
     End Sub
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
-        Dim moredata As Boolean = False
+        Dim saved As Boolean = False
         Me.Cursor = Cursors.WaitCursor
         Dim order As Integer = 1
         For Each row As DataGridViewRow In FeeHeadingsDataGridView.Rows
             Dim colName As String = row.Cells("colName").Value
-            ' Rows with no heading are skipped, and rows with an empty heading are skipped at 283.
+            ' Rows with no heading are skipped, and rows with an empty heading are skipped below.
             If Not IsDBNull(row.Cells("colHeadCombo").Value) Then
 
                 Dim colHead As String = row.Cells("colHeadCombo").Value
@@ -171,7 +171,7 @@ Public Class FeesHeadingsForm
                     FeeReceipts_Cols.colType = "Text"
                     FeeReceipts_Cols.totals = row.Cells("totals").Value
                     FeeReceipts_ColsClass.Insert(FeeReceipts_Cols)
-                    moredata = True
+                    saved = True
                     ' The counter counts only inserted rows, so the label shows how many were
                     ' saved.
                     SavedLabel.Text = "Saved: " & order.ToString
@@ -181,7 +181,7 @@ Public Class FeesHeadingsForm
         Next
         Me.Cursor = Cursors.Default
         ' The message appears only when at least one row was inserted.
-        If Not moredata = False Then
+        If Not saved = False Then
             MessageBox.Show("Data Saved", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub

@@ -6,7 +6,7 @@ Public Class FeesTotalExportForm
     Dim myDailyFees As DataTable
     Dim UploadsNo As Integer = 0
 
-    Private Sub ProfilesExportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FeesTotalExportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ClassComboBox.DataSource = ClsClass.GroupClassSections
         ClassComboBox.DisplayMember = "Class"
         ClassComboBox.ValueMember = "Class"
@@ -49,43 +49,43 @@ Public Class FeesTotalExportForm
         Next
 
         Dim fCols As List(Of Fees_Cols_Properties) = Fees_ColsClass.GetFeesCols()
-        Dim fees As String = ""
+        Dim removeColumnNames As String = ""
 
         ' Columns not listed in fCols are only recorded here and removed after the loop. Removing
         ' a column while enumerating Columns would throw.
         For Each col As DataColumn In myDailyFees.Columns
             Dim found As Boolean = False
-            For Each feeCn As Fees_Cols_Properties In fCols
-                If col.ColumnName = feeCn.colHead Then
+            For Each feesCol As Fees_Cols_Properties In fCols
+                If col.ColumnName = feesCol.colHead Then
                     ' The caption carries colName, and the export matches on it ("AdminNo",
                     ' "col1".."col10"). The admission number is uploaded only if an fCols entry
                     ' for "Admin No" has colName "AdminNo". Without such an entry, that column is
                     ' removed like any other.
-                    col.Caption = feeCn.colName
+                    col.Caption = feesCol.colName
                     found = True
                     Exit For
                 End If
             Next
             If found = False Then
-                fees += col.ColumnName & ","
+                removeColumnNames += col.ColumnName & ","
             End If
         Next
-        If fees.Length > 0 Then
-            fees = fees.Substring(0, fees.Length - 1)
+        If removeColumnNames.Length > 0 Then
+            removeColumnNames = removeColumnNames.Substring(0, removeColumnNames.Length - 1)
         End If
 
         ' Splitting an empty string yields one empty element, so blanks are skipped below.
-        Dim feei() As String = fees.Split(",")
-        For Each s As String In feei
+        Dim removeNames() As String = removeColumnNames.Split(",")
+        For Each s As String In removeNames
             If s <> "" Then
                 myDailyFees.Columns.Remove(s)
             End If
         Next
         myDailyFees.AcceptChanges()
         Dim ordinal As Integer = 0
-        For Each feena As Fees_Cols_Properties In fCols
+        For Each feesCol As Fees_Cols_Properties In fCols
             For Each myCol As DataColumn In myDailyFees.Columns
-                If myCol.ColumnName = feena.colHead Then
+                If myCol.ColumnName = feesCol.colHead Then
                     ' The headings come by orderNo, so each column found takes the next place.
                     myCol.SetOrdinal(ordinal)
                     ordinal += 1

@@ -37,7 +37,7 @@ Public Class FeesTotalHeadingsForm
 
     End Sub
 
-    Private Sub FeesHeadingsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FeesTotalHeadingsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         GenerateFeeColumns()
         FillGrid()
     End Sub
@@ -132,7 +132,7 @@ Public Class FeesTotalHeadingsForm
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
 
-        Dim Result As Boolean = False
+        Dim saved As Boolean = False
         Dim colHead, colName As String
         Dim i As Integer = 1
         Dim orderNo As Integer
@@ -145,16 +145,16 @@ Public Class FeesTotalHeadingsForm
                 orderNo = dr.Cells("orderNo").Value
                 ' Rows with a null or empty heading are not saved.
                 If colHead <> "" Then
-                    Dim SMSI As New Fees_Cols_Properties
-                    SMSI.schoolCode = School_InfoClass.GetSchoolId
-                    SMSI.colName = dr.Cells("colName").Value
-                    SMSI.colHead = colHead
-                    SMSI.orderNo = orderNo
-                    SMSI.colWidth = 100
-                    SMSI.colType = "Text"
-                    SMSI.totals = dr.Cells("totals").Value
-                    Fees_ColsClass.Insert(SMSI)
-                    Result = True
+                    Dim feesCol As New Fees_Cols_Properties
+                    feesCol.schoolCode = School_InfoClass.GetSchoolId
+                    feesCol.colName = dr.Cells("colName").Value
+                    feesCol.colHead = colHead
+                    feesCol.orderNo = orderNo
+                    feesCol.colWidth = 100
+                    feesCol.colType = "Text"
+                    feesCol.totals = dr.Cells("totals").Value
+                    Fees_ColsClass.Insert(feesCol)
+                    saved = True
                     SavedLabel.Text = "Saved: " & i.ToString
                     i += 1
                 End If
@@ -162,6 +162,6 @@ Public Class FeesTotalHeadingsForm
         Next
         Me.Cursor = Cursors.Default
         ' The message appears only if at least one row was inserted.
-        If Result = True Then MessageBox.Show("Data Saved", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If saved = True Then MessageBox.Show("Data Saved", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 End Class

@@ -31,13 +31,11 @@ Public Class FeesTotalViewForm
         ViewButton.Enabled = False
         Windows.Forms.Application.DoEvents()
 
-        Dim admcol As String
         Dim dt As DataTable
         Dim dc As DataColumn
         Dim g As Graphics
 
         cols = Fees_ColsClass.GetFeesCols
-        admcol = ""
         ' SelectedValue is the class "id", set as ValueMember on load.
         ShownClassId = Convert.ToInt32(ClassComboBox.SelectedValue)
         dt = FeesClass.GetFeeByClass(ShownClassId)
@@ -46,7 +44,6 @@ Public Class FeesTotalViewForm
             dc = New DataColumn(col.colName, GetType(String))
             dc.Caption = col.colHead
             tempFeeDataTable.Columns.Add(dc)
-            If col.colName = "AdminNo" Then admcol = col.colHead
         Next
         For Each dr As DataRow In dt.Rows
             Dim tempDataRow As DataRow
@@ -56,16 +53,16 @@ Public Class FeesTotalViewForm
             Next
             tempFeeDataTable.Rows.Add(tempDataRow)
         Next
-        Dim tempColumn2 As DataColumn
+        Dim column As DataColumn
 
         ' Swaps name and caption so the grid headers show colHead. This must follow the row copy,
         ' which uses colName. Duplicate headings would throw.
-        For Each tempColumn2 In tempFeeDataTable.Columns
+        For Each column In tempFeeDataTable.Columns
             Dim tempHead, tempName As String
-            tempName = tempColumn2.ColumnName
-            tempHead = tempColumn2.Caption
-            tempColumn2.Caption = tempName
-            tempColumn2.ColumnName = tempHead
+            tempName = column.ColumnName
+            tempHead = column.Caption
+            column.Caption = tempName
+            column.ColumnName = tempHead
         Next
         FeesDataGridView.DataSource = tempFeeDataTable
         g = Me.CreateGraphics
@@ -104,7 +101,7 @@ Public Class FeesTotalViewForm
         End If
     End Sub
 
-    Private Sub FeesViewForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FeesTotalViewForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ClassComboBox.DataSource = Class_InfoClass.GetClassInfo
         ClassComboBox.DisplayMember = "className"
         ClassComboBox.ValueMember = "id"

@@ -41,13 +41,11 @@ Public Class FeesViewForm
         ViewButton.Enabled = False
         ' Lets the wait cursor and the disabled button paint before the server call blocks.
         Windows.Forms.Application.DoEvents()
-        Dim admcol As String
         Dim dt As DataTable
         Dim dc As DataColumn
         Dim g As Graphics
         Dim drv As DataRowView
         cols = FeeReceipts_ColsClass.GetReceiptCols
-        admcol = ""
         drv = tTimeComboBox.SelectedItem
         ' The same ttDate value from the selected row is the key that Delete sends.
         ShownTime = drv.Row("ttDate").ToString
@@ -59,7 +57,6 @@ Public Class FeesViewForm
             dc = New DataColumn(col.colName, GetType(String))
             dc.Caption = col.colHead
             tempFeeReceiptDataTable.Columns.Add(dc)
-            If col.colName = "AdminNo" Then admcol = col.colHead
         Next
         For Each dr As DataRow In dt.Rows
             Dim tempDataRow As DataRow
@@ -69,16 +66,16 @@ Public Class FeesViewForm
             Next
             tempFeeReceiptDataTable.Rows.Add(tempDataRow)
         Next
-        Dim tempColumn2 As DataColumn
+        Dim column As DataColumn
 
         ' Swaps name and caption so the grid headers show colHead. This must run after the rows
         ' are copied. Two equal headings would throw here, because column names must be unique.
-        For Each tempColumn2 In tempFeeReceiptDataTable.Columns
+        For Each column In tempFeeReceiptDataTable.Columns
             Dim tempHead, tempName As String
-            tempName = tempColumn2.ColumnName
-            tempHead = tempColumn2.Caption
-            tempColumn2.Caption = tempName
-            tempColumn2.ColumnName = tempHead
+            tempName = column.ColumnName
+            tempHead = column.Caption
+            column.Caption = tempName
+            column.ColumnName = tempHead
         Next
         FeesDataGridView.DataSource = tempFeeReceiptDataTable
         g = Me.CreateGraphics

@@ -1,6 +1,7 @@
 ''' <summary>
-''' Plain record for one mark-sheet column definition. It holds values only and does no checking, so
-''' widths, order numbers and types are kept exactly as set.
+''' Plain record for one Fees_Cols heading; the Marks, FeeReceipts and Students heading records
+''' inherit it. It holds values only and does no checking, so widths, order numbers and types are
+''' kept exactly as set.
 ''' </summary>
 Public Class Fees_Cols_Properties
 
@@ -77,7 +78,7 @@ Public Class Fees_Cols_Properties
         End Set
     End Property
     ''' <summary>
-    ''' Position of the column among the class's columns. Lower numbers come first when the columns
+    ''' Position of the column among the headings. Lower numbers come first when the columns
     ''' are read back ordered by orderNo.
     ''' </summary>
     Public Property orderNo() As Integer

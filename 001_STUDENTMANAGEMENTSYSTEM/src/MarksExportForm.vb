@@ -4,7 +4,7 @@ Public Class MarksExportForm
     ' The class and exam whose marks the grid shows; Export uploads them under these.
     Dim ShownClassId, ShownExamId As Integer
 
-    Private Sub ProfilesExportForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub MarksExportForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Items_Add_Query("select MEDIUM from MEDIUM", MediumComboBox, 0, ControlNameAddEnum.ComboBox, 1)
 
         ClassComboBox.DataSource = Class_InfoClass.GetClassInfoData
@@ -22,7 +22,6 @@ Public Class MarksExportForm
 
     Private Sub ShowButton_Click(sender As Object, e As EventArgs) Handles ShowButton.Click
         Dim MySubjectList As DataTable = SubjectListClass.GetSubjectsOnlyClass(ClassComboBox.Text)
-        Dim myExamName As String
         Dim examNames As DataTable = ExamNamesClass.ExamNamesByClass(ClassComboBox.Text)
         Dim selectRows() As DataRow
         Dim examId As Integer
@@ -43,7 +42,6 @@ Public Class MarksExportForm
         If selectRows.Length > 0 Then examId = selectRows(0)("Id")
 
         SelectedSections = ""
-        myExamName = ""
 
         For Each rw As DataRow In schoolSections.Rows
             ' This builds a quoted list such as 'A','B'. The trailing comma is cut below, and with
@@ -71,37 +69,37 @@ Public Class MarksExportForm
             myMarksData.Columns.Item(i).ColumnName = myMarksData.Columns.Item(i).Caption
         Next
 
-        Dim xList As List(Of Marks_Cols_Properties) = Marks_ColsClass.GetMarksCols(Convert.ToInt32(ClassComboBox.SelectedValue))
+        Dim marksCols As List(Of Marks_Cols_Properties) = Marks_ColsClass.GetMarksCols(Convert.ToInt32(ClassComboBox.SelectedValue))
 
-        Dim str As String = ""
+        Dim removeColumnNames As String = ""
         Dim found As Boolean
         For Each MyCol As DataColumn In myMarksData.Columns
             found = False
-            For Each xcol As Marks_Cols_Properties In xList
-                If MyCol.ColumnName.Trim = xcol.colHead Then
+            For Each marksCol As Marks_Cols_Properties In marksCols
+                If MyCol.ColumnName.Trim = marksCol.colHead Then
                     ' The caption is set to the configured colName, and the export later reads it
                     ' to choose the upload field. So this caption must be AdminNo or col1 to col20
                     ' for the value to be sent.
-                    MyCol.Caption = xcol.colName
+                    MyCol.Caption = marksCol.colName
                     found = True
                     Exit For
                 End If
             Next
             ' Any column with no configured colHead is listed here and removed below, so the grid
             ' shows only configured columns.
-            If found = False Then str &= MyCol.ColumnName & ","
+            If found = False Then removeColumnNames &= MyCol.ColumnName & ","
         Next
-        If str.Length > 0 Then str = str.Substring(0, str.Length - 1)
+        If removeColumnNames.Length > 0 Then removeColumnNames = removeColumnNames.Substring(0, removeColumnNames.Length - 1)
 
-        For Each coldel As String In str.Split(","c)
+        For Each coldel As String In removeColumnNames.Split(","c)
             If coldel.Length > 0 Then myMarksData.Columns.Remove(coldel)
         Next
         myMarksData.AcceptChanges()
 
         Dim ordinal As Integer = 0
-        For Each Xj As Marks_Cols_Properties In xList
+        For Each marksCol As Marks_Cols_Properties In marksCols
             For Each myCol As DataColumn In myMarksData.Columns
-                If myCol.ColumnName = Xj.colHead Then
+                If myCol.ColumnName = marksCol.colHead Then
                     ' The list comes by orderNo, so each column found takes the next place, even
                     ' when fields without a heading leave gaps in the order numbers.
                     myCol.SetOrdinal(ordinal)
@@ -130,7 +128,6 @@ Public Class MarksExportForm
         ' runs.
         Dim dtCopy As DataTable = myMarksData.Copy
         Dim dtClass As DataTable = Class_InfoClass.GetClassInfoData
-        Dim myClassId As Integer
 
         Dim myData As Marks_Properties
         Dim myUploaded As Boolean = False

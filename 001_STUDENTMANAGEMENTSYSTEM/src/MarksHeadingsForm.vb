@@ -19,7 +19,7 @@ Public Class MarksHeadingsForm
 
         ' The heading choices must be bound before the grid, since each colHead value put in the
         ' grid has to match one of these ColumnHead strings for the combo cell to show it.
-        GetColumns()
+        GenerateMarksColumns()
         colHeadCombo.DataSource = MarksCols
         colHeadCombo.DisplayMember = "ColumnHead"
         colHeadCombo.ValueMember = "ColumnHead"
@@ -27,24 +27,24 @@ Public Class MarksHeadingsForm
         Dim orderNo As Integer = 1
         Dim row As DataRow
 
-        Dim profileCols As System.Collections.Generic.List(Of MarksColumnNames_Properties) = MarksColumnNamesClass.GetColumnNames()
+        Dim marksColumnNames As System.Collections.Generic.List(Of MarksColumnNames_Properties) = MarksColumnNamesClass.GetColumnNames()
         Dim marksColsTable As DataTable = Marks_ColsClass.GetMarksColsData(Convert.ToInt32(ClassComboBox.SelectedValue))
         Dim rows As DataRow()
-        For Each prfCol As MarksColumnNames_Properties In profileCols
+        For Each marksColumnName As MarksColumnNames_Properties In marksColumnNames
             row = marksHeadData.NewRow
-            row("colName") = prfCol.ColName
-            row("colNameHead") = prfCol.ColHead
+            row("colName") = marksColumnName.ColName
+            row("colNameHead") = marksColumnName.ColHead
 
-            rows = marksColsTable.Select("colName='" & prfCol.ColName & "'")
+            rows = marksColsTable.Select("colName='" & marksColumnName.ColName & "'")
             If rows.Length > 0 Then
                 row("colHead") = rows(0).Item("colHead")
                 row("orderNo") = rows(0).Item("orderNo")
             Else
-                ' These defaults equal the first two entries GetColumns adds, so they are valid
-                ' combo values.
-                If prfCol.ColName = "AdminNo" Then
+                ' These defaults equal the first two entries GenerateMarksColumns adds, so they are
+                ' valid combo values.
+                If marksColumnName.ColName = "AdminNo" Then
                     row("colHead") = "Admin No"
-                ElseIf prfCol.ColName = "StudentName" Then
+                ElseIf marksColumnName.ColName = "StudentName" Then
                     row("colHead") = "Student Name"
                 Else
                     row("colHead") = ""
@@ -66,8 +66,8 @@ Public Class MarksHeadingsForm
         ProfileHeadingsDataGridView.AutoGenerateColumns = False
         ProfileHeadingsDataGridView.DataSource = marksHeadData
 
-        Dim checked As Boolean = Marks_ColsClass.CheckDataExists(Convert.ToInt32(ClassComboBox.SelectedValue))
-        If checked = True Then
+        Dim dataExists As Boolean = Marks_ColsClass.CheckDataExists(Convert.ToInt32(ClassComboBox.SelectedValue))
+        If dataExists = True Then
             Dim i As Integer = 0
             For Each row1 As DataGridViewRow In ProfileHeadingsDataGridView.Rows
                 ' Cells(2) is colHeadCombo by the designer's column order; reordering the grid
@@ -118,7 +118,7 @@ Public Class MarksHeadingsForm
         FillGrid()
     End Sub
 
-    Private Sub GetColumns()
+    Private Sub GenerateMarksColumns()
         MarksCols = New DataTable()
         MarksCols.Columns.Add("ColumnHead", GetType(String))
 
@@ -160,7 +160,7 @@ Public Class MarksHeadingsForm
     End Sub
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
-        Dim msg As Boolean = False
+        Dim saved As Boolean = False
         Dim count As Integer = 1
 
         Cursor = Cursors.WaitCursor
@@ -184,7 +184,7 @@ Public Class MarksHeadingsForm
                     p.colType = "Text"
                     p.classId = Convert.ToInt32(ClassComboBox.SelectedValue)
                     Marks_ColsClass.Insert2(p)
-                    msg = True
+                    saved = True
 
                     SavedLabel.Text = "Saved: " & count.ToString
                     count += 1
@@ -196,7 +196,7 @@ Public Class MarksHeadingsForm
         Next
         Cursor = Cursors.Default
         ' The message appears only when at least one field was saved.
-        If msg = True Then
+        If saved = True Then
             MessageBox.Show("Data Saved", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub

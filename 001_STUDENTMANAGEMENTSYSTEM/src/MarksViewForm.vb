@@ -44,8 +44,6 @@ Public Class MarksViewForm
 
             marksCols = Marks_ColsClass.GetMarksCols(Convert.ToInt32(ClassComboBox.SelectedValue))
 
-            Dim AdminNoCap As String = ""
-
             ShownClassId = Convert.ToInt32(ClassComboBox.SelectedValue)
             ShownExamId = Convert.ToInt32(ExamComboBox.SelectedValue)
             DT = MarksWebClass.GetMarksByClass(ShownClassId, ShownExamId)
@@ -55,9 +53,6 @@ Public Class MarksViewForm
                 DC1 = New DataColumn(marksCol.colName, GetType(String))
                 DC1.Caption = marksCol.colHead
                 DT1.Columns.Add(DC1)
-                If marksCol.colName = "AdminNo" Then
-                    AdminNoCap = marksCol.colHead
-                End If
             Next
 
             ' Every configured column name must exist in the server table, or the lookup throws.

@@ -20,8 +20,7 @@ Public Class Marks_ColsClass
                 _cmd.Parameters.AddWithValue("@schoolCode", STUDENTMANAGEMENTSYSTEM.School_InfoClass.GetSchoolId)
                 _cmd.Parameters.AddWithValue("@classId", ClassId)
                 _conn.Open()
-                Dim val As Object = _cmd.ExecuteScalar
-                Return Convert.ToInt32(val)
+                Return Convert.ToInt32(_cmd.ExecuteScalar)
             End Using
         Catch ex As Exception
             Return 0

@@ -99,7 +99,7 @@ Public Class ProfileHeadingsForm
     End Sub
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Dim ItemAddedOrUpdated As Boolean = False
-        Dim student As Students_Cols_Properties
+        Dim studentCol As Students_Cols_Properties
         Dim colHead As String
         Dim colName As String
         Dim orderNo As Integer
@@ -112,14 +112,14 @@ Public Class ProfileHeadingsForm
                 colHead = row.Cells("colHeadCombo").Value
                 orderNo = row.Cells("orderNo").Value
                 If colHead <> "" Then
-                    student = New Students_Cols_Properties
-                    student.schoolCode = School_InfoClass.GetSchoolId
-                    student.colName = row.Cells("colName").Value
-                    student.colHead = colHead
-                    student.orderNo = orderNo
-                    student.colWidth = 100
-                    student.colType = "Text"
-                    Students_ColsClass.Insert(student)
+                    studentCol = New Students_Cols_Properties
+                    studentCol.schoolCode = School_InfoClass.GetSchoolId
+                    studentCol.colName = row.Cells("colName").Value
+                    studentCol.colHead = colHead
+                    studentCol.orderNo = orderNo
+                    studentCol.colWidth = 100
+                    studentCol.colType = "Text"
+                    Students_ColsClass.Insert(studentCol)
                     ItemAddedOrUpdated = True
                     SavedLabel.Text = "Saved: " & ctr.ToString
                     ctr += 1

@@ -17,20 +17,20 @@ Public Class ProfilesExportForm
         Dim studentCols As List(Of Students_Cols_Properties) = Students_ColsClass.GetStudentCols
 
         ' Quotes are doubled so an apostrophe cannot end the SQL string early.
-        Dim Wcls As String = " Where a.academicyear = '" & acadamicyear.Replace("'", "''") & "' "
+        Dim whereClause As String = " Where a.academicyear = '" & acadamicyear.Replace("'", "''") & "' "
 
         ' "All" skips the class filter, so a class actually named "All" cannot be shown on its
         ' own.
         If ClassComboBox.Text = "All" Then
 
         Else
-            Wcls = Wcls & "and a.yea='" & ClassComboBox.Text.Replace("'", "''") & "' "
+            whereClause = whereClause & "and a.yea='" & ClassComboBox.Text.Replace("'", "''") & "' "
         End If
 
 
-        myAdmissions = StudentAdminClass.GetProfiles(Wcls)
+        myAdmissions = StudentAdminClass.GetProfiles(whereClause)
 
-        'For Change column file name
+        'Renames the columns to their report headings
         Dim rowsFound() As DataRow
         For Each col As DataColumn In myAdmissions.Columns
             ' Quotes are doubled so the Select filter stays valid for names with apostrophes.
@@ -43,40 +43,40 @@ Public Class ProfilesExportForm
         Next
 
         'For remove unwanted columns
-        Dim UnexpRemove As String = ""
+        Dim removeColumnNames As String = ""
         Dim isFound As Boolean = False
         For Each col As DataColumn In myAdmissions.Columns
 
             isFound = False
-            For Each row As Students_Cols_Properties In studentCols
+            For Each studentCol As Students_Cols_Properties In studentCols
 
-                If col.ColumnName = row.colHead Then
+                If col.ColumnName = studentCol.colHead Then
                     ' The export maps fields by Caption, so colName set here decides which student
                     ' property each column fills.
-                    col.Caption = row.colName
+                    col.Caption = studentCol.colName
                     isFound = True
                 End If
 
             Next
             If isFound = False Then
-                UnexpRemove = UnexpRemove & col.ColumnName & ","
+                removeColumnNames = removeColumnNames & col.ColumnName & ","
             End If
         Next
 
         ' Columns are collected and removed after the loop because removing from Columns inside
         ' its own For Each would throw.
-        If UnexpRemove.Length > 0 Then
-            UnexpRemove = UnexpRemove.Substring(0, UnexpRemove.Length - 1)
+        If removeColumnNames.Length > 0 Then
+            removeColumnNames = removeColumnNames.Substring(0, removeColumnNames.Length - 1)
         End If
 
-        Dim Columns() As String = UnexpRemove.Split(",")
-        For i As Integer = 0 To Columns.Length - 1
-            Dim splitstr As String = Columns(i)
+        Dim removeNames() As String = removeColumnNames.Split(",")
+        For i As Integer = 0 To removeNames.Length - 1
+            Dim columnName As String = removeNames(i)
 
             ' When nothing is left to remove, Split returns one empty string, so an empty entry
             ' must be skipped.
-            If splitstr.Length > 0 Then
-                myAdmissions.Columns.Remove(splitstr)
+            If columnName.Length > 0 Then
+                myAdmissions.Columns.Remove(columnName)
             End If
         Next
         myAdmissions.AcceptChanges()
@@ -84,9 +84,9 @@ Public Class ProfilesExportForm
 
         ' Desire order of columns.
         Dim ordinal As Integer = 0
-        For Each row As Students_Cols_Properties In studentCols
+        For Each studentCol As Students_Cols_Properties In studentCols
             For Each col As DataColumn In myAdmissions.Columns
-                If col.ColumnName = row.colHead Then
+                If col.ColumnName = studentCol.colHead Then
                     ' The headings come by orderNo, so each column found takes the next place,
                     ' even when fields without a heading leave gaps in the order numbers.
                     col.SetOrdinal(ordinal)

@@ -155,7 +155,7 @@ Public Class StudentsClass
 
         Finally
             If Not Connection Is Nothing Then
-                DirectCast(Connection, IDisposable).Dispose()
+                Connection.Dispose()
             End If
         End Try
     End Function
@@ -179,7 +179,7 @@ Public Class StudentsClass
             Return String.Empty
         Finally
             If Not Connection Is Nothing Then
-                DirectCast(Connection, IDisposable).Dispose()
+                Connection.Dispose()
             End If
         End Try
     End Function
@@ -238,7 +238,7 @@ Public Class StudentsClass
             End Using
         Finally
             If Not Connection Is Nothing Then
-                DirectCast(Connection, IDisposable).Dispose()
+                Connection.Dispose()
             End If
         End Try
     End Function
@@ -287,14 +287,13 @@ Public Class StudentsClass
     ''' </summary>
     Public Shared Function Delete(ByVal SchoolId As Integer, ByVal ClassId As Integer) As Integer
         ' The Using block disposes the connection when the block ends, including after the
-        ' early Return.
+        ' Return.
         Using Connection As SqlConnection = DBConnectionClass.Connection
             Dim Command As New SqlCommand("Delete from Students Where schoolCode=@schoolCode and ClassId=@ClassId", Connection)
             Command.Parameters.AddWithValue("@schoolCode", SchoolId)
             Command.Parameters.AddWithValue("@ClassId", ClassId)
             Connection.Open()
-            Dim x As Integer = Command.ExecuteNonQuery
-            Return x
+            Return Command.ExecuteNonQuery
         End Using
     End Function
 
@@ -318,7 +317,7 @@ Public Class StudentsClass
 
         Finally
             If Not Connection Is Nothing Then
-                DirectCast(Connection, IDisposable).Dispose()
+                Connection.Dispose()
             End If
         End Try
     End Function

@@ -28,7 +28,7 @@ Public Class StudentsViewForm
         If ClassComboBox.SelectedIndex >= 0 Then
 
             Cursor = Cursors.WaitCursor
-            ShowButton.Enabled = 0
+            ShowButton.Enabled = False
             ' Let the wait cursor and disabled button paint before the blocking load.
             Application.DoEvents()
 
@@ -37,7 +37,6 @@ Public Class StudentsViewForm
             Dim StudentInfo As DataTable = StudentsClass.GetStudentsByClass(ShownClassId)
 
 
-            Dim AdminNo As String = ""
             '---------------------------------------------------------------------------
             Dim newTable As New DataTable
             For Each column As Students_Cols_Properties In StudentCols
@@ -45,9 +44,6 @@ Public Class StudentsViewForm
                     Dim dCol As New DataColumn(column.colName, GetType(System.String))
                     dCol.Caption = column.colHead
                     newTable.Columns.Add(dCol)
-                    If column.colName = "AdminNo" Then
-                        AdminNo = column.colHead
-                    End If
                 End If
             Next
             For Each row As DataRow In StudentInfo.Rows
@@ -66,10 +62,10 @@ Public Class StudentsViewForm
             ' the same heading would collide on rename.
             For Each Column As DataColumn In newTable.Columns
                 If Column.ColumnName <> "ClassId" Then
-                    Dim tmp As String = Column.ColumnName
-                    Dim tmp1 As String = Column.Caption
-                    Column.Caption = tmp
-                    Column.ColumnName = tmp1
+                    Dim columnName As String = Column.ColumnName
+                    Dim heading As String = Column.Caption
+                    Column.Caption = columnName
+                    Column.ColumnName = heading
 
                 End If
             Next
@@ -93,7 +89,7 @@ Public Class StudentsViewForm
             '---------------------------------------------------------------------------
 
             Cursor = Cursors.Default
-            ShowButton.Enabled = 1
+            ShowButton.Enabled = True
             Application.DoEvents()
 
             ' Delete is offered only when the class has rows to remove.

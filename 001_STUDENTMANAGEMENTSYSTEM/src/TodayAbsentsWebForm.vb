@@ -3,7 +3,7 @@ Public Class TodayAbsentsWebForm
     Dim myAbsents As DataTable
     ' The date whose absents View fetched; Export uploads them under it.
     Dim myAbsentsDate As Date
-    Private Sub TodayAbsentsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TodayAbsentsWebForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -19,7 +19,7 @@ Public Class TodayAbsentsWebForm
     Private Sub ExportButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
         ' myAbsents is only set by View, so Export before View does nothing.
         If myAbsents Is Nothing Then Exit Sub
-        Dim k As Integer = 1
+        Dim uploadCount As Integer = 1
         Dim isUploaded As Boolean = False
 
         ' Taken once before the loop, so every row uploaded in this run shares the same ttDate.
@@ -38,16 +38,16 @@ Public Class TodayAbsentsWebForm
             AP.tDate = myAbsentsDate
             AP.ttDate = tnow
 
-            ' Only a result above zero counts as uploaded; k counts successes, so it can trail the
-            ' row count.
-            Dim uContinue As Boolean = AttendanceWebClass.Insert(AP) > 0
-            If uContinue = True Then
+            ' Only a result above zero counts as uploaded; uploadCount counts successes, so it can
+            ' trail the row count.
+            Dim inserted As Boolean = AttendanceWebClass.Insert(AP) > 0
+            If inserted = True Then
                 isUploaded = True
                 UploadedAttendanceLabel.Visible = True
-                UploadedAttendanceLabel.Text = "Uploaded: " & k.ToString
+                UploadedAttendanceLabel.Text = "Uploaded: " & uploadCount.ToString
                 MessageLabel.Text = AP.AdminNo & " data uploaded."
                 Application.DoEvents()
-                k += 1
+                uploadCount += 1
             End If
 
 
