@@ -16,7 +16,7 @@ Public Class DuesIntimationEMailForm
     Dim Port, SentEmails, FailedEmails As Integer
     Dim myEmailsData As DataTable = New DataTable
 
-    Private Sub TodayAbsentsEMailForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DuesIntimationEMailForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' These names must match the DataPropertyName of the designer grid columns, because the
         ' grid does not generate its own columns.
         myEmailsData.Columns.Add("admin_no1", GetType(String))
@@ -91,7 +91,6 @@ Public Class DuesIntimationEMailForm
             Exit Sub
         End If
         Dim EmailData As EmailsSent_Properties
-        Dim Count As Integer
 
         ' The counters restart on each click. They only change in the catch block of SendEmail and
         ' in client_SendCompleted.
@@ -103,8 +102,6 @@ Public Class DuesIntimationEMailForm
                 ' SendEmail returns True once SendAsync has been started. The log entry below is
                 ' therefore written before the delivery outcome is known.
                 If SendEmail(row("Email"), row("Message")) Then
-                    Count = Count + 1
-
                     EmailData = New EmailsSent_Properties()
                     EmailData.ReportName = "Due Reminder"
                     EmailData.tDate = DateTime.Now
@@ -219,11 +216,10 @@ Public Class DuesIntimationEMailForm
     End Sub
 
     Private Sub StudentsDataGridView_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellContentClick
-        ' Index 7 is the Preview button column and cell 5 is the hidden EmailMessage column,
-        ' following the designer column order. Reordering the columns changes what these indexes
-        ' point to.
-        If e.ColumnIndex = 7 Then
-            Dim Msg As String = StudentsDataGridView.CurrentRow.Cells(5).Value.ToString
+        ' A click in the Preview column shows the current row's hidden EmailMessage text. Both
+        ' columns are found through their designer fields, so the column order does not matter.
+        If e.ColumnIndex = Preview.Index Then
+            Dim Msg As String = StudentsDataGridView.CurrentRow.Cells(EmailMessage.Index).Value.ToString
             Dim f As New EmailPreviewForm
             f.Message = Msg
             f.ShowDialog()

@@ -4,15 +4,15 @@ Public Class EmpProfileSalaryForm
     Dim myReportColumns As DataSet
     Dim ReportName As String = "EmpProfileSal"
 
-    Private Sub EmpProfilesForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EmpProfileSalaryForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Types
-        Dim mySourceTable As DataTable = Employee_TypesClass.GetTypes.Tables(0)
-        TypeComboBox.DataSource = mySourceTable
+        Dim myTypes As DataTable = Employee_TypesClass.GetTypes.Tables(0)
+        TypeComboBox.DataSource = myTypes
         ' The "All" row is added after binding, so it shows as the last choice; its text is passed
         ' to the query as the type.
-        Dim myNewRow As DataRow = mySourceTable.NewRow
+        Dim myNewRow As DataRow = myTypes.NewRow
         myNewRow.Item("EmpType") = "All"
-        mySourceTable.Rows.Add(myNewRow)
+        myTypes.Rows.Add(myNewRow)
         TypeComboBox.DisplayMember = "EmpType"
         TypeComboBox.ValueMember = "EmpType"
         'fields
@@ -33,7 +33,6 @@ Public Class EmpProfileSalaryForm
             ShowButton.Enabled = False
             ' Lets the wait cursor and disabled button repaint before the blocking save and query.
             Application.DoEvents()
-            Dim mySubTitle As String = "Employee Type: " & TypeComboBox.Text
             ' Choices are saved before the salary query runs.
             Report_ColsClass.SaveReportColumns(myReportColumns)
             Dim myEmployee As DataTable = EmployeeClass.GetEmployeesSalary(TypeComboBox.Text, myReportColumns.Tables(0))

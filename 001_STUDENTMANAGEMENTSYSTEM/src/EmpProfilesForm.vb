@@ -42,8 +42,6 @@ Public Class EmpProfilesForm
         ' Lets the wait cursor and disabled button repaint before the blocking calls.
         Application.DoEvents()
 
-        Dim myTitle = "Employee Type: " & TypeComboBox.Text
-
         Report_ColsClass.SaveReportColumns(myReportColumns)
 
         Dim myEmpstable = EmployeeClass.GetEmployeesProfile(TypeComboBox.Text, myReportColumns.Tables(0))

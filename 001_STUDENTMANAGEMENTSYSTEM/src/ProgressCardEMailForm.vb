@@ -20,7 +20,7 @@ Public Class ProgressCardEMailForm
 
     Private myEmailsData As New DataTable
 
-    Private Sub TodayAbsentsEMailForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProgressCardEMailForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' These names must match the grid columns' DataPropertyName values, because the grid does
         ' not generate its own columns.
         myEmailsData.Columns.Add("admin_no1", GetType(String))
@@ -29,8 +29,8 @@ Public Class ProgressCardEMailForm
         myEmailsData.Columns.Add("Message", GetType(String))
         myEmailsData.Columns.Add("status", GetType(String))
 
-        Dim myRows() As DataRow, Str As String
-        Dim myMessage As String = EmailSettingsClass.GetMessage("Progress Card - Multiple Exam")
+        Dim myRows() As DataRow
+        Dim MessageTemplate As String = EmailSettingsClass.GetMessage("Progress Card - Multiple Exam")
 
         Rankings.Tables("StudentsMarks").Columns("Per").ColumnName = "Per(%)"
         ' Renaming runs before the removals below, which would shift these indexes. With 20
@@ -47,9 +47,9 @@ Public Class ProgressCardEMailForm
         Rankings.Tables("StudentsMarks").Columns.Remove("RollNo")
         Rankings.Tables("StudentsMarks").Columns.Remove("Sec")
         Rankings.Tables("StudentsMarks").Columns.Remove("ExamId")
-        Dim Message As String = myMessage
+        Dim Message As String = MessageTemplate
         For Each dr As DataRow In Rankings.Tables("Students").Rows
-            Message = myMessage
+            Message = MessageTemplate
             ' Each placeholder is replaced by exact text match. A placeholder missing from the
             ' template leaves the message unchanged.
             Message = Message.Replace("(Admin No)", dr("admin_no1").ToString())
@@ -116,7 +116,6 @@ Public Class ProgressCardEMailForm
             ' With no matching student the address stays DBNull, which reads as "" and is skipped
             ' when sending.
             If myRows1.Length > 0 Then dr2("Email") = myRows1(0)("Email")
-            dr2("Message") = Message
 
             myEmailsData.Rows.Add(dr2)
         Next dr
@@ -126,9 +125,9 @@ Public Class ProgressCardEMailForm
         FillReportColumnColor(StudentsDataGridView)
 
         TotalNoofMessagesLabel.Text = "Total No of Mails: " & myEmailsData.Rows.Count()
-        Dim dt2 As DataTable = EmailsClass.GetEmails().Tables(0)
+        Dim myEmailAccounts As DataTable = EmailsClass.GetEmails().Tables(0)
 
-        EmailComboBox.DataSource = dt2
+        EmailComboBox.DataSource = myEmailAccounts
         EmailComboBox.DisplayMember = "EmailId"
         EmailComboBox.ValueMember = "Id"
         ' No account is preselected. The account fields are set only when the user commits a
@@ -138,8 +137,6 @@ Public Class ProgressCardEMailForm
     End Sub
 
     Private Sub ViewButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewButton.Click
-        Dim Sent As Integer
-
         If EmailComboBox.SelectedIndex < 0 Then
             MessageBox.Show("Email is required", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -153,7 +150,6 @@ Public Class ProgressCardEMailForm
                 ' point. Delivery is reported later in client_SendCompleted, which updates the
                 ' counters.
                 If SendEmail(dr("Email"), dr("Message")) = True Then
-                    Sent = Sent + 1
                     Dim EmailSent As New EmailsSent_Properties
                     EmailSent.ReportName = "Progress Card - Multiple Exam"
                     EmailSent.tDate = Date.Now
@@ -268,10 +264,10 @@ Public Class ProgressCardEMailForm
     End Sub
 
     Private Sub StudentsDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellContentClick
-        ' Column 7 is Preview and cell 5 is the hidden EmailMessage column, in the designer's
-        ' AddRange order. Reordering the columns breaks this.
-        If e.ColumnIndex = 7 Then
-            Dim m As String = StudentsDataGridView.CurrentRow.Cells(5).Value.ToString
+        ' A click in the Preview column shows the current row's hidden EmailMessage text. Both
+        ' columns are found through their designer fields, so the column order does not matter.
+        If e.ColumnIndex = Preview.Index Then
+            Dim m As String = StudentsDataGridView.CurrentRow.Cells(EmailMessage.Index).Value.ToString
             Dim EmailPreview As New EmailPreviewForm
             EmailPreview.Message = m
             EmailPreview.ShowDialog()

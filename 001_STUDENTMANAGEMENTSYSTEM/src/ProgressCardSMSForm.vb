@@ -6,16 +6,16 @@ Public Class ProgressCardSMSForm
     Dim mySMSClass As SMSClass
     Dim MobileType As PhoneType = PhoneType.Mobile
     Public AbsentType As String
-    Dim myEmailsData As New DataTable
+    Dim myMessagesData As New DataTable
 
-    Private Sub TodayAbsentsSMSForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim TempDataTable As DataTable
+    Private Sub ProgressCardSMSForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim Phones As DataTable
         Dim MessageTemplate As String = MobileSMSSettingsClass.GetMessage("Progress Card")
-        myEmailsData.Columns.Add("admin_no1", GetType(String))
-        myEmailsData.Columns.Add("StudentName", GetType(String))
-        myEmailsData.Columns.Add("Mobile", GetType(String))
-        myEmailsData.Columns.Add("Message", GetType(String))
-        myEmailsData.Columns.Add("status", GetType(String))
+        myMessagesData.Columns.Add("admin_no1", GetType(String))
+        myMessagesData.Columns.Add("StudentName", GetType(String))
+        myMessagesData.Columns.Add("Mobile", GetType(String))
+        myMessagesData.Columns.Add("Message", GetType(String))
+        myMessagesData.Columns.Add("status", GetType(String))
 
         ' Rankings must be set before the form loads. Its table is changed in place, so loading
         ' this form twice with the same DataSet fails because "admin_no" no longer exists.
@@ -55,31 +55,29 @@ Public Class ProgressCardSMSForm
             Next
             Message = Message.Replace("<Subjects>", SubjectMessage)
 
-            Dim myEmailDetailsRow As DataRow = myEmailsData.NewRow
-            myEmailDetailsRow("Message") = Message
-            myEmailDetailsRow("admin_no1") = myRow("AdminNo")
-            myEmailDetailsRow("StudentName") = myRow("StudentName")
-            myEmailDetailsRow("Mobile") = myRow("Mobile")
-            myEmailDetailsRow("Message") = Message
-            myEmailsData.Rows.Add(myEmailDetailsRow)
+            Dim myMessageRow As DataRow = myMessagesData.NewRow
+            myMessageRow("Message") = Message
+            myMessageRow("admin_no1") = myRow("AdminNo")
+            myMessageRow("StudentName") = myRow("StudentName")
+            myMessageRow("Mobile") = myRow("Mobile")
+            myMessagesData.Rows.Add(myMessageRow)
         Next
 
         StudentsDataGridView.AutoGenerateColumns = False
-        StudentsDataGridView.DataSource = myEmailsData
+        StudentsDataGridView.DataSource = myMessagesData
         FillReportColumnColor(StudentsDataGridView)
 
-        TotalNoofMessagesLabel.Text = "Total No of Messages: " & myEmailsData.Rows.Count
+        TotalNoofMessagesLabel.Text = "Total No of Messages: " & myMessagesData.Rows.Count
 
-        'CHECK IF SELECTED MOBILE IS CONNECTED OR NOT
-        '============================================
-        TempDataTable = ComPortSettingsClass.GetCommPortData
-        MobileComboBox.DataSource = TempDataTable
+        ' Phones on record; a single one is picked by itself.
+        Phones = ComPortSettingsClass.GetCommPortData
+        MobileComboBox.DataSource = Phones
         MobileComboBox.DisplayMember = "MobileNo"
         MobileComboBox.ValueMember = "CommPort"
-        If TempDataTable.Rows.Count = 0 Then
+        If Phones.Rows.Count = 0 Then
             MessageBox.Show("ComPort not available", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
-        ElseIf TempDataTable.Rows.Count = 1 Then
+        ElseIf Phones.Rows.Count = 1 Then
             ' With a single port it is chosen automatically and the picker is hidden.
             MobileComboBox.SelectedIndex = 0
             MobileComboBox.Visible = False
@@ -104,17 +102,15 @@ Public Class ProgressCardSMSForm
 
             'MESSAGE SENDING
             Dim myMobileSMSProperty As MobileSMS_Properties
-            Dim SentCount As Integer
             Dim FailedCount As Integer
             Dim MessageCount As Integer
             ' Rows are not checked against their status, so each click sends to every row with a
             ' mobile number again, and the counters restart at zero.
-            For Each dr As DataRow In myEmailsData.Rows
+            For Each dr As DataRow In myMessagesData.Rows
                 ' Rows with no mobile number are skipped and counted as neither sent nor failed,
                 ' so Sent plus Failed can be less than the total.
                 If dr("Mobile").ToString <> "" Then
                     If SendSMS(dr) Then
-                        SentCount += 1
                         MessageCount += 1
                         SentMessagesLabel.Text = "Sent: " & MessageCount
                         ' This lets the counters repaint while the loop is still running.
@@ -159,7 +155,7 @@ Public Class ProgressCardSMSForm
     Private Sub EditMessageCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMessageCheckBox.CheckedChanged
         If EditMessageCheckBox.Checked Then
             StudentsDataGridView.Columns("StudentName1").Visible = False
-            ' The Message column is editable and bound to myEmailsData, so edits made here are the
+            ' The Message column is editable and bound to myMessagesData, so edits made here are the
             ' text that gets sent.
             StudentsDataGridView.Columns("Message").Visible = True
             For I As Integer = 0 To StudentsDataGridView.Rows.Count - 1

@@ -13,7 +13,7 @@ Public Class ProgressCardSingleEMailForm
     Private FailedEmails As Integer
     Private myEmailsData As New DataTable
 
-    Private Sub TodayAbsentsEMailForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProgressCardSingleEMailForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         myEmailsData.Columns.Add("admin_no1", GetType(String))
         myEmailsData.Columns.Add("StudentName", GetType(String))
         myEmailsData.Columns.Add("Email", GetType(String))
@@ -52,7 +52,7 @@ Public Class ProgressCardSingleEMailForm
             FinalMessage = FinalMessage.Replace("(School Name)", SchoolInfo.SchoolName)
             FinalMessage = FinalMessage.Replace("(Place)", SchoolInfo.City)
 
-            Dim MassageContent As String = "<table cellpadding='0' cellspacing='0' style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px; padding-left:5px; padding-right:5px'>"
+            Dim MarksTable As String = "<table cellpadding='0' cellspacing='0' style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px; padding-left:5px; padding-right:5px'>"
             Dim Head As String = "<tr style='font-weight:bold'>"
             Dim Record As String = "<tr>"
             ' Column 4 onwards fills the marks table. Email is still present here and is skipped
@@ -71,10 +71,10 @@ Public Class ProgressCardSingleEMailForm
             Next
 
 
-            MassageContent = MassageContent & Head & Record & "</table>"
+            MarksTable = MarksTable & Head & Record & "</table>"
             ' The template must contain the literal token InsertTable, or the marks table is left
             ' out.
-            FinalMessage = FinalMessage.Replace("InsertTable", MassageContent)
+            FinalMessage = FinalMessage.Replace("InsertTable", MarksTable)
 
             Dim EmailRow As DataRow
             EmailRow = myEmailsData.NewRow
@@ -82,7 +82,6 @@ Public Class ProgressCardSingleEMailForm
             EmailRow("admin_no1") = rankDR("AdminNo")
             EmailRow("StudentName") = rankDR("StudentName")
             EmailRow("Email") = rankDR("Email")
-            EmailRow("Message") = FinalMessage
             myEmailsData.Rows.Add(EmailRow)
         Next
 
@@ -116,15 +115,11 @@ Public Class ProgressCardSingleEMailForm
 
         SentEmails = 0
         FailedEmails = 0
-        Dim SuccessSent As Boolean
-        Dim SuccessCount As Integer
         For Each EmailDR As DataRow In myEmailsData.Rows
             If EmailDR("Email").ToString <> "" Then
                 ' True only means the mail was queued. Delivery is reported later in
                 ' client_SendCompleted, so the log row is written before the outcome is known.
-                SuccessSent = SendEmail(EmailDR("Email"), EmailDR("Message"))
-                If SuccessSent = True Then
-                    SuccessCount += 1
+                If SendEmail(EmailDR("Email"), EmailDR("Message")) Then
                     Dim EmailSend As New EmailsSent_Properties
                     EmailSend.ReportName = "Progress Card - One Exam"
                     EmailSend.tDate = Date.Now
@@ -186,7 +181,7 @@ Public Class ProgressCardSingleEMailForm
     End Function
 
     Private Sub client_SendCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
-        ' Get the unique identifier for this asynchronous operation.
+        ' The user state is the MailMessage that SendEmail passed.
         Dim completedMail As MailMessage = DirectCast(e.UserState, MailMessage)
         Dim subject As String = completedMail.Subject
         Dim ErrorMessage As String
@@ -221,32 +216,32 @@ Public Class ProgressCardSingleEMailForm
 
     Private Sub EmailComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmailComboBox.SelectionChangeCommitted
         If EmailComboBox.SelectedIndex >= 0 Then
-            Dim DataView As DataRowView
-            DataView = EmailComboBox.SelectedItem
-            EmailId = DataView.Row("EmailId")
-            Password = DataView.Row("Pwd")
-            If IsDBNull(DataView.Row("Port")) Then
+            Dim drv As DataRowView
+            drv = EmailComboBox.SelectedItem
+            EmailId = drv.Row("EmailId")
+            Password = drv.Row("Pwd")
+            If IsDBNull(drv.Row("Port")) Then
                 Port = 0
             Else
                 ' Val returns 0 for non-numeric text, which means the default port without SSL.
-                Port = CInt(Val(DataView.Row("Port")))
+                Port = CInt(Val(drv.Row("Port")))
             End If
 
-            Host = DataView.Row("Host")
+            Host = drv.Row("Host")
 
         End If
 
     End Sub
 
     Private Sub StudentsDataGridView_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellContentClick
-        ' Indexes follow the designer's column order: 7 is the Preview button and 5 is the hidden
-        ' message column. Reordering the columns breaks this.
-        If e.ColumnIndex = 7 Then
-            Dim MessageText As String = StudentsDataGridView.CurrentRow.Cells(5).Value.ToString
-            Dim EmailPreviewForm As New EmailPreviewForm
-            EmailPreviewForm.Message = MessageText
-            EmailPreviewForm.ShowDialog()
-            EmailPreviewForm.Dispose()
+        ' A click in the Preview column shows the current row's hidden EmailMessage text. Both
+        ' columns are found through their designer fields, so the column order does not matter.
+        If e.ColumnIndex = Preview.Index Then
+            Dim MessageText As String = StudentsDataGridView.CurrentRow.Cells(EmailMessage.Index).Value.ToString
+            Dim previewForm As New EmailPreviewForm
+            previewForm.Message = MessageText
+            previewForm.ShowDialog()
+            previewForm.Dispose()
         End If
     End Sub
 

@@ -17,7 +17,7 @@ Public Class StudentPerformanceEMailForm
     Private myEmailsData As New DataTable
 
 
-    Private Sub TodayAbsentsEMailForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub StudentPerformanceEMailForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' These names must match the grid columns' DataPropertyName values. The "Admin No" column
         ' binds to admin_no1, and the column named admin_no1 binds to Email.
@@ -32,8 +32,6 @@ Public Class StudentPerformanceEMailForm
         Dim smessage As String
 
         smessage = message
-
-        smessage = message
         ' Replace is case-sensitive. A placeholder that is missing from the template leaves the
         ' text unchanged.
         smessage = smessage.Replace("(Admin No)", myAdminNo)
@@ -42,35 +40,35 @@ Public Class StudentPerformanceEMailForm
         smessage = smessage.Replace("(School Name)", SchoolInfo.SchoolName)
         smessage = smessage.Replace("(Place)", SchoolInfo.City)
 
-        Dim SMSTitle As String
-        Dim SMSData As String
+        Dim HeaderRow As String
+        Dim DataRows As String
         Dim table As String = "<table cellpadding='0' cellspacing='0' style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px; padding-left:5px; padding-right:5px'>"
-        SMSTitle = "<tr style='font-weight:bold'>"
-        SMSData = ""
+        HeaderRow = "<tr style='font-weight:bold'>"
+        DataRows = ""
 
         For Each row As DataRow In Rankings.Tables("Classes").Rows
             ' The caption cells are rebuilt for every row, so the table ends up with one set of
             ' captions rather than one per row.
-            SMSTitle = "<tr style='font-weight:bold'>"
+            HeaderRow = "<tr style='font-weight:bold'>"
             ' now the data
-            SMSData = SMSData & "<tr>"
+            DataRows = DataRows & "<tr>"
             For c As Integer = 0 To Rankings.Tables("Classes").Columns.Count - 1
-                SMSTitle = SMSTitle & "<td style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px'>" & Rankings.Tables("Classes").Columns(c).Caption & "</td>"
+                HeaderRow = HeaderRow & "<td style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px'>" & Rankings.Tables("Classes").Columns(c).Caption & "</td>"
 
                 ' An empty value becomes a non-breaking space so the cell keeps its borders in
                 ' HTML.
                 If row(c).ToString = "" Then
 
-                    SMSData = SMSData & "<td style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px'>&nbsp;</td>"
+                    DataRows = DataRows & "<td style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px'>&nbsp;</td>"
                 Else
-                    SMSData = SMSData & "<td style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px'>" & row(c) & "</td>"
+                    DataRows = DataRows & "<td style='border-left: solid 1px; border-right: solid 1px; border-top: solid 1px; border-bottom: solid 1px'>" & row(c) & "</td>"
                 End If
 
             Next
 
-            SMSData = SMSData & "</tr>"
+            DataRows = DataRows & "</tr>"
         Next
-        table = table & SMSTitle & "</tr>" & SMSData & "</table>"
+        table = table & HeaderRow & "</tr>" & DataRows & "</table>"
 
         ' The results table goes wherever the template contains the literal marker InsertTable.
         smessage = smessage.Replace("InsertTable", table)
@@ -88,9 +86,9 @@ Public Class StudentPerformanceEMailForm
         StudentsDataGridView.DataSource = myEmailsData
         FillReportColumnColor(StudentsDataGridView)
         TotalNoofMessagesLabel.Text = "Total No of Mails: " & myEmailsData.Rows.Count
-        Dim Email As DataTable = EmailsClass.GetEmails.Tables(0)
+        Dim myEmailAccounts As DataTable = EmailsClass.GetEmails.Tables(0)
 
-        EmailComboBox.DataSource = Email
+        EmailComboBox.DataSource = myEmailAccounts
         EmailComboBox.DisplayMember = "EmailId"
         EmailComboBox.ValueMember = "Id"
         ' No account is preselected. EmailId, Password, Port and Host are set only when the user
@@ -107,7 +105,6 @@ Public Class StudentPerformanceEMailForm
         SentEmails = 0
         FailedEmails = 0
 
-        Dim z As Integer
         Dim dEmailSend As EmailsSent_Properties
 
 
@@ -119,7 +116,6 @@ Public Class StudentPerformanceEMailForm
                 ' lets those completions run.
                 Dim Sent As Boolean = SendEmail(sRow("Email"), sRow("Message"))
                 If Sent Then
-                    z = z + 1
                     dEmailSend = New EmailsSent_Properties
                     dEmailSend.ReportName = "Student Performance"
                     dEmailSend.tDate = Date.Now
@@ -171,8 +167,8 @@ Public Class StudentPerformanceEMailForm
         Catch ex As Exception
             ' Quotes are doubled for DataTable.Select syntax, so O'Neil becomes 'O''Neil'. Every
             ' row with this address gets the status.
-            Dim SMSRows As DataRow() = myEmailsData.Select("Email='" & Replace(ToEmail, "'", "''") & "'")
-            For Each sRow As DataRow In SMSRows
+            Dim EmailRows As DataRow() = myEmailsData.Select("Email='" & Replace(ToEmail, "'", "''") & "'")
+            For Each sRow As DataRow In EmailRows
                 sRow("status") = ex.Message
             Next
             FailedEmails = FailedEmails + 1
@@ -185,8 +181,8 @@ Public Class StudentPerformanceEMailForm
 
         If e.Cancelled Then
             Dim canceledMessage As String = String.Format("[{0}] Send canceled.", mailSubject)
-            Dim SMSRows As DataRow() = myEmailsData.Select("Email='" & Replace(mailMessage.To(0).Address, "'", "''") & "'")
-            For Each sRow As DataRow In SMSRows
+            Dim EmailRows As DataRow() = myEmailsData.Select("Email='" & Replace(mailMessage.To(0).Address, "'", "''") & "'")
+            For Each sRow As DataRow In EmailRows
                 sRow("status") = canceledMessage
             Next
             FailedEmails = FailedEmails + 1
@@ -194,14 +190,14 @@ Public Class StudentPerformanceEMailForm
 
         If (e.Error IsNot Nothing) Then
             Dim errorMessage As String = String.Format("[{0}] {1}", mailSubject, e.Error.ToString())
-            Dim SMSRows As DataRow() = myEmailsData.Select("Email='" & Replace(mailMessage.To(0).Address, "'", "''") & "'")
-            For Each sRow As DataRow In SMSRows
+            Dim EmailRows As DataRow() = myEmailsData.Select("Email='" & Replace(mailMessage.To(0).Address, "'", "''") & "'")
+            For Each sRow As DataRow In EmailRows
                 sRow("status") = errorMessage
             Next
             FailedEmails = FailedEmails + 1
         Else
-            Dim SMSRows As DataRow() = myEmailsData.Select("Email='" & Replace(mailMessage.To(0).Address, "'", "''") & "'")
-            For Each sRow As DataRow In SMSRows
+            Dim EmailRows As DataRow() = myEmailsData.Select("Email='" & Replace(mailMessage.To(0).Address, "'", "''") & "'")
+            For Each sRow As DataRow In EmailRows
                 sRow("status") = "Sent"
             Next
             SentEmails = SentEmails + 1
@@ -227,10 +223,10 @@ Public Class StudentPerformanceEMailForm
     End Sub
 
     Private Sub StudentsDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles StudentsDataGridView.CellContentClick
-        ' These indexes follow the AddRange order in the designer: 7 is Preview and 5 is the
-        ' hidden EmailMessage column. Reordering the columns breaks this.
-        If e.ColumnIndex = 7 Then
-            Dim Message As String = StudentsDataGridView.CurrentRow.Cells(5).Value.ToString
+        ' A click in the Preview column shows the current row's hidden EmailMessage text. Both
+        ' columns are found through their designer fields, so the column order does not matter.
+        If e.ColumnIndex = Preview.Index Then
+            Dim Message As String = StudentsDataGridView.CurrentRow.Cells(EmailMessage.Index).Value.ToString
             Dim frm As New EmailPreviewForm
             frm.Message = Message
             frm.ShowDialog()
