@@ -24,7 +24,7 @@ Public Class MainForm
     ''' on the next start.
     ''' </summary>
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim InfoTable, Infoset As DataSet
+        Dim SettingsData, Infoset As DataSet
         Dim f As frmschoolname
         ' Sizes the borderless window to the primary screen's working area, which leaves out the
         ' taskbar. The designer size of 1024 by 768 holds only until this line runs.
@@ -35,15 +35,15 @@ Public Class MainForm
         ' Only the user named "Admin" can reach the first-login school setup; every other user
         ' skips straight to loading.
         If P_user = "Admin" Then
-            InfoTable = New DataSet
+            SettingsData = New DataSet
             ' With no Settings.xml next to the executable, the setup dialog is skipped and loading
             ' goes on.
             If IO.File.Exists(Application.StartupPath & "\Settings.xml") = True Then
-                InfoTable.ReadXml(Application.StartupPath & "\Settings.xml")
+                SettingsData.ReadXml(Application.StartupPath & "\Settings.xml")
                 ' Reads the first row of the "Data" table. If the file lacks that table or has no
                 ' rows, this line throws, and nothing here catches it. The dialog opens only when
                 ' the value is "Y".
-                If InfoTable.Tables("Data").Rows(0).Item("FirstLogin") = "Y" Then
+                If SettingsData.Tables("Data").Rows(0).Item("FirstLogin") = "Y" Then
                     f = New frmschoolname
                     ' Set before ShowDialog so the dialog already knows it is the first-login case
                     ' while it loads.
@@ -77,8 +77,7 @@ Public Class MainForm
                     ' The Object returned is converted to Image here. If anything in this read
                     ' fails, the exception leaves Load, so the title, the receipt and print flags
                     ' and the menu limits below are not applied.
-                    Dim i As Image = formatter.Deserialize(stream)
-                    LogoPictureBox.Image = i
+                    LogoPictureBox.Image = formatter.Deserialize(stream)
                 End If
             End If
         End If

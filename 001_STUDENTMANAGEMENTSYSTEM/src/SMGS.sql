@@ -20,7 +20,7 @@ CREATE TABLE exam_list (id INTEGER PRIMARY KEY, exam_list TEXT);
 CREATE TABLE exam_master (id INTEGER PRIMARY KEY, subject TEXT, cls TEXT, medium TEXT, examtype TEXT, acyear TEXT);
 CREATE TABLE holidays (id INTEGER PRIMARY KEY, hDate DATETIME, holiday TEXT, acyear TEXT);
 
--- ExtraTransport
+-- Extra and transport fees
 CREATE TABLE Extra_Fee (ID INTEGER PRIMARY KEY, admin_no INTEGER, academicYear TEXT, particulars TEXT, status TEXT NOT NULL, dueDate DATETIME NOT NULL, amount DOUBLE);
 CREATE TABLE Transport_Fee (ID INTEGER PRIMARY KEY, admin_no INTEGER, academicYear TEXT, route INTEGER, point INTEGER, status TEXT, tMonth TEXT, amount DOUBLE);
 CREATE TABLE RouteMaster (ID INTEGER PRIMARY KEY, routeName TEXT);
@@ -83,8 +83,8 @@ INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) 
 INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'fat_Name', 'Father Name', 16);
 INSERT INTO Report_Cols (ReportName, Selected, ColumnName, ColumnHead, OrderNo) VALUES ('Admissions', 1, 'mot_Name', 'Mother Name', 17);
 
--- MailSms
--- Emails: the sending accounts (SETTINGS > EMAIL); Port 0 or blank sends plain on the client's default port, any other on 587 with SSL.
+-- Mail and SMS
+-- Emails: the sending accounts (SETTINGS > EMAIL); Port 0 or blank sends plain on the client's default port, any other as stored, with SSL.
 CREATE TABLE Emails (Id INTEGER PRIMARY KEY, EmailId TEXT, Pwd TEXT, Port TEXT, Host TEXT);
 -- EmailSettings: the mail templates by report; seeded for the three the progress card and performance mails ask for.
 -- (Admin No), (Student Name), (Class), (Exam), (School Name), (Place) and InsertTable (the marks table) are filled in by the forms.

@@ -34,11 +34,11 @@ Public Class EmployeesTests
         Assert.Equal({"Teaching", "Non Teaching"}, Cells(g, 1))
         Assert.False(g.Columns(0).Visible)
         Edit(g, 1, 1, "Office")
-        Type(g, 2, 1, "Driver")
+        TypeInto(g, 2, 1, "Driver")
         f.SaveButton.PerformClick()
         Assert.Equal({"Data Saved"}, w.Messages)
         ' The added type got its Id back, so changing it again saves it, not a copy.
-        Type(g, 2, 1, "Drivers")
+        TypeInto(g, 2, 1, "Drivers")
         f.SaveButton.PerformClick()
         Assert.Equal(2, w.Messages.Count)
         f.Close()
@@ -160,7 +160,7 @@ Public Class EmployeesTests
 
     ' Types into a cell of the grid (the last row is the new row) and commits the row. Mono's grid
     ' throws when the current cell leaves a new row, so the row is committed as leaving it would.
-    Private Sub Type(ByVal g As DataGridView, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
+    Private Sub TypeInto(ByVal g As DataGridView, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
         g.CurrentCell = g.Rows(row).Cells(col)
         g.BeginEdit(True)
         g.EditingControl.Text = text

@@ -145,7 +145,7 @@ Public Class ExtraTransportTests
         Assert.Empty(w.Messages)
         Assert.Null(f.StudentsDataGridView.DataSource)
         Dim months = Transport_FeeClass.GetTransportMonths("A1", Year)
-        Assert.Equal({"March:R1:P2:Running:400", "April:R1:P2:Running:400", "May:R1:P2:Running:400"}, Rows(months))
+        Assert.Equal({"March:R1:P2:Running:400", "April:R1:P2:Running:400", "May:R1:P2:Running:400"}, MonthRows(months))
         Assert.Equal(3L, Scalar("select count(*) from Transport_Fee"))
     End Sub
 
@@ -171,7 +171,7 @@ Public Class ExtraTransportTests
                                              End Sub
         g.CurrentCell = g.Rows(0).Cells(1)
         f.EditToolStripMenuItem.PerformClick()
-        Assert.Equal("June:R2:P3:Stop:500", Rows(CType(g.DataSource, DataTable))(0))
+        Assert.Equal("June:R2:P3:Stop:500", MonthRows(CType(g.DataSource, DataTable))(0))
 
         g.CurrentCell = g.Rows(1).Cells(1)
         f.EditToolStripMenuItem.PerformClick()
@@ -224,7 +224,7 @@ Public Class ExtraTransportTests
         Return (From r As DataGridViewRow In f.StudentsDataGridView.Rows Select s = String.Join(":", r.Cells(1).Value, r.Cells(2).Value, r.Cells(3).Value, r.Cells(4).Value)).ToArray
     End Function
 
-    Private Shared Function Rows(ByVal dt As DataTable) As String()
+    Private Shared Function MonthRows(ByVal dt As DataTable) As String()
         Return (From r As DataRow In dt.Rows Select s = String.Join(":", r("tMonth"), r("routeName"), r("pointName"), r("status"), r("amount"))).ToArray
     End Function
 End Class

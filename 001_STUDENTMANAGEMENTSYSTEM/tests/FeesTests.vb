@@ -369,7 +369,7 @@ Public Class FeesTests
         Return t.Rows(0).ItemArray
     End Function
 
-    ' A receipt as the receipt screen stores it, with a line a paid instalment.
+    ' A receipt as the receipt screen stores it, with one line per paid instalment.
     Private Shared Sub Pay(ByVal id As Integer, ByVal adminNo As Integer, ByVal receiptNo As String, ByVal tDate As Date, ByVal amount As Double, ByVal fine As Double, ByVal ParamArray lines()() As Object)
         Exec("insert into Fee_Transaction values (?,?,?,?,?,?,?)", id, adminNo, receiptNo, tDate, amount, fine, Year)
         For Each l In lines

@@ -98,7 +98,7 @@ Public Class SchoolSetupTests
             f.TabControl1.SelectedIndex = 4
             For Each y In {"2027-28", "2030-31"}
                 f.txtacdyr.Text = y
-                Committed(f.txtacdyr)
+                Commit(f.txtacdyr)
                 f.Button7.PerformClick()
             Next
             Delete(f.ListView6, "2030-31", f.ToolStripMenuItem5)
@@ -359,10 +359,10 @@ Public Class SchoolSetupTests
     ''' <summary>Picks an item as the user does, which raises SelectionChangeCommitted.</summary>
     Private Shared Sub Pick(ByVal c As ComboBox, ByVal text As String)
         c.SelectedIndex = c.FindStringExact(text)
-        Committed(c)
+        Commit(c)
     End Sub
 
-    Private Shared Sub Committed(ByVal c As ComboBox)
+    Private Shared Sub Commit(ByVal c As ComboBox)
         GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 

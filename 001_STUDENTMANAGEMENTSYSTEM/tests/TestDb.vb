@@ -58,7 +58,7 @@ Public Module TestDb
         Return cmd
     End Function
 
-    ''' <summary>A form's private control or field, for the forms that declare theirs Private.</summary>
+    ''' <summary>An object's private field: a form's control, a message box's text, a class's port.</summary>
     Public Function Field(ByVal owner As Object, ByVal name As String) As Object
         Return owner.GetType.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner)
     End Function

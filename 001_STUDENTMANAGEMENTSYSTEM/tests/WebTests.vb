@@ -163,12 +163,12 @@ Public Class WebTests
     ''' it on reopening and takes `second` on a second Save; once `upload` puts data in, the heading
     ''' is locked. Returns the stored "colName|colHead" rows.
     ''' </summary>
-    Private Function Headings(ByVal open As Func(Of Form), ByVal grid As String, ByVal row As Integer, ByVal first As String, ByVal second As String,
+    Private Function Headings(ByVal openScreen As Func(Of Form), ByVal grid As String, ByVal row As Integer, ByVal first As String, ByVal second As String,
                               ByVal table As String, ByVal upload As String, ParamArray uploadValues() As Object) As String
         Dim stored As String = ""
         For Each head In {first, second}
             Using w As New MessageWatcher
-                Dim f = open()
+                Dim f = openScreen()
                 Dim g = CType(f.Controls.Find(grid, True)(0), DataGridView)
                 Assert.Equal("Column 1", g.Rows(row).Cells("colNameHead").Value)
                 Assert.Equal(If(head = first, "", first), g.Rows(row).Cells("colHeadCombo").Value)
@@ -181,7 +181,7 @@ Public Class WebTests
             stored = Rows(WebTable("Select colName, colHead from " & table & " Where schoolCode=1 order by orderNo"))
         Next
         Web(upload, uploadValues)
-        Dim locked = CType(open().Controls.Find(grid, True)(0), DataGridView)
+        Dim locked = CType(openScreen().Controls.Find(grid, True)(0), DataGridView)
         Assert.True(locked.Rows(row).Cells(2).ReadOnly)
         Return stored
     End Function

@@ -17,7 +17,7 @@ End Class
 Public Class Tok
     Public Kind As Char
     Public Text As String
-    Public U As String
+    Public Upper As String
     Public Space As Boolean
 End Class
 
@@ -108,8 +108,8 @@ Public Module Engine
     ''' (col op x, x op col, col BETWEEN x AND y): there SQL Server reads the text as a date.</summary>
     Private Function DateContext(t As List(Of Tok), i As Integer, a As Integer, b As Integer) As Boolean
         Dim j = i - 1
-        If j - 2 >= a AndAlso t(j).U = "AND" AndAlso t(j - 2).U = "BETWEEN" Then j -= 2
-        If j >= a AndAlso t(j).U = "BETWEEN" Then
+        If j - 2 >= a AndAlso t(j).Upper = "AND" AndAlso t(j - 2).Upper = "BETWEEN" Then j -= 2
+        If j >= a AndAlso t(j).Upper = "BETWEEN" Then
             j -= 1
         Else
             While j >= a AndAlso IsOp(t(j))
@@ -173,7 +173,7 @@ Public Module Engine
                 i += 1
             End If
             If text Is Nothing Then text = sql.Substring(a, i - a)
-            list.Add(New Tok With {.Kind = kind, .Text = text, .U = text.ToUpperInvariant(), .Space = space})
+            list.Add(New Tok With {.Kind = kind, .Text = text, .Upper = text.ToUpperInvariant(), .Space = space})
             space = False
         End While
         Return list
@@ -194,12 +194,12 @@ Public Module Engine
                 Case "s"c : sb.Append("'" & If(DateContext(t, i, a, b), Canonical(k.Text), k.Text).Replace("'", "''") & "'")
                 Case "q"c : sb.Append("""" & k.Text & """")
                 Case "w"c
-                    If (k.U = "GETDATE" OrElse k.U = "SCOPE_IDENTITY") AndAlso i + 2 < b AndAlso IsP(t(i + 1), "(") AndAlso IsP(t(i + 2), ")") Then
-                        sb.Append(If(k.U = "GETDATE", "strftime('%Y-%m-%d %H:%M:%f','now','localtime')", "last_insert_rowid()"))
+                    If (k.Upper = "GETDATE" OrElse k.Upper = "SCOPE_IDENTITY") AndAlso i + 2 < b AndAlso IsP(t(i + 1), "(") AndAlso IsP(t(i + 2), ")") Then
+                        sb.Append(If(k.Upper = "GETDATE", "strftime('%Y-%m-%d %H:%M:%f','now','localtime')", "last_insert_rowid()"))
                         i += 2
-                    ElseIf k.U = "@@IDENTITY" Then
+                    ElseIf k.Upper = "@@IDENTITY" Then
                         sb.Append("last_insert_rowid()")
-                    ElseIf k.U = "ISNULL" Then
+                    ElseIf k.Upper = "ISNULL" Then
                         sb.Append("IFNULL")
                     Else
                         sb.Append(k.Text)
@@ -218,7 +218,7 @@ Public Module Engine
         Dim ident = False, i = 0
         While i < t.Count
             Dim k = t(i)
-            Select Case If(k.Kind = "w"c, k.U, "")
+            Select Case If(k.Kind = "w"c, k.Upper, "")
                 Case "IDENTITY"
                     If parts.Count > 0 AndAlso parts(parts.Count - 1).Trim().ToUpperInvariant() = "INT" Then parts(parts.Count - 1) = " INTEGER"
                     ident = True
@@ -247,7 +247,7 @@ Public Module Engine
             End If
             If IsP(t(i), ";") Then
                 i += 1
-            ElseIf toEnd AndAlso t(i).U = "END" Then
+            ElseIf toEnd AndAlso t(i).Upper = "END" Then
                 i += 1 : Return list
             Else
                 list.Add(ParseStmt(t, i))
@@ -257,7 +257,7 @@ Public Module Engine
 
     Private Function ParseStmt(t As List(Of Tok), ByRef i As Integer) As Stmt
         If i >= t.Count Then Throw New SqlError(102, "Incorrect syntax near the end of the batch.")
-        Dim s As New Stmt With {.Kind = If(t(i).Kind = "w"c, t(i).U, "")}
+        Dim s As New Stmt With {.Kind = If(t(i).Kind = "w"c, t(i).Upper, "")}
         Select Case s.Kind
             Case "BEGIN"
                 i += 1
@@ -269,7 +269,7 @@ Public Module Engine
                 While i < t.Count AndAlso IsP(t(i), ";")
                     i += 1
                 End While
-                If i < t.Count AndAlso t(i).U = "ELSE" Then
+                If i < t.Count AndAlso t(i).Upper = "ELSE" Then
                     i += 1
                     s.Parts.Add(ParseStmt(t, i))
                 End If
@@ -295,15 +295,15 @@ Public Module Engine
             ElseIf depth = 0 AndAlso IsP(k, ";") Then
                 Exit While
             ElseIf depth = 0 AndAlso k.Kind = "w"c Then
-                If k.U = "CASE" Then
+                If k.Upper = "CASE" Then
                     cases += 1
-                ElseIf cases > 0 AndAlso (k.U = "END" OrElse k.U = "ELSE") Then
-                    If k.U = "END" Then cases -= 1
-                ElseIf StartWords.Contains(k.U) Then
-                    Dim prev = If(i > a, t(i - 1).U, "")
-                    If ownSet AndAlso k.U = "SET" Then
+                ElseIf cases > 0 AndAlso (k.Upper = "END" OrElse k.Upper = "ELSE") Then
+                    If k.Upper = "END" Then cases -= 1
+                ElseIf StartWords.Contains(k.Upper) Then
+                    Dim prev = If(i > a, t(i - 1).Upper, "")
+                    If ownSet AndAlso k.Upper = "SET" Then
                         ownSet = False
-                    ElseIf k.U = "SELECT" AndAlso (ownSelect OrElse prev = "UNION" OrElse prev = "ALL" OrElse prev = "EXCEPT" OrElse prev = "INTERSECT") Then
+                    ElseIf k.Upper = "SELECT" AndAlso (ownSelect OrElse prev = "UNION" OrElse prev = "ALL" OrElse prev = "EXCEPT" OrElse prev = "INTERSECT") Then
                         ownSelect = False
                     Else
                         Exit While
@@ -335,10 +335,10 @@ Public Module Engine
         Dim list As New List(Of ProcParam)
         For Each part In SplitCommas(t)
             Dim eq = part.FindIndex(Function(k) IsP(k, "="))
-            Dim e = If(eq < 0, part.Count, eq), a = If(part.Count > 1 AndAlso part(1).U = "AS", 2, 1)
-            If e > a AndAlso (part(e - 1).U = "OUTPUT" OrElse part(e - 1).U = "OUT") Then e -= 1
+            Dim e = If(eq < 0, part.Count, eq), a = If(part.Count > 1 AndAlso part(1).Upper = "AS", 2, 1)
+            If e > a AndAlso (part(e - 1).Upper = "OUTPUT" OrElse part(e - 1).Upper = "OUT") Then e -= 1
             Dim p As New ProcParam With {.Name = part(0).Text, .Type = Render(part, a, e)}
-            If eq >= 0 Then p.Def = part.GetRange(eq + 1, part.Count - eq - 1).Where(Function(k) k.U <> "OUTPUT" AndAlso k.U <> "OUT").ToList()
+            If eq >= 0 Then p.Def = part.GetRange(eq + 1, part.Count - eq - 1).Where(Function(k) k.Upper <> "OUTPUT" AndAlso k.Upper <> "OUT").ToList()
             list.Add(p)
         Next
         Return list
@@ -347,7 +347,7 @@ Public Module Engine
     ''' <summary>CREATE PROC[EDURE] name [(] @p type [= default], ... [)] AS body</summary>
     Public Function ParseProc(text As String) As Proc
         Dim t = Tokenize(text)
-        Dim asAt = t.FindIndex(3, Function(k) k.U = "AS" AndAlso k.Kind = "w"c)
+        Dim asAt = t.FindIndex(3, Function(k) k.Upper = "AS" AndAlso k.Kind = "w"c)
         If t.Count < 4 OrElse asAt < 0 Then Throw New SqlError(102, "Incorrect syntax in CREATE PROCEDURE.")
         Dim head = t.GetRange(3, asAt - 3)
         If head.Count > 1 AndAlso IsP(head(0), "(") Then head = head.GetRange(1, head.Count - 2)
@@ -457,8 +457,8 @@ Public Module Engine
                         c.Vars(p.Name) = If(p.Def Is Nothing, DBNull.Value, Coerce(Eval(p.Def, c), p.Type))
                     Next
                 Case "SET"
-                    If s.Toks.Count = 2 AndAlso s.Toks(0).U = "NOCOUNT" Then
-                        c.Out.NoCount = (s.Toks(1).U = "ON")
+                    If s.Toks.Count = 2 AndAlso s.Toks(0).Upper = "NOCOUNT" Then
+                        c.Out.NoCount = (s.Toks(1).Upper = "ON")
                     Else
                         Dim name = s.Toks(0).Text
                         If Not c.Vars.ContainsKey(name) Then Throw New SqlError(137, "Must declare the scalar variable """ & name & """.")
@@ -565,7 +565,7 @@ Public Module Engine
             For Each batch In Regex.Split(text, "^[ \t]*GO[ \t]*\r?$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
                 Dim t = Tokenize(batch)
                 If t.Count = 0 Then Continue For
-                If t(0).U = "CREATE" AndAlso t.Count > 2 AndAlso (t(1).U = "PROCEDURE" OrElse t(1).U = "PROC") Then
+                If t(0).Upper = "CREATE" AndAlso t.Count > 2 AndAlso (t(1).Upper = "PROCEDURE" OrElse t(1).Upper = "PROC") Then
                     Using cmd As New SqliteCommand("INSERT INTO sys_procedures (name, definition) VALUES (@name, @def)", Db)
                         cmd.Parameters.Add(New SqliteParameter("@name", ParseProc(batch).Name))
                         cmd.Parameters.Add(New SqliteParameter("@def", batch.Trim()))

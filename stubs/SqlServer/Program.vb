@@ -88,7 +88,7 @@ Public Class Session
             Dim last = (pos + n = data.Length)
             PacketId = CByte((PacketId + 1) Mod 256)
             Dim head As Byte() = {4, CByte(If(last, 1, 0)), CByte((n + 8) \ 256), CByte((n + 8) Mod 256), 0, 51, PacketId, 0}
-            Net.Write(head, 0, 8)
+            Net.Write(head, 0, head.Length)
             Net.Write(data, pos, n)
             pos += n
         Loop Until pos >= data.Length
